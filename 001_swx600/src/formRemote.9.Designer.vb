@@ -1,0 +1,67 @@
+Partial Class formRemote
+    Inherits System.Windows.Forms.Form
+#Region "Windows Form Designer generated code "
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents Timer5 As System.Windows.Forms.Timer
+    Friend WithEvents _SSTab1_TabPage4 As System.Windows.Forms.TabPage
+    Public WithEvents Frame19 As System.Windows.Forms.GroupBox
+    Public WithEvents cmdAddLicence As System.Windows.Forms.Button
+    Public WithEvents Frame18 As System.Windows.Forms.GroupBox
+    Public WithEvents lblLicence As System.Windows.Forms.Label
+    Public WithEvents Frame17 As System.Windows.Forms.GroupBox
+    Public WithEvents cmdSaveLicence As System.Windows.Forms.Button
+    Public WithEvents cmdReadLicence As System.Windows.Forms.Button
+    Public WithEvents GroupBox21 As System.Windows.Forms.GroupBox
+    Public WithEvents InterfaceBaudRateList_0 As System.Windows.Forms.ComboBox
+    Public WithEvents TgtInterfaceType As System.Windows.Forms.ComboBox
+    Public WithEvents lblBaudrate As System.Windows.Forms.Label
+    Public WithEvents lbl_TgtInterfaceType As System.Windows.Forms.Label
+    Public WithEvents R_purge As System.Windows.Forms.Button
+    Public WithEvents R_all_del As System.Windows.Forms.Button
+    Public WithEvents R_save As System.Windows.Forms.Button
+    Public WithEvents Frame28 As System.Windows.Forms.GroupBox
+    Public WithEvents M_list As System.Windows.Forms.ListBox
+    Public WithEvents Frame29 As System.Windows.Forms.GroupBox
+    Public WithEvents R_list As System.Windows.Forms.ListBox
+    Public WithEvents R_load As System.Windows.Forms.Button
+    Friend WithEvents _SSTab1_TabPage6 As System.Windows.Forms.TabPage
+    Public WithEvents cmdFirmUpdate As System.Windows.Forms.Button
+    Public WithEvents cmdPldUpdate As System.Windows.Forms.Button
+    Public WithEvents cmdDIOFilter As System.Windows.Forms.Button
+    Public WithEvents cmdProbeSelect As System.Windows.Forms.Button
+    Public WithEvents cmdLogSetting As System.Windows.Forms.Button
+    Public WithEvents cmdTime As System.Windows.Forms.Button
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Public WithEvents Command7 As System.Windows.Forms.Button
+    Public WithEvents cmdProbeUpdate As System.Windows.Forms.Button
+    Friend WithEvents CANFrame As System.Windows.Forms.GroupBox
+    Public WithEvents cmbTerminator As System.Windows.Forms.ComboBox
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Public WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents RXIDExSet As System.Windows.Forms.CheckBox
+    Public WithEvents TxCANID As System.Windows.Forms.TextBox
+    Friend WithEvents TXIDExSet As System.Windows.Forms.CheckBox
+    Public WithEvents Label5 As System.Windows.Forms.Label
+    Public WithEvents RxCANID As System.Windows.Forms.TextBox
+    Public WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Public WithEvents lbl_ProbeInfo As System.Windows.Forms.Label
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents FolderBrowserDialog1 As System.Windows.Forms.FolderBrowserDialog
+    Public WithEvents exec_ymn As System.Windows.Forms.Button
+    Public WithEvents GroupBox8 As System.Windows.Forms.GroupBox
+    Public WithEvents Lblhardserial As System.Windows.Forms.Label
+    Friend WithEvents _SSTab1_TabPage7 As System.Windows.Forms.TabPage
+    Public WithEvents _FUNC8_1_143 As System.Windows.Forms.TextBox
+    Public WithEvents _FUNC8_1_142 As System.Windows.Forms.TextBox
+    Public WithEvents _FUNC8_1_141 As System.Windows.Forms.TextBox
+    Public WithEvents _FUNC8_1_140 As System.Windows.Forms.TextBox
+    Public WithEvents _FUNC8_1_139 As System.Windows.Forms.TextBox
+    Public WithEvents _FUNC8_1_138 As System.Windows.Forms.TextBox
+    Public WithEvents _FUNC8_1_137 As System.Windows.Forms.TextBox
+    Public WithEvents _FUNC8_1_136 As System.Windows.Forms.TextBox
+    Public WithEvents _FUNC8_1_135 As System.Windows.Forms.TextBox
+    Public WithEvents _FUNC8_1_134 As System.Windows.Forms.TextBox
+#End Region
+End Class
