@@ -79,28 +79,6 @@ Module Module1
     Public REG_HKLM_BASIC As String = "" 'OS Modeに応じて、変わるregistryパス
     Public swx_environment As String = "" 'OS Modeに応じて、変わるregistryパス
 
-    ''' <summary>
-    ''' The A entry points pass strings through the system ANSI code page, so section, key, value
-    ''' and file path can only hold characters that code page covers.
-    ''' </summary>
-    Public Declare Function GetPrivateProfileInt Lib "kernel32" Alias _
-        "GetPrivateProfileIntA" (ByVal lpApplicationName As String, _
-        ByVal lpKeyName As String, ByVal nDefault As Integer, _
-        ByVal lpFileName As String) As Integer
-    Public Declare Function GetPrivateProfileString Lib "kernel32" Alias _
-        "GetPrivateProfileStringA" (ByVal lpApplicationName As String, _
-        ByVal lpKeyName As String, ByVal lpDefault As String, _
-        ByVal lpReturnedString As System.Text.StringBuilder, _
-        ByVal nSize As Integer, ByVal lpFileName As String) As Integer
-    Public Declare Sub Sleep Lib "kernel32" (ByVal dwMilliseconds As Integer)
-    Public Declare Function WritePrivateProfileString Lib "kernel32" Alias _
-        "WritePrivateProfileStringA" (ByVal lpApplicationName As String, _
-        ByVal lpKeyName As String, ByVal lpString As String, _
-        ByVal lpFileName As String) As Integer
-
-
-    Public Declare Function GetSystemMenu Lib "user32" (ByVal hwnd As Integer, ByVal bRevert As Integer) As Integer
-    Public Declare Function RemoveMenu Lib "user32" (ByVal hMenu As Integer, ByVal nPosition As Integer, ByVal wFlags As Integer) As Integer
     Public Const MF_BYCOMMAND As Integer = &H0
 
     Public Const SC_CLOSE As Short = &HF060S '閉じる
@@ -112,6 +90,14 @@ Module Module1
     Public Const RootFile_Count As Short = 2048
     Public Const File_InFolder_Count As Short = 2048
     Public Const COM_MODE As Short = 1
+    Public Const TXRXSIZE_1M As Short = 1
+    Public Const RET_NOERR As Short = 0
+    Public Const RET_ERR1 As Short = 1 'time out
+    Public Const RET_ERR2 As Short = 2 'unsupported command
+    Public Const RET_ERR3 As Short = 3 'device error
+    Public Const STS_FILE_CMD_ERR As Short = 255
+    Public Const MNL_WAIT As Short = 0
+    Public Const cr As String = vbCr
     Public Const Func_E0_Flag As Boolean = True
     Public Const LnOnFlag As Boolean = False
     Public Const DosAreaCmd As Boolean = True

@@ -50,6 +50,7 @@ Public Class WinSock
     Public Const sckConnected As Integer = 7
     Public Const sckClosing As Integer = 8
     Public Const sckError As Integer = 9
+    Public Const sckTCPProtocol As Integer = 0
 
     ' タイムアウト(ms)
     Private _readTimeout As Integer = -1

@@ -77,7 +77,7 @@ Public Class _E_ParaAll
         _siz(items.Para66_array) = 1292
         ' ParaAll and Para66 are still 0 when this runs, so only Para66_array's 1292 is in the
         ' widths it sees. Their real widths are set afterwards.
-        Init(items.max)
+        MyBase.Init(items.max)
 
         _siz(items.ParaAll) = 1227
         _siz(items.Para66) = 68

@@ -888,7 +888,7 @@ Public Class _S_ParaChr
 
         ' Called only after every byte size is in place. Moving the element counts below above
         ' this call would hand Init(items.max) counts instead of byte sizes.
-        Init(items.max) 'アイテムの終端
+        MyBase.Init(items.max) 'アイテムの終端
 
         '可変部分のエレメント数
         _siz(items.Moto4K) = &H2000  'モトローラの１ブロック

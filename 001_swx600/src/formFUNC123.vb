@@ -898,7 +898,7 @@ Penet_NTS:
                 End If
 
                 node = frmTreeView.SelectedNode
-                If frmTreeView.GetNodeType(node) = NodeType.File_Node Then
+                If frmTreeView.GetNodeType(node) = formTreeView.tvNODE_FILE Then
                     node = node.Parent
                 End If
                 frmTreeView.FileDel(node, filename.Text)

@@ -275,10 +275,10 @@ Friend Class formNETIMPRESSFile
             ' not read again. The same buffer is handed to Case 2 on this pass.
             If Rcv_Len < 2 Then
                 System.Windows.Forms.Application.DoEvents()
-                rcount = Remote.WinSock1.Item(socket_no).BytesReceived
+                rcount = Remote.WinSock1(socket_no).BytesReceived
                 If rcount <> 0 Then
                     ReDim Rbuf(CUInt(rcount - 1))
-                    Remote.WinSock1.Item(socket_no).GetData(Rbuf, 0, -1)
+                    Remote.WinSock1(socket_no).GetData(Rbuf, 0, -1)
                 End If
             End If
             If rcount <> 0 Or Rcv_Len >= 2 Then
@@ -565,11 +565,11 @@ Friend Class formNETIMPRESSFile
         ' ends with "]".
         Do Until end_flg
             System.Windows.Forms.Application.DoEvents()
-            rcount = Remote.WinSock1.Item(socket_no).BytesReceived
+            rcount = Remote.WinSock1(socket_no).BytesReceived
             If rcount <> 0 Then
                 Remote.Timer1.Enabled = False
                 ReDim Rbuf(CUInt(rcount - 1))
-                Remote.WinSock1.Item(socket_no).GetData(Rbuf, 0, -1)
+                Remote.WinSock1(socket_no).GetData(Rbuf, 0, -1)
                 ANS = ANS & System.Text.Encoding.GetEncoding("sjis").GetString(Rbuf)
                 If ANS.EndsWith("]") Then
                     ret = Send(1, "@")
@@ -1128,11 +1128,11 @@ File_RW_Click_Err:
 Loop2:
     System.Windows.Forms.Application.DoEvents()
 
-    YIM_HD_SIZE = Remote.WinSock1.Item(socket_no).BytesReceived
+    YIM_HD_SIZE = Remote.WinSock1(socket_no).BytesReceived
     If YIM_HD_SIZE > 0 Then
       Remote.Timer1.Enabled = False
       ReDim YIMbuf(YIM_HD_SIZE - 1)
-      Remote.WinSock1.Item(socket_no).GetData(YIMbuf, 0, -1)
+      Remote.WinSock1(socket_no).GetData(YIMbuf, 0, -1)
 
       w = 0
       Do

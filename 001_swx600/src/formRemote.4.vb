@@ -562,7 +562,7 @@ Partial Friend Class formRemote
         time_out = False
         Timer1.Enabled = True
 
-        WinSock1(socket_no).Protocol = WinSockProtocolConstants.sckTCPProtocol
+        WinSock1(socket_no).Protocol = WinSock.sckTCPProtocol
         WinSock1(socket_no).RemoteHost = cmbAddress.Text
         ' The port box holds hexadecimal text, so "1F40" connects to port 8000. An empty box gives
         ' port 0.
@@ -576,7 +576,7 @@ Partial Friend Class formRemote
 
 
             System.Windows.Forms.Application.DoEvents()
-            If WinSock1(socket_no).CtlState = WinSockStateConstants.sckConnected Then
+            If WinSock1(socket_no).CtlState = WinSock.sckConnected Then
                 Ready_Flag = 0
                 Exit While
             End If
@@ -584,7 +584,7 @@ Partial Friend Class formRemote
                 Timer1.Enabled = False
                 Exit While
             End If
-            If WinSock1(socket_no).CtlState = WinSockStateConstants.sckError Then
+            If WinSock1(socket_no).CtlState = WinSock.sckError Then
                 Ready_Flag = 1
                 Exit While
             End If
@@ -659,7 +659,7 @@ Partial Friend Class formRemote
         ' from the current one, or when it is not connected.
         If WinSock1(socket_no).RemoteHost <> cmbAddress.Text Or _
         WinSock1(socket_no).RemotePort <> Val("&H" & cmbPort.Text) Or _
-        WinSock1(socket_no).CtlState <> WinSockStateConstants.sckConnected Then
+        WinSock1(socket_no).CtlState <> WinSock.sckConnected Then
             Thread.Sleep(50)
             WinSock1(socket_no).Close()
         End If
@@ -679,7 +679,7 @@ Partial Friend Class formRemote
         Else
             chaddr = False
         End If
-        WinSock1(socket_no).Protocol = WinSockProtocolConstants.sckTCPProtocol
+        WinSock1(socket_no).Protocol = WinSock.sckTCPProtocol
         WinSock1(socket_no).RemoteHost = cmbAddress.Text
         WinSock1(socket_no).RemotePort = CInt(Val("&h" & cmbPort.Text))
         Connect_Type = 1
@@ -693,7 +693,7 @@ Partial Friend Class formRemote
         Call UpdateCommLabel(socket_no)
         While 1
             System.Windows.Forms.Application.DoEvents()
-            If WinSock1(socket_no).CtlState = WinSockStateConstants.sckConnected Then
+            If WinSock1(socket_no).CtlState = WinSock.sckConnected Then
                 Ready_Flag = 0
                 Exit While
             End If
@@ -701,7 +701,7 @@ Partial Friend Class formRemote
                 Timer1.Enabled = False
                 Exit While
             End If
-            If WinSock1(socket_no).CtlState = WinSockStateConstants.sckError Then
+            If WinSock1(socket_no).CtlState = WinSock.sckError Then
                 Ready_Flag = 1
                 Exit While
             End If

@@ -121,7 +121,7 @@ Partial Friend Class formRemote
 
                 Timer1.Enabled = True
 
-                WinSock1(socket_no).Protocol = MSWinsockLib.ProtocolConstants.sckTCPProtocol
+                WinSock1(socket_no).Protocol = WinSock.sckTCPProtocol
 
                 '2003/09/25
                 WinSock1(socket_no).RemoteHost = cmbAddress.Text
@@ -132,7 +132,7 @@ Partial Friend Class formRemote
 
                 Do While True
                     System.Windows.Forms.Application.DoEvents()
-                    If WinSock1(socket_no).CtlState = MSWinsockLib.StateConstants.sckConnected Then
+                    If WinSock1(socket_no).CtlState = WinSock.sckConnected Then
                         Exit Do
                     End If
 
@@ -142,7 +142,7 @@ Partial Friend Class formRemote
                         ' set and 0 is returned.
                         GoTo tout10
                     End If
-                    If WinSock1(socket_no).CtlState = MSWinsockLib.StateConstants.sckError Then
+                    If WinSock1(socket_no).CtlState = WinSock.sckError Then
                         Timer1.Enabled = False
                         GoTo tout10
                     End If

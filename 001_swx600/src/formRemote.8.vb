@@ -26,6 +26,32 @@ Partial Friend Class formRemote
 		MojiToByte = VB.Left(Temp1 & Temp2, Length)
 	End Function
 	
+	' The inverse of MojiToByte: hex pairs back to characters, stopping at "00".
+	Public Function ByteToMoji(ByVal data As String) As String
+		Dim Temp1 As String = ""
+		Dim i As Integer
+		For i = 1 To Len(data) - 1 Step 2
+			If Mid(data, i, 2) = "00" Then Exit For
+			Temp1 = Temp1 & Chr(CInt("&H" & Mid(data, i, 2)))
+		Next i
+		ByteToMoji = Temp1
+	End Function
+	
+	' Rebuilds the character display of one Target 2 row (1 to 9) from its 16 hex boxes.
+	Public Sub FUNC8_CHR(ByVal row As Short)
+		Dim Temp1 As String = ""
+		Dim i, c As Integer
+		For i = (row - 1) * 16 To (row - 1) * 16 + 15
+			c = CInt(Val("&H" & FUNC8_1(i).Text))
+			If c >= &H20 And c < &H7F Then
+				Temp1 = Temp1 & Chr(c)
+			Else
+				Temp1 = Temp1 & "."
+			End If
+		Next i
+		FUNC8_1_CHR(row - 1).Text = Temp1
+	End Sub
+	
 	Public Sub D_Set_ITF()
 	End Sub
 	

@@ -27,6 +27,8 @@ Partial Friend Class formRemote
 	End Sub
 	'Required by the Windows Form Designer
 	Private components As System.ComponentModel.IContainer
+	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+	End Sub
 	Public WithEvents Command11 As System.Windows.Forms.Button
 	Public WithEvents cmdSystemTime As System.Windows.Forms.Button
 	Public WithEvents Label29 As System.Windows.Forms.Label

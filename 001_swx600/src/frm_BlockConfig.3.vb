@@ -275,7 +275,7 @@ Partial Public Class frm_BlockConfig
                         ' Block 0 must equal either the first address, or the first address plus
                         ' the offset in the first 8 characters of s_erase_block(0). For example,
                         ' first 00010000 with offset 00004000 allows 00010000 or 00014000.
-                        If CInt64("&H" & BC_G_BAS(Cnt).Text) = CInt64("&H" & Left(M_ParaChr.s_erase_block(Cnt), 8)) + CInt64("&H" & BC_F_D6_F.Text) Then
+                        If CInt64("&H" & BC_G_BAS(Cnt).Text) = CInt64("&H" & Strings.Left(M_ParaChr.s_erase_block(Cnt), 8)) + CInt64("&H" & BC_F_D6_F.Text) Then
                         ElseIf CInt64("&H" & BC_G_BAS(Cnt).Text) = CInt64("&H" & BC_F_D6_F.Text) Then
                         Else
                             err_no = 5
@@ -291,8 +291,8 @@ Partial Public Class frm_BlockConfig
                                 ' A base matching the erase-block offset plus the first address
                                 ' must still not pass the last address. Any other base must lie
                                 ' within the first and last addresses.
-                                If CInt64("&H" & BC_G_BAS(Cnt).Text) = CInt64("&H" & Left(M_ParaChr.s_erase_block(Cnt), 8)) + CInt64("&H" & BC_F_D6_F.Text) Then
-                                    If CInt64("&H" & Left(M_ParaChr.s_erase_block(Cnt), 8)) + CInt64("&H" & BC_F_D6_F.Text) > CInt64("&H" & BC_F_D6_S.Text) Then
+                                If CInt64("&H" & BC_G_BAS(Cnt).Text) = CInt64("&H" & Strings.Left(M_ParaChr.s_erase_block(Cnt), 8)) + CInt64("&H" & BC_F_D6_F.Text) Then
+                                    If CInt64("&H" & Strings.Left(M_ParaChr.s_erase_block(Cnt), 8)) + CInt64("&H" & BC_F_D6_F.Text) > CInt64("&H" & BC_F_D6_S.Text) Then
                                         err_no = 5
                                         MSG = "ROM Block Address"
                                         GoTo BC_data_chk_Err
@@ -410,7 +410,7 @@ BC_data_chk_Err:
                     If Cnt = 0 Then
                         ' Block 0 must equal the first address, or the first address plus the
                         ' offset in characters 9-16 of s_erase_block(0).
-                        If CInt64("&H" & BC_G_BAS(Cnt).Text) = CInt64("&H" & Right(Left(M_ParaChr.s_erase_block(Cnt), 16), 8)) + CInt64("&H" & BC_F_D6_F.Text) Then
+                        If CInt64("&H" & BC_G_BAS(Cnt).Text) = CInt64("&H" & Strings.Right(Strings.Left(M_ParaChr.s_erase_block(Cnt), 16), 8)) + CInt64("&H" & BC_F_D6_F.Text) Then
                         ElseIf CInt64("&H" & BC_G_BAS(Cnt).Text) = CInt64("&H" & BC_F_D6_F.Text) Then
                         Else
                             err_no = 5
@@ -422,8 +422,8 @@ BC_data_chk_Err:
                         ' this base must be strictly greater.
                         If BC_G_BAS(Cnt - 1).Text <> "" Then
                             If CInt64("&H" & BC_G_BAS(Cnt).Text) > CInt64("&H" & BC_G_BAS(Cnt - 1).Text) Then
-                                If CInt64("&H" & BC_G_BAS(Cnt).Text) = CInt64("&H" & Right(Left(M_ParaChr.s_erase_block(Cnt), 16), 8)) + CInt64("&H" & BC_F_D6_F.Text) Then
-                                    If CInt64("&H" & Right(Left(M_ParaChr.s_erase_block(Cnt), 16), 8)) + CInt64("&H" & BC_F_D6_F.Text) > CInt64("&H" & BC_F_D6_S.Text) Then
+                                If CInt64("&H" & BC_G_BAS(Cnt).Text) = CInt64("&H" & Strings.Right(Strings.Left(M_ParaChr.s_erase_block(Cnt), 16), 8)) + CInt64("&H" & BC_F_D6_F.Text) Then
+                                    If CInt64("&H" & Strings.Right(Strings.Left(M_ParaChr.s_erase_block(Cnt), 16), 8)) + CInt64("&H" & BC_F_D6_F.Text) > CInt64("&H" & BC_F_D6_S.Text) Then
                                         err_no = 5
                                         MSG = "ROM Block Address"
                                         GoTo BC_data_chk_Err_BAS
