@@ -26,13 +26,15 @@ Partial Friend Class formRemote
 		MojiToByte = VB.Left(Temp1 & Temp2, Length)
 	End Function
 	
-	' The inverse of MojiToByte: hex pairs back to characters, stopping at "00".
+	' The inverse of MojiToByte: hex pairs back to characters, stopping at "00" (or at the
+	' blank field of a block not yet read).
 	Public Function ByteToMoji(ByVal data As String) As String
 		Dim Temp1 As String = ""
-		Dim i As Integer
+		Dim i, c As Integer
 		For i = 1 To Len(data) - 1 Step 2
-			If Mid(data, i, 2) = "00" Then Exit For
-			Temp1 = Temp1 & Chr(CInt("&H" & Mid(data, i, 2)))
+			c = CInt(Val("&H" & Mid(data, i, 2)))
+			If c = 0 Then Exit For
+			Temp1 = Temp1 & Chr(c)
 		Next i
 		ByteToMoji = Temp1
 	End Function

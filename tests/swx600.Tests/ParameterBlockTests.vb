@@ -1,7 +1,13 @@
 Imports Xunit
 Imports swx600
 
+<Collection("Program")>
 Public Class ParameterBlockTests
+    Private ReadOnly _program As ProgramFixture
+
+    Public Sub New(ByVal program As ProgramFixture)
+        _program = program
+    End Sub
 
     ' One 68-character record: 32 data bytes as hex, the checksum pair, CR LF.
     Private Shared Function Record(ByVal data As String) As String
@@ -32,18 +38,19 @@ Public Class ParameterBlockTests
         Next
         Dim chr As New _S_ParaChr
         chr.Moto4K = moto
-        Dim remote As New formRemote
-        Assert.Equal("CM UNDEFINED", remote.ByteToMoji(chr.s_mcu))
+        Assert.Equal("CM UNDEFINED", Module1.Remote.ByteToMoji(chr.s_mcu))
         Assert.Equal(moto, chr.Moto4K)
     End Sub
 
     <Fact>
     Public Sub ByteToMoji_reverses_MojiToByte()
-        Dim remote As New formRemote
+        Dim remote As formRemote = Module1.Remote
         Dim hex As String = remote.MojiToByte("FH219S1", 40)
         Assert.Equal(40, hex.Length)
         Assert.Equal("FH219S1", remote.ByteToMoji(hex))
         Assert.Equal("", remote.ByteToMoji("00414243"))
+        ' A field of a block not yet read holds NUL characters.
+        Assert.Equal("", remote.ByteToMoji(New String(Chr(0), 8)))
     End Sub
 
     <Fact>

@@ -1,0 +1,76 @@
+Imports System.Threading
+Imports Xunit
+Imports swx600
+
+' The program's forms live on one thread and libgdiplus is not thread-safe: tests run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Starts the program once, as a user would (Module1.Main on its own STA thread, after the
+''' installer's ExePath value is set), and the device stand-in on a free loopback port. Tests run
+''' their steps on the program's thread through Run.
+''' </summary>
+Public Class ProgramFixture
+    Implements IDisposable
+
+    Public ReadOnly DevicePort As Integer
+    Private ReadOnly _device As Process
+    Private ReadOnly _main As Thread
+
+    Public Shared ReadOnly Property RepoRoot As String
+        Get
+            Dim dir As String = AppDomain.CurrentDomain.BaseDirectory
+            While Not IO.Directory.Exists(IO.Path.Combine(dir, ".ci"))
+                dir = IO.Path.GetDirectoryName(dir.TrimEnd("/"c))
+            End While
+            Return dir
+        End Get
+    End Property
+
+    Public Sub New()
+        Dim exeDir As String = IO.Path.GetDirectoryName(GetType(formRemote).Assembly.Location)
+        Microsoft.Win32.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\RALMEDEX INSIGHT Tools\SWX600\Basic", "ExePath", exeDir)
+
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        DevicePort = CType(listener.LocalEndpoint, Net.IPEndPoint).Port
+        listener.Stop()
+        Dim device As String = IO.Path.Combine(RepoRoot, "stubs/device/bin/Debug/net48/device.exe")
+        _device = Process.Start(New ProcessStartInfo("mono", """" & device & """ " & DevicePort) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        AddHandler _device.OutputDataReceived, Sub(s, e)
+                                               End Sub
+        _device.BeginOutputReadLine()
+
+        _main = New Thread(AddressOf Module1.Main)
+        _main.SetApartmentState(ApartmentState.STA)
+        _main.IsBackground = True
+        _main.Start()
+        Dim until As Date = Date.Now.AddSeconds(60)
+        While Date.Now < until AndAlso Not (Module1.Remote IsNot Nothing AndAlso Module1.COM_form_shown)
+            Thread.Sleep(50)
+        End While
+        Run(Sub()
+                Module1.Remote.cmbAddress.Text = "127.0.0.1"
+                Module1.Remote.cmbPort.Text = Hex(DevicePort)
+            End Sub)
+    End Sub
+
+    ''' <summary>Runs a step on the program's thread and waits for it.</summary>
+    Public Sub Run(ByVal stepToRun As Action)
+        Module1.Remote.Invoke(stepToRun)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Try
+            Run(Sub() Module1.Remote.Close())
+            _main.Join(10000)
+        Catch ex As Exception
+        End Try
+        If Not _device.HasExited Then _device.Kill()
+    End Sub
+End Class
+
+<CollectionDefinition("Program")>
+Public Class ProgramCollection
+    Implements ICollectionFixture(Of ProgramFixture)
+End Class
