@@ -188,7 +188,7 @@ Public Class TcpClientHandler
 
     Public Sub wrpTcpClose()
         DropClient()
-        SetStatus(CommStatus.Disconnected, _linkStatus)
+        SetStatus(CommStatus.Disconnected, LinkStatus.Down)
     End Sub
 
     Public Sub wrpTcpSendData(ByVal data() As Byte)

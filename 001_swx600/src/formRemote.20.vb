@@ -102,7 +102,7 @@ Partial Friend Class formRemote
         Refresh()
         iEdit_set()
     End Sub
-    Private Sub btn_CANSetting_Click(sender As Object, e As EventArgs)
+    Private Sub btn_CANSetting_Click(sender As Object, e As EventArgs) Handles btn_CANSetting.Click
 
         Dim InterfaceType As String
         InterfaceType = TgtInterfaceType.SelectedItem

@@ -50,6 +50,7 @@ Partial Friend Class formRemote
 		Time_Out_Set_Fun = 10
 		Sleep_Time = CInt(GetSetting("SWX600", "TIMEOUT", "SLEEP", "10"))
 
+		CAN_Setting_Init()
 		Reg_LOAD()
 		Init_Set()
 		Comm_Init()

@@ -1183,6 +1183,15 @@ Partial Friend Class formRemote
 		Me.Label55.TabIndex = 0
 		Me.Label55.Text = "Version"
 		'
+		'btn_CANSetting
+		'
+		Me.btn_CANSetting = New System.Windows.Forms.Button()
+		Me.btn_CANSetting.Location = New System.Drawing.Point(330, 14)
+		Me.btn_CANSetting.Name = "btn_CANSetting"
+		Me.btn_CANSetting.Size = New System.Drawing.Size(100, 24)
+		Me.btn_CANSetting.Text = "Setting"
+		Me.GroupBox11.Controls.Add(Me.btn_CANSetting)
+		'
 		'Command8
 		'
 		Me.Command8.Location = New System.Drawing.Point(558, 626)

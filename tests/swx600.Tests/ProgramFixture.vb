@@ -31,15 +31,32 @@ Public Class ProgramFixture
         Dim exeDir As String = IO.Path.GetDirectoryName(GetType(formRemote).Assembly.Location)
         Microsoft.Win32.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\RALMEDEX INSIGHT Tools\SWX600\Basic", "ExePath", exeDir)
 
-        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        listener.Start()
-        DevicePort = CType(listener.LocalEndpoint, Net.IPEndPoint).Port
-        listener.Stop()
+        ' The port box holds four hex digits that Val reads as a Short, so the port stays below &H8000.
+        For DevicePort = 20000 To 32000
+            Try
+                Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, DevicePort)
+                listener.Start()
+                listener.Stop()
+                Exit For
+            Catch ex As Net.Sockets.SocketException
+            End Try
+        Next
         Dim device As String = IO.Path.Combine(RepoRoot, "stubs/device/bin/Debug/net48/device.exe")
         _device = Process.Start(New ProcessStartInfo("mono", """" & device & """ " & DevicePort) With {.UseShellExecute = False, .RedirectStandardOutput = True})
         AddHandler _device.OutputDataReceived, Sub(s, e)
                                                End Sub
         _device.BeginOutputReadLine()
+        Dim ready As Date = Date.Now.AddSeconds(20)
+        Do
+            Try
+                Using probe As New Net.Sockets.TcpClient("127.0.0.1", DevicePort)
+                End Using
+                Exit Do
+            Catch ex As Net.Sockets.SocketException
+                If Date.Now > ready OrElse _device.HasExited Then Throw New InvalidOperationException("The device stand-in did not start: " & device)
+                Thread.Sleep(100)
+            End Try
+        Loop
 
         _main = New Thread(AddressOf Module1.Main)
         _main.SetApartmentState(ApartmentState.STA)
