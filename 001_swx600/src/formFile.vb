@@ -1,7 +1,7 @@
 ''' <summary>
 ''' The program's file dialog; File_ACT says which job it runs.
 ''' </summary>
-Friend Class formFile
+Partial Friend Class formFile
     Inherits System.Windows.Forms.Form
 
     Public WithEvents Text1 As New System.Windows.Forms.TextBox
@@ -16,16 +16,182 @@ Friend Class formFile
         Me.Text = "File"
     End Sub
 
+    ''' <summary>
+    ''' FUNC 43: starts loading the file func43_file into the device as binary (File_bin_Send_start,
+    ''' "U049" into the current module, "U4D2" into the root when Ex_exec_flg is set). Returns 1
+    ''' once the last byte is sent: the device's reply then comes to File_bin_Send_end (EVENT_STATUS
+    ''' 61) or File_bin_Send_Timeout, and both end in FUNC43_EXECUTE_END, which sets command_mode
+    ''' back to 0 for the callers that wait on it. Returns 0 when nothing was started.
+    ''' </summary>
     Public Function FUNC43_EXECUTE2() As Short
-        Return 0
+        Dim result As DialogResult
+
+        FUNC43_EXECUTE2 = 0
+        Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
+
+        If FileOpenCheck(func43_file) = False Then
+            tout_err_msg = "101:File access error."
+            GoTo FUNC43_Err
+        End If
+
+        EVENT_STATUS = 61
+        If Remote.File_bin_Send_start(func43_file) = 1 Then
+            FUNC43_EXECUTE2 = 1
+            Exit Function
+        End If
+        ' File_bin_Send_start has reported its error (or Reset_ESC failed).
+        Call FUNC43_EXECUTE_END()
+        Exit Function
+
+FUNC43_Err:
+        If command_mode > 0 Then
+            command_err = tout_err_msg
+        Else
+            result = MessageBox.Show(tout_err_msg, "NETIMPRESS ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
+        Call FUNC43_EXECUTE_END()
     End Function
+
+    ''' <summary>
+    ''' The "FUNC 43" dialog (Command4, R_load): asks for one or more files, starting in the
+    ''' folder of the file loaded last, and loads each with FUNC43_EXECUTE2 as the tree's drop
+    ''' does, waiting for each to end. An error shows the file and stops the rest.
+    ''' </summary>
+    Private Sub Bundle_File_Load()
+        Dim Dialog As New System.Windows.Forms.OpenFileDialog()
+        Dim i As Integer
+
+        If func43_file = "" Then
+            Dialog.InitialDirectory = "C:\"
+        Else
+            Dialog.InitialDirectory = System.IO.Path.GetDirectoryName(func43_file)
+        End If
+        Dialog.Filter = "All Files(*.*)|*.*"
+        Dialog.FilterIndex = 0
+        Dialog.Multiselect = True
+        If Ex_exec_flg Then
+            Dialog.Title = "Control File Select"
+        Else
+            Dialog.Title = "Bundle File Select"
+        End If
+        If Dialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            For i = 0 To Dialog.FileNames.Length - 1
+                Text1.Text = System.IO.Path.GetFileName(Dialog.FileNames(i))
+                Text3.Text = System.IO.Path.GetDirectoryName(Dialog.FileNames(i)) & "\"
+                command_mode = -1
+                func43_file = Text3.Text & Text1.Text
+                If FUNC43_EXECUTE2() <> 1 Then
+                    MessageBox.Show("ERROR" & func43_file, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Exit For
+                End If
+                Do While command_mode <> 0
+                    System.Windows.Forms.Application.DoEvents()
+                Loop
+            Next i
+        End If
+        Dialog.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' Asks for the control module file, starting in func45_file (the folder used last). False
+    ''' when the dialog is cancelled.
+    ''' </summary>
+    Private Function CM_File_Select() As Boolean
+        Dim Dialog As New System.Windows.Forms.OpenFileDialog()
+
+        If func45_file = "" Then
+            Dialog.InitialDirectory = "C:\"
+        Else
+            Dialog.InitialDirectory = func45_file
+        End If
+        Dialog.Filter = "All Files(*.*)|*.*"
+        Dialog.FilterIndex = 0
+        Dialog.Title = "Control Module File Select"
+        CM_File_Select = False
+        If Dialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+            Text1.Text = System.IO.Path.GetFileName(Dialog.FileName)
+            Text3.Text = System.IO.Path.GetDirectoryName(Dialog.FileName) & "\"
+            func45_file = System.IO.Path.GetDirectoryName(Dialog.FileName)
+            CM_File_Select = True
+        End If
+        Dialog.Dispose()
+    End Function
+
+    ''' <summary>
+    ''' FUNC 45: the control module Text3 &amp; Text1 into the device, a ".BIN" file as binary
+    ''' (Cm_Bin_Send, "U046"), any other as hex records (Cm_Send, "U045"). Both report their
+    ''' errors and reconnect (Comm_Test_Click) after a success.
+    ''' </summary>
+    Public Sub FUNC45_EXECUTE()
+        Dim fname As String
+
+        fname = Text3.Text & Text1.Text
+        Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
+        command_err = ""
+        If UCase(Microsoft.VisualBasic.Right(fname, 4)) = ".BIN" Then
+            Call Remote.Cm_Bin_Send(fname)
+        Else
+            Call Remote.Cm_Send(fname)
+        End If
+        ProgressBar1.Visible = False
+        Me.Cursor = System.Windows.Forms.Cursors.Default
+    End Sub
 
     Public Function FUNCB7_EXECUTE2() As Short
         Return 0
     End Function
 
+    ''' <summary>
+    ''' FUNC 61: the .prm file func61_file\Text1 (128 lines as HD_To_Save writes them) into the
+    ''' device ("U061", Para_Send), then the block is read back and shown as Para_Execute does.
+    ''' Returns 1 when the device took it.
+    ''' </summary>
     Public Function FUNC61_EXECUTE() As Short
-        Return 0
+        Dim fno As Integer
+        Dim i As Integer
+        Dim result As DialogResult
+
+        FUNC61_EXECUTE = 0
+        On Error GoTo FUNC61_File_Err
+        fno = FreeFile()
+        FileOpen(fno, func61_file & "\" & Text1.Text, OpenMode.Input)
+        For i = 0 To 127
+            Send_Para(i) = LineInput(fno) & vbCrLf
+        Next
+        FileClose(fno)
+        On Error GoTo 0
+
+        Remote.Cursor = System.Windows.Forms.Cursors.WaitCursor
+        If Remote.Reset_ESC() = 0 Then GoTo FUNC61_Err
+        ' Para_Send reports the device's error itself.
+        If Remote.Para_Send() = True Then
+            If Remote.Para_Rcv() = False Then GoTo FUNC61_Err
+            Remote.Para_Set()
+            flg_CAN_Load_Phase = False
+            Remote.CRT_Set()
+            flg_CAN_Load_Phase = True
+            FUNC61_EXECUTE = 1
+        End If
+        Remote.Cursor = System.Windows.Forms.Cursors.Default
+        Exit Function
+
+FUNC61_Err:
+        If tout_err_msg = "" Then tout_err_msg = "111:NETIMPRESS Time Out 01"
+        If command_mode > 0 Then
+            command_err = tout_err_msg
+        Else
+            result = MessageBox.Show(tout_err_msg, "NETIMPRESS ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
+        Remote.Cursor = System.Windows.Forms.Cursors.Default
+        Exit Function
+
+FUNC61_File_Err:
+        FileClose(fno)
+        If command_mode > 0 Then
+            command_err = "101:File access error."
+        Else
+            MessageBox.Show("101:File access error.", "NETIMPRESS ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
     End Function
 
     ''' <summary>
@@ -58,8 +224,32 @@ HD_To_Save_Err:
         HD_To_Save = 0
     End Function
 
+    ''' <summary>
+    ''' The licence list as shown (lstLicence, read by cmdReadLicence) into the file
+    ''' licence_text\Text1, one line each. Returns 1 when written.
+    ''' </summary>
     Public Function SaveLicence() As Short
-        Return 0
+        Dim fno As Integer
+        Dim i As Integer
+
+        On Error GoTo SaveLicence_Err
+        fno = FreeFile()
+        FileOpen(fno, licence_text & "\" & Text1.Text, OpenMode.Output)
+        For i = 0 To Remote.lstLicence.Items.Count - 1
+            PrintLine(fno, Remote.lstLicence.Items(i).ToString())
+        Next
+        FileClose(fno)
+        SaveLicence = 1
+        Exit Function
+
+SaveLicence_Err:
+        FileClose(fno)
+        If command_mode > 0 Then
+            command_err = "101:File access error."
+        Else
+            MessageBox.Show("101:File access error.", "NETIMPRESS ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
+        SaveLicence = 0
     End Function
 
     ''' <summary>
@@ -139,9 +329,14 @@ Para_Save_HD_Err:
         End If
     End Sub
 
-    Public Sub FUNC41_EXECUTE_END()
-    End Sub
-
+    ''' <summary>
+    ''' The last step of FUNC 43 on every path (File_bin_Send_end, File_bin_Send_Timeout, a start
+    ''' that failed): the job is over, so command_mode and EVENT_STATUS are idle again.
+    ''' </summary>
     Public Sub FUNC43_EXECUTE_END()
+        ProgressBar1.Visible = False
+        Me.Cursor = System.Windows.Forms.Cursors.Default
+        EVENT_STATUS = 0
+        command_mode = 0
     End Sub
 End Class

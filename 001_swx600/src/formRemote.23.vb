@@ -647,7 +647,7 @@ Err_Set:
         Hard_Serial = tout_err_msg
 Err_End:
     End Function
-    Private Sub Button2_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click
         Dim t As Type
         Dim asm As System.Reflection.Assembly
         Dim asmName As System.Reflection.AssemblyName

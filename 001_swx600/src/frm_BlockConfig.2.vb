@@ -46,9 +46,7 @@ Partial Public Class frm_BlockConfig
     'History            : 
     '                   : Ver 1.00.00  2007.06.23(Sat)            new  
     '---------------------------------------------------------------------------------------
-    Private Sub frm_BlockConfig_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        ' This handler has no Handles clause, so Init_Func runs on load only if the handler is
-        ' attached to the Load event at runtime.
+    Private Sub frm_BlockConfig_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Call Init_Func()
     End Sub
 

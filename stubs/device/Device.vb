@@ -6,7 +6,7 @@
 Imports System.Globalization
 Imports System.Text
 
-Public Class Device
+Partial Public Class Device
 
     Private Const ESC As Char = ChrW(27)
     Private Const NAK As Char = ChrW(&H15)
@@ -48,6 +48,12 @@ Public Class Device
         BinHeader       ' after U047/U048: the header record line
         BinData         ' then exactly the header's size in raw bytes (ESC is data here)
         Discard         ' after a transfer error: everything but ESC is dropped
+        Setting         ' a prompted setting's value, then "U" CR (DeviceService)
+        Entry           ' a value after its command line, fixed length, no echo (DeviceService)
+        UnivData        ' after V02: the universal command block (DeviceService)
+        Restarting      ' after an update: nothing is taken until the link closes (DeviceService)
+        FileLines       ' after U043/U4D0/U045/U049/U4D2/U046: the header, hex records (DeviceFiles)
+        FileData        ' a binary file's bytes (ESC is data here) (DeviceFiles)
     End Enum
     Private inMode As Mode = Mode.Keys
     Private ReadOnly typed As New StringBuilder()   ' the line being typed or received
@@ -84,7 +90,7 @@ Public Class Device
         echo.Clear()
         reply.Clear()
         ' A binary transfer that stalled is over: what comes now is keystrokes again.
-        If inMode = Mode.BinData AndAlso (DateTime.UtcNow - lastInput).TotalSeconds > 2 Then
+        If (inMode = Mode.BinData OrElse inMode = Mode.FileData) AndAlso (DateTime.UtcNow - lastInput).TotalSeconds > 2 Then
             Trace(transferCode & " -> abandoned, " & binLeft & " bytes missing")
             ResetInput()
         End If
@@ -93,6 +99,8 @@ Public Class Device
             Dim c As Char = ChrW(data(i))
             If inMode = Mode.BinData Then
                 TakeBinary(data(i))
+            ElseIf inMode = Mode.FileData Then
+                FileByte(data(i))
             ElseIf c = ESC Then
                 ' Aborts whatever runs, in any state, and is answered at once.
                 ResetInput()
@@ -106,6 +114,8 @@ Public Class Device
                 Select Case inMode
                     Case Mode.Keys : Key(c)
                     Case Mode.ParamLines, Mode.HexText, Mode.BinHeader : DataChar(c)
+                    Case Mode.Setting, Mode.Entry, Mode.UnivData, Mode.Restarting : ServiceChar(c)
+                    Case Mode.FileLines : FileChar(c)
                 End Select
             End If
         Next
@@ -144,6 +154,7 @@ Public Class Device
                     StepView(If(c = "/"c, 1, -1))
                 Else
                     typed.Append(Char.ToUpperInvariant(c))
+                    If line1 Is Nothing Then StartSetting(typed.ToString())
                 End If
         End Select
     End Sub
@@ -215,6 +226,16 @@ Public Class Device
             Case "U042" : result = Upload()
             Case "U041" : StartTransfer(code, Mode.HexText)
             Case "U047", "U048" : StartTransfer(code, Mode.BinHeader)
+            Case "UCA1", "UCA2", "U206", "U205", "U131", "UCF2", "UCF3" : result = StartEntry(code)
+            Case "U130" : result = tckDelay.ToString() & Done
+            Case "U0AD", "U100" : result = hardSerial & Done
+            Case "U0AE" : result = sdSerial & Done
+            Case "U101" : result = ProbeId()
+            Case "U0BE", "U120" : result = Restart(code)
+            Case "V0" : result = UniversalCommand(args)
+            Case "U043", "U4D0", "U045", "U049", "U4D2", "U046" : StartFileTransfer(code)
+            Case "U971", "U972", "U0B0", "U0B1", "U0B2", "U0B3", "U0FE", "U0FF", "U0F8", "U0F7", "U0F9", "U0FC", "UCBB", "U0AF", "UCA6" : result = FileCommand(code, args)
+            Case "UCA3", "UCA4", "UCA5", "U04A", "U4D3", "U04C" : result = FileCommand(code, args)
             Case "V8", "V9", "VC", "VD", "VE", "VF"
                 ' The chip takes time: the result comes after the echo, not with it.
                 pendingText = DeviceFunction(code)
@@ -464,6 +485,8 @@ Public Class Device
             End Select
         ElseIf c <> CR Then
             typed.Append(c)
+            ' The end record completes a U041 download also when the file has no line end after it.
+            If inMode = Mode.HexText AndAlso IsEndRecord(typed.ToString()) Then DataChar(LF)
         End If
     End Sub
 

@@ -67,6 +67,17 @@ Public Module HexText
         Return RecordKind.Bad
     End Function
 
+    ' True when text is a whole end record (Intel HEX type 01, S7/S8/S9), line end or not.
+    Public Function IsEndRecord(text As String) As Boolean
+        Dim b As Byte() = Nothing
+        If text.StartsWith(":") Then
+            Return text.Length >= 11 AndAlso HexBytes(text.Substring(1), b) AndAlso b.Length = b(0) + 5 AndAlso b(3) = 1
+        ElseIf text.Length >= 4 AndAlso text(0) = "S"c AndAlso "789".IndexOf(text(1)) >= 0 Then
+            Return HexBytes(text.Substring(2), b) AndAlso b.Length = b(0) + 1
+        End If
+        Return False
+    End Function
+
     ' mem(first..last) as Intel HEX: rows of up to 16 bytes on 16-byte boundaries, a type 04
     ' record whenever the upper 16 address bits change, then the end record.
     Public Function IntelHex(mem As Byte(), baseAddr As Long, first As Long, last As Long) As String

@@ -1,0 +1,323 @@
+' Stand-in for the programmer device (not its firmware): the files it keeps. Modules (*.YIM
+' folders, one of them current) with their bundle files, the root (control) files, the control
+' module and a log of the functions it ran. The name lists U06F sends (moduleFiles, rootFiles,
+' folders in Device.vb) are kept equal to this state.
+Imports System.Globalization
+Imports System.Text
+
+Partial Public Class Device
+
+    Private ReadOnly modules As New Dictionary(Of String, Dictionary(Of String, Byte()))(StringComparer.OrdinalIgnoreCase) From {
+        {"DEFAULT.YIM", New Dictionary(Of String, Byte())(StringComparer.OrdinalIgnoreCase)}}
+    Private ReadOnly rootStore As New Dictionary(Of String, Byte())(StringComparer.OrdinalIgnoreCase)
+    Private controlModuleName As String = ""
+    Private controlModule As Byte() = New Byte() {}
+    ' log files: name -> lines; each function run is a line of the newest log file
+    Private ReadOnly logFiles As New Dictionary(Of String, List(Of String))(StringComparer.OrdinalIgnoreCase)
+    Private logNumber As Integer = 0
+
+    ' the file transfer that runs (U043/U4D0/U045 hex records, U049/U4D2/U046 binary)
+    Private fileCode As String
+    Private fileName As String
+    Private fileData As IO.MemoryStream
+    Private fileLeft As Long
+    Private fileHeaderSeen As Boolean
+    Private Const FileDelayMs As Integer = 300   ' the write to the card: the result comes after the data
+
+    ' Files another part added to moduleFiles (a universal command's result) join the state.
+    Private Sub AbsorbNames()
+        Dim m As Dictionary(Of String, Byte()) = CurrentModule()
+        If m Is Nothing Then Return
+        For Each n As String In moduleFiles
+            If Not m.ContainsKey(n) Then m(n) = New Byte() {}
+        Next
+    End Sub
+
+    Private Function CurrentModule() As Dictionary(Of String, Byte())
+        If currentFolder = "" OrElse Not modules.ContainsKey(currentFolder) Then Return Nothing
+        Return modules(currentFolder)
+    End Function
+
+    Private Sub SyncLists()
+        moduleFiles.Clear()
+        Dim m As Dictionary(Of String, Byte()) = CurrentModule()
+        If m IsNot Nothing Then moduleFiles.AddRange(m.Keys)
+        rootFiles.Clear()
+        rootFiles.AddRange(rootStore.Keys)
+        folders.Clear()
+        folders.AddRange(modules.Keys)
+    End Sub
+
+    Private Sub LogFunction(text As String)
+        If logFiles.Count = 0 Then
+            logNumber += 1
+            logFiles("LOG" & logNumber.ToString("0000") & ".TXT") = New List(Of String)
+        End If
+        Dim newest As String = Nothing
+        For Each n As String In logFiles.Keys
+            newest = n
+        Next
+        logFiles(newest).Add(DateTime.Now.Add(clockOffset).ToString("yyyy/MM/dd HH:mm:ss", CultureInfo.InvariantCulture) & " " & text & " OK")
+    End Sub
+
+    Private Function LogBytes(name As String) As Byte()
+        Dim sb As New StringBuilder()
+        For Each l As String In logFiles(name)
+            sb.Append(l).Append(CRLF)
+        Next
+        Return Encoding.ASCII.GetBytes(sb.ToString())
+    End Function
+
+    ' The commands of this part; Nothing when code is not one of them.
+    Private Function FileCommand(code As String, args As String) As String
+        AbsorbNames()
+        Dim r As String
+        Select Case code
+            Case "U971" : r = ListReply("YIM-FILE-LIST", moduleFiles)
+            Case "U972" : r = ListReply("ROOT-FILE-LIST", rootFiles)
+            Case "U0B0" : r = SelectModule(args)
+            Case "U0B1" : r = CreateModule(args)
+            Case "U0B2" : r = DeleteModule(args)
+            Case "U0B3" : r = CopyModule(args)
+            Case "U0FE" : r = DeleteFile(CurrentModule(), args)
+            Case "U0FF" : r = DeleteFile(rootStore, args)
+            Case "U0F8" : r = DeleteFile(rootStore, args)     ' a control (root) file by name
+            Case "U0F7"
+                If CurrentModule() Is Nothing Then Return Fail(201, "MODULE NOT FOUND")
+                CurrentModule().Clear()
+                r = Done
+            Case "U0F9"
+                rootStore.Clear()
+                r = Done
+            Case "U0FC"
+                modules.Clear()
+                rootStore.Clear()
+                currentFolder = ""
+                controlModuleName = ""
+                controlModule = New Byte() {}
+                logFiles.Clear()
+                r = Done
+            Case "UCBB" : r = "LICENSE LIST" & CRLF & "0000" & CRLF & "0000" & CRLF & Done
+            Case "U0AF" : r = Fail(170, "LICENSE ADD ERROR")
+            Case "UCA3" : r = LogList()
+            Case "UCA5"
+                If Not logFiles.ContainsKey(args) Then Return Fail(200, "FILE NOT FOUND")
+                logFiles.Remove(args)
+                r = Done
+            Case "UCA6"
+                logFiles.Clear()
+                r = Done
+            Case "U04A" : r = SendFile(CurrentModule(), args)
+            Case "U4D3" : r = SendFile(rootStore, args)
+            Case "U04C"
+                If controlModuleName = "" Then Return Fail(200, "FILE NOT FOUND")
+                r = FileReply(args, controlModule)
+            Case "UCA4"
+                If Not logFiles.ContainsKey(args) Then Return Fail(200, "FILE NOT FOUND")
+                r = FileReply(args, LogBytes(args))
+            Case Else : Return Nothing
+        End Select
+        SyncLists()
+        If r.EndsWith(Done) AndAlso code <> "UCA3" AndAlso code <> "UCA4" AndAlso code <> "U971" AndAlso code <> "U972" AndAlso code <> "UCBB" Then
+            LogFunction(code & If(args = "", "", " " & args))
+        End If
+        Return r
+    End Function
+
+    Private Shared Function ListReply(marker As String, names As List(Of String)) As String
+        Dim sb As New StringBuilder()
+        AppendList(sb, marker, names)
+        sb.Append(Done)
+        Return sb.ToString()
+    End Function
+
+    ' UCA3: the log file names, each padded to 255 characters, CR LF.
+    Private Function LogList() As String
+        Dim sb As New StringBuilder()
+        sb.Append("/LOG-FILE-LIST S/" & CRLF)
+        For Each n As String In logFiles.Keys
+            sb.Append(n.PadRight(255)).Append(CRLF)
+        Next
+        sb.Append("/LOG-FILE-LIST E/" & CRLF)
+        sb.Append(Done)
+        Return sb.ToString()
+    End Function
+
+    Private Function SendFile(store As Dictionary(Of String, Byte()), name As String) As String
+        If store Is Nothing OrElse Not store.ContainsKey(name) Then Return Fail(200, "FILE NOT FOUND")
+        Return FileReply(name, store(name))
+    End Function
+
+    ' device -> host: the header record as Header_Make builds it (LL "01" <name, date stamp,
+    ' 16-digit size as hex pairs> CS CR LF), the raw bytes, then "[C]".
+    Private Function FileReply(name As String, data As Byte()) As String
+        Dim text As String = name & DateTime.Now.Add(clockOffset).ToString(" yyyy\/MM\/dd HH:mm:ss ", CultureInfo.InvariantCulture) & data.Length.ToString("0000000000000000")
+        Dim sb As New StringBuilder()
+        Dim sum As Integer = 1
+        sb.Append(((text.Length + 2) And &HFF).ToString("X2")).Append("01")
+        For Each ch As Char In text
+            sum += AscW(ch) And &HFF
+            sb.Append((AscW(ch) And &HFF).ToString("X2"))
+        Next
+        sb.Append(((Not sum) And &HFF).ToString("X2")).Append(CRLF)
+        For Each b As Byte In data
+            sb.Append(ChrW(b))
+        Next
+        sb.Append(Done)
+        Return sb.ToString()
+    End Function
+
+    Private Function SelectModule(name As String) As String
+        If Not modules.ContainsKey(name) Then Return Fail(201, "MODULE NOT FOUND")
+        currentFolder = name
+        Return Done
+    End Function
+
+    Private Function CreateModule(name As String) As String
+        If name = "" Then Return Fail(161, "PARAMETER ERROR")
+        If modules.ContainsKey(name) Then Return Fail(202, "MODULE ALREADY EXISTS")
+        modules(name) = New Dictionary(Of String, Byte())(StringComparer.OrdinalIgnoreCase)
+        Return Done
+    End Function
+
+    Private Function DeleteModule(name As String) As String
+        If Not modules.ContainsKey(name) Then Return Fail(201, "MODULE NOT FOUND")
+        modules.Remove(name)
+        If String.Equals(name, currentFolder, StringComparison.OrdinalIgnoreCase) Then currentFolder = ""
+        Return Done
+    End Function
+
+    ' The current module is copied, its files with it, to a new module of the given name.
+    Private Function CopyModule(name As String) As String
+        If name = "" Then Return Fail(161, "PARAMETER ERROR")
+        If CurrentModule() Is Nothing Then Return Fail(201, "MODULE NOT FOUND")
+        If modules.ContainsKey(name) Then Return Fail(202, "MODULE ALREADY EXISTS")
+        Dim copy As New Dictionary(Of String, Byte())(StringComparer.OrdinalIgnoreCase)
+        For Each kv As KeyValuePair(Of String, Byte()) In CurrentModule()
+            copy(kv.Key) = CType(kv.Value.Clone(), Byte())
+        Next
+        modules(name) = copy
+        Return Done
+    End Function
+
+    Private Shared Function DeleteFile(store As Dictionary(Of String, Byte()), name As String) As String
+        If store Is Nothing OrElse Not store.ContainsKey(name) Then Return Fail(200, "FILE NOT FOUND")
+        store.Remove(name)
+        Return Done
+    End Function
+
+    ' ---- host -> device files: the header record, then hex records (type 02, a type 03 ends
+    ' them) or exactly the header's size in raw bytes ----
+
+    Private Sub StartFileTransfer(code As String)
+        AbsorbNames()
+        fileCode = code
+        fileName = Nothing
+        fileData = New IO.MemoryStream()
+        fileLeft = 0
+        fileHeaderSeen = False
+        inMode = Mode.FileLines
+    End Sub
+
+    Private Function IsBinaryFileCode() As Boolean
+        Return fileCode = "U049" OrElse fileCode = "U4D2" OrElse fileCode = "U046"
+    End Function
+
+    Private Sub FileChar(c As Char)
+        If c = CR Then Return
+        If c <> LF Then
+            typed.Append(c)
+            Return
+        End If
+        Dim line As String = typed.ToString().Trim()
+        typed.Clear()
+        If line = "" Then Return
+        If Not fileHeaderSeen Then
+            FileHeader(line)
+        Else
+            FileRecord(line)
+        End If
+    End Sub
+
+    ' LL "01" <name + " yyyy/MM/dd hh:mm:ss " + 16-digit size, as hex pairs> CS (Header_Make).
+    Private Sub FileHeader(line As String)
+        Dim text As New StringBuilder()
+        Dim sum As Integer = 0
+        Dim ok As Boolean = line.Length >= 8 AndAlso line.Length Mod 2 = 0 AndAlso line.Substring(2, 2) = "01" AndAlso IsHex(line)
+        If ok Then
+            For i As Integer = 4 To line.Length - 4 Step 2
+                Dim b As Integer = Convert.ToInt32(line.Substring(i, 2), 16)
+                sum += b
+                text.Append(ChrW(b))
+            Next
+            ok = ((sum + Convert.ToInt32(line.Substring(line.Length - 2), 16) + 2) And &HFF) = 0 AndAlso text.Length >= 38
+        End If
+        Dim size As Long
+        If ok Then ok = Long.TryParse(text.ToString().Substring(text.Length - 16), size)
+        If Not ok Then
+            EndFile(Fail(164, "HEADER ERROR"))
+            Return
+        End If
+        ' The name is what comes before the 21-character date stamp.
+        fileName = text.ToString().Substring(0, text.Length - 16 - 21).Trim()
+        fileHeaderSeen = True
+        fileLeft = size
+        If IsBinaryFileCode() Then
+            If fileLeft = 0 Then StoreFile() Else inMode = Mode.FileData
+        End If
+    End Sub
+
+    ' LL "02" <data> CS (data) or LL "03" <record count as text> CS (end).
+    Private Sub FileRecord(line As String)
+        If line.Length < 6 OrElse line.Length Mod 2 <> 0 OrElse Not IsHex(line) Then
+            EndFile(Fail(163, "DATA FORMAT ERROR"))
+            Return
+        End If
+        Select Case line.Substring(2, 2)
+            Case "02"
+                For i As Integer = 4 To line.Length - 4 Step 2
+                    fileData.WriteByte(Convert.ToByte(line.Substring(i, 2), 16))
+                Next
+            Case "03"
+                StoreFile()
+            Case Else
+                EndFile(Fail(163, "DATA FORMAT ERROR"))
+        End Select
+    End Sub
+
+    Private Sub FileByte(b As Byte)
+        fileData.WriteByte(b)
+        fileLeft -= 1
+        If fileLeft <= 0 Then StoreFile()
+    End Sub
+
+    Private Sub StoreFile()
+        Dim data As Byte() = fileData.ToArray()
+        Select Case fileCode
+            Case "U043", "U049"
+                If CurrentModule() Is Nothing Then
+                    EndFile(Fail(201, "MODULE NOT FOUND"))
+                    Return
+                End If
+                CurrentModule()(fileName) = data
+            Case "U4D0", "U4D2"
+                rootStore(fileName) = data
+            Case "U045", "U046"
+                controlModuleName = fileName
+                controlModule = data
+        End Select
+        SyncLists()
+        LogFunction(fileCode & " " & fileName)
+        EndFile(Done)
+    End Sub
+
+    ' The result comes a little after the last data, as the card is written.
+    Private Sub EndFile(result As String)
+        pendingText = result
+        pendingDue = DateTime.UtcNow.AddMilliseconds(FileDelayMs)
+        Trace(fileCode & " " & fileName & " -> " & Brief(result) & " (" & fileData.Length & " bytes)")
+        inMode = If(result = Done, Mode.Keys, Mode.Discard)
+        typed.Clear()
+    End Sub
+
+End Class

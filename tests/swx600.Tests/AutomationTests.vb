@@ -1,0 +1,219 @@
+Imports Xunit
+Imports swx600
+
+''' <summary>
+''' The automation engine as remote_class13 makes it: remote_class12 created in an AppDomain of
+''' its own (Module1's globals are per domain, so it runs apart from the standalone program of the
+''' "Program" collection), against a device stand-in of its own, whose trace lines are kept.
+''' </summary>
+Public Class AutomationFixture
+    Implements IDisposable
+
+    Public ReadOnly Engine As remote_class12
+    Public ReadOnly DevicePort As Integer
+    Private ReadOnly _device As Process
+    Private ReadOnly _trace As New List(Of String)
+    Private ReadOnly _domain As AppDomain
+
+    Public Sub New()
+        Dim exeDir As String = IO.Path.GetDirectoryName(GetType(remote_class12).Assembly.Location)
+        ' The installer's value: the program finds its INI file there. Flushed at once, as the
+        ' engine's AppDomain reads the key from the disk (Mono writes a change some seconds later).
+        Using key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("Software\RALMEDEX INSIGHT Tools\SWX600\Basic")
+            key.SetValue("ExePath", exeDir)
+            key.Flush()
+        End Using
+
+        ' A free port below 8000 hex: the program reads its port box with Val("&h" & text), which
+        ' gives a negative Short from 8000 up.
+        DevicePort = 20000 + Process.GetCurrentProcess().Id Mod 10000
+        Do
+            Try
+                Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, DevicePort)
+                listener.Start()
+                listener.Stop()
+                Exit Do
+            Catch ex As Net.Sockets.SocketException
+                DevicePort += 1
+            End Try
+        Loop
+        Dim device As String = IO.Path.Combine(ProgramFixture.RepoRoot, "stubs/device/bin/Debug/net48/device.exe")
+        _device = Process.Start(New ProcessStartInfo("mono", """" & device & """ " & DevicePort) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        AddHandler _device.OutputDataReceived, Sub(s, e)
+                                                   If e.Data IsNot Nothing Then SyncLock _trace : _trace.Add(e.Data) : End SyncLock
+                                               End Sub
+        _device.BeginOutputReadLine()
+        Dim until As Date = Date.Now.AddSeconds(20)
+        While Date.Now < until AndAlso Trace().Count = 0
+            Threading.Thread.Sleep(50)
+        End While
+
+        _domain = AppDomain.CreateDomain("exec", Nothing, New AppDomainSetup With {.ApplicationBase = exeDir})
+        Engine = CType(_domain.CreateInstanceAndUnwrap(GetType(remote_class12).Assembly.FullName, GetType(remote_class12).FullName), remote_class12)
+    End Sub
+
+    ''' <summary>The stand-in's trace lines so far, one per command.</summary>
+    Public Function Trace() As List(Of String)
+        SyncLock _trace
+            Return New List(Of String)(_trace)
+        End SyncLock
+    End Function
+
+    ''' <summary>The error text of the last job, as status returns it.</summary>
+    Public Function LastError() As String
+        Dim data As String = ""
+        Engine.status_swx610(data)
+        Return data
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Try
+            Engine.FormClose()
+            Engine.thread_abort()
+            AppDomain.Unload(_domain)
+        Catch ex As Exception
+        End Try
+        If Not _device.HasExited Then _device.Kill()
+    End Sub
+End Class
+
+''' <summary>
+''' One test per job family of the automation API, each through remote_class12 as remote_class13
+''' calls it. Every job runs in command mode: a failure is a False result and its text in
+''' command_err (status), never a box.
+''' </summary>
+Public Class AutomationTests
+    Implements IClassFixture(Of AutomationFixture)
+
+    Private ReadOnly _a As AutomationFixture
+    Private ReadOnly _e As remote_class12
+
+    Public Sub New(ByVal automation As AutomationFixture)
+        _a = automation
+        _e = automation.Engine
+        Assert.True(_e.com_check_swx610(_a.DevicePort, "127.0.0.1"), _a.LastError())
+    End Sub
+
+    <Fact>
+    Public Sub Connection_and_information()
+        Assert.True(_e.com_check_swx610(_a.DevicePort, "127.0.0.1"))
+        Assert.True(_a.Trace().Exists(Function(l) l.Contains("NAK")))
+
+        Dim impress_ver As String = "", module_ver As String = "", soft_ver As String = ""
+        Assert.True(_e.get_ver_swx610(impress_ver, module_ver, soft_ver))
+        Assert.Equal(" 1.02", impress_ver)
+        Assert.Equal("1.00", module_ver)
+        Assert.Equal(" 1.23", soft_ver)
+
+        Assert.Equal("Init", _e.GetAppText())
+        _e.SetAppText("caller")
+        Assert.Equal("caller", _e.GetAppText())
+        _e.SetAppText("Init")
+
+        Dim info As String = _e.GetInfo(0)
+        Assert.Contains("Name" & vbTab & vbTab & "= swx600 ", info)
+        Assert.Contains("ExePath" & vbTab & vbTab & "= " & IO.Path.GetDirectoryName(GetType(remote_class12).Assembly.Location), info)
+    End Sub
+
+    <Fact>
+    Public Sub Parameters_go_to_a_prm_file_and_back()
+        Dim prm As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName() & ".prm")
+        Try
+            Assert.True(_e.parameter_upload_swx610(prm), _a.LastError())
+            Dim lines() As String = IO.File.ReadAllLines(prm)
+            Assert.Equal(128, lines.Length)
+            Assert.True(_a.Trace().Exists(Function(l) l.Contains("U06F -> DEVICE STATUS")))
+
+            Assert.True(_e.parameter_download_swx610(prm), _a.LastError())
+            Assert.True(_a.Trace().Exists(Function(l) l.Contains("U061")))
+        Finally
+            IO.File.Delete(prm)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Buffer_fill_changes_the_checksum_and_clear_restores_it()
+        Dim cleared, filled, again As Integer
+        Assert.True(_e.START_buffer_clear_swx610(), _a.LastError())
+        Assert.True(_e.request_sum_swx610(cleared), _a.LastError())
+        Assert.True(_e.block_store_swx610(&H10, &H2F, &H5A), _a.LastError())
+        Assert.True(_a.Trace().Exists(Function(l) l.Contains("U001 00000010 0000002F 5A")))
+        Assert.True(_e.request_sum_swx610(filled))
+        Assert.NotEqual(cleared, filled)
+
+        ' A range past the buffer's last address is refused before anything is sent.
+        Assert.False(_e.block_store_swx610(&H0, &H7FFFFFFF, &H0))
+        Assert.Equal("112:Invalid data.", _a.LastError())
+
+        Assert.True(_e.START_buffer_clear_swx610())
+        Assert.True(_e.request_sum_swx610(again))
+        Assert.Equal(cleared, again)
+    End Sub
+
+    <Fact>
+    Public Sub Device_functions_report_the_device_s_answer()
+        Assert.True(_e.START_buffer_clear_swx610())
+        Assert.True(_e.block_store_swx610(&H0, &HFF, &H55))
+        Assert.True(_e.START_program_swx610(), _a.LastError())
+        Assert.False(_e.START_blank_swx610())
+        Assert.StartsWith("150:BLANK CHECK ERROR", _a.LastError())
+        Assert.True(_e.START_read_swx610(), _a.LastError())
+
+        Assert.True(_e.START_device_erase_swx610(), _a.LastError())
+        Assert.True(_e.START_blank_swx610(), _a.LastError())
+        Assert.False(_e.START_read_swx610())
+        Assert.StartsWith("151:READ ERROR", _a.LastError())
+
+        Assert.True(_e.START_epr_swx610(), _a.LastError())
+        Assert.True(_e.START_copy_swx610(), _a.LastError())
+        Assert.True(_a.Trace().Exists(Function(l) l.Contains("VF -> ")))
+        Assert.True(_a.Trace().Exists(Function(l) l.Contains("V8 -> ")))
+    End Sub
+
+    ' One Intel HEX data record: length, address, type 00, the bytes, the check byte.
+    Private Shared Function HexRecord(ByVal address As Integer, ByVal data() As Byte) As String
+        Dim rec As New List(Of Byte) From {CByte(data.Length), CByte(address >> 8), CByte(address And &HFF), 0}
+        rec.AddRange(data)
+        Dim sum As Integer = 0
+        For Each b As Byte In rec
+            sum += b
+        Next
+        rec.Add(CByte((256 - (sum And &HFF)) And &HFF))
+        Return ":" & String.Concat(rec.ConvertAll(Function(b) b.ToString("X2")))
+    End Function
+
+    ' The callers' paths are Windows paths; the program takes a file's name after the last "\"
+    ' (MONO_IOMAP=all maps them here).
+    Private Shared Function WinPath(ByVal path As String) As String
+        Return path.Replace("/", "\")
+    End Function
+
+    <Fact>
+    Public Sub Files_go_to_the_buffer_and_back_and_to_the_module()
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
+        Dim back As String = IO.Path.Combine(folder, "back")
+        IO.Directory.CreateDirectory(back)
+        Try
+            ' An object file into the buffer, the buffer's I/O area out again.
+            Dim cleared, loaded As Integer
+            Assert.True(_e.START_buffer_clear_swx610())
+            Assert.True(_e.request_sum_swx610(cleared))
+            Dim obj As String = IO.Path.Combine(folder, "OBJ.HEX")
+            IO.File.WriteAllLines(obj, {HexRecord(&H100, {1, 2, 3, 4, 5, 6, 7, 8}), ":00000001FF"})
+            Assert.True(_e.START_file_download_swx610(WinPath(obj)), _a.LastError())
+            Assert.True(_e.request_sum_swx610(loaded))
+            Assert.NotEqual(cleared, loaded)
+            Dim up As String = IO.Path.Combine(back, "UP.HEX")
+            Assert.True(_e.file_upload_swx610(WinPath(up)), _a.LastError())
+            Assert.Contains(HexRecord(&H100, {1, 2, 3, 4, 5, 6, 7, 8, &HFF, &HFF, &HFF, &HFF, &HFF, &HFF, &HFF, &HFF}), IO.File.ReadAllLines(up))
+
+            ' A PC file into the current module.
+            Dim dos As String = IO.Path.Combine(folder, "NOTE.TXT")
+            IO.File.WriteAllText(dos, "automation" & vbCrLf)
+            Assert.True(_e.START_dosfile_download_swx610(WinPath(dos)), _a.LastError())
+            Assert.True(_a.Trace().Exists(Function(l) l.Contains("U049 NOTE.TXT")))
+        Finally
+            IO.Directory.Delete(folder, True)
+        End Try
+    End Sub
+End Class

@@ -1,0 +1,320 @@
+Imports System.Windows.Forms
+Imports Xunit
+Imports swx600
+
+' The file jobs of tabs 1, 4 and 5 (bundle files, modules, SD card, licences, logs) on the running
+' program against the device stand-in, through the program's own routines. A timer on the
+' program's thread answers the dialogs, presses OK in every message box and keeps its text.
+<Collection("Program")>
+Public Class FileJobTests
+    Private ReadOnly _program As ProgramFixture
+    Private ReadOnly _messages As New List(Of String)
+
+    Public Sub New(ByVal program As ProgramFixture)
+        _program = program
+    End Sub
+
+    ' Runs body while answer is offered each new visible dialog until it returns True for it.
+    Private Sub Answering(ByVal answer As Func(Of Form, Boolean), ByVal body As Action)
+        Dim handled As New HashSet(Of Form)
+        Dim busy As Boolean = False
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                   If f Is Module1.Remote OrElse Not f.Visible OrElse handled.Contains(f) Then Continue For
+                                   If f.GetType().Name = "MessageBoxForm" Then
+                                       handled.Add(f)
+                                       Dim field = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                       _messages.Add(CStr(field.GetValue(f)))
+                                       f.DialogResult = DialogResult.OK
+                                   ElseIf Not busy Then
+                                       busy = True
+                                       Try
+                                           If answer(f) Then handled.Add(f)
+                                       Finally
+                                           busy = False
+                                       End Try
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            body()
+        Finally
+            t.Stop()
+            t.Dispose()
+        End Try
+    End Sub
+
+    Private Sub Quietly(ByVal body As Action)
+        Answering(Function(f) False, body)
+    End Sub
+
+    ' Connects (the stand-in's lists come with U06F) and makes sure a module is current.
+    Private Sub Connect(ByVal r As formRemote)
+        Module1.command_mode = 40
+        Assert.Equal(1S, r.COMM_TEST_GO())
+        Module1.command_mode = 0
+        iEDIT = 0
+        If r.Get_Cmodule() = "" Then
+            If Not r.M_list.Items.Contains("DEFAULT.YIM") Then ModuleJob("Create", "DEFAULT.YIM")
+            ModuleJob("Select", "DEFAULT.YIM")
+        End If
+    End Sub
+
+    ' A module job as the tree's menus run it (formFUNC123 with Ex_exec_flg); Select ends when the
+    ' program shows the module as current.
+    Private Sub ModuleJob(ByVal mode As String, ByVal name As String)
+        Quietly(Sub()
+                    Module1.command_mode = -1
+                    Ex_exec_flg = True
+                    FUNC123 = New formFUNC123
+                    FUNC123.filename.Text = name
+                    FUNC123.MODE.Text = mode
+                    FUNC123.FL_OK_Click(Nothing, New EventArgs())
+                    If mode = "Select" Then
+                        Dim until As Date = Date.Now.AddSeconds(20)
+                        Do While Module1.Remote.Get_Cmodule() <> name AndAlso Date.Now < until
+                            Application.DoEvents()
+                        Loop
+                    End If
+                    Ex_exec_flg = False
+                    Module1.command_mode = 0
+                End Sub)
+    End Sub
+
+    ' FUNC 43 as the tree's drop and Command4 run it: FUNC43_EXECUTE2, then wait for the end.
+    Private Function Download(ByVal path As String, ByVal root As Boolean) As Short
+        Dim result As Short = 0
+        Quietly(Sub()
+                    Module1.command_mode = -1
+                    Ex_exec_flg = root
+                    func43_file = path
+                    result = Module1.File.FUNC43_EXECUTE2()
+                    Dim until As Date = Date.Now.AddSeconds(30)
+                    Do While Module1.command_mode <> 0 AndAlso Date.Now < until
+                        Application.DoEvents()
+                    Loop
+                    Ex_exec_flg = False
+                    Module1.command_mode = 0
+                End Sub)
+        Return result
+    End Function
+
+    ' A click on the button, as Button.PerformClick gives it, also where the tab hides it.
+    Private Shared Sub Press(ByVal b As Button)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(b, {EventArgs.Empty})
+    End Sub
+
+    Private Shared Function Items(ByVal list As ListBox) As List(Of String)
+        Return list.Items.Cast(Of Object)().Select(Function(o) o.ToString()).ToList()
+    End Function
+
+    ' A path as Windows writes it: Header_Make takes the file's name from after the last "\".
+    Private Shared Function Win(ByVal folder As String, ByVal name As String) As String
+        Return folder & "\" & name
+    End Function
+
+    Private Shared Function LicenceLines(ByVal r As formRemote) As String()
+        Return r.lstLicence.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray()
+    End Function
+
+    Private Shared Function TempFolder() As String
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
+        IO.Directory.CreateDirectory(folder)
+        Return folder
+    End Function
+
+    <Fact>
+    Public Sub Two_bundle_files_download_and_are_listed()
+        Dim folder As String = TempFolder()
+        Try
+            _program.Run(Sub()
+                             Dim r As formRemote = Module1.Remote
+                             Connect(r)
+                             IO.File.WriteAllBytes(Win(folder, "bundle1.dat"), {1, 2, 3, 0, 255, 27, 64})
+                             IO.File.WriteAllBytes(Win(folder, "bundle2.dat"), Enumerable.Range(0, 40000).Select(Function(i) CByte(i Mod 251)).ToArray())
+                             Assert.Equal(1S, Download(Win(folder, "bundle1.dat"), False))
+                             Assert.Equal(1S, Download(Win(folder, "bundle2.dat"), False))
+                             Assert.Empty(_messages)
+                             Assert.Contains("BUNDLE1.DAT", Items(r.PC_file))
+                             Assert.Contains("BUNDLE2.DAT", Items(r.PC_file))
+                             ' The device keeps them: a new connection lists them too.
+                             Connect(r)
+                             Assert.Contains("BUNDLE1.DAT", Items(r.PC_file))
+                             Assert.Contains("BUNDLE2.DAT", Items(r.PC_file))
+                         End Sub)
+        Finally
+            IO.Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+    ' FUNC 44 writes the file only where IsPathInFolder (formNETIMPRESSFile) finds it inside the
+    ' chosen folder; under Mono Path.GetFullPath turns its "\" into "/", so the check always fails
+    ' ("133:Format error.") and the job cannot complete here.
+    <Fact(Skip:="formNETIMPRESSFile.IsPathInFolder fails under Mono (GetFullPath maps \ to /): 133:Format error.")>
+    Public Sub A_bundle_file_uploads_byte_for_byte()
+        Dim folder As String = TempFolder()
+        Try
+            _program.Run(Sub()
+                             Dim r As formRemote = Module1.Remote
+                             Connect(r)
+                             ' No "%" in the data: the program takes one in the first part of the reply for an error.
+                             Dim data As Byte() = Enumerable.Range(0, 3000).Select(Function(i) CByte((i * 13) And 255)).Where(Function(b) b <> 37).ToArray()
+                             IO.File.WriteAllBytes(Win(folder, "upme.bin"), data)
+                             Assert.Equal(1S, Download(Win(folder, "upme.bin"), False))
+                             Dim back As String = Win(folder, "back")
+                             IO.Directory.CreateDirectory(back)
+                             ' As Command5's dialog leaves it: the file chosen, the folder typed.
+                             Quietly(Sub()
+                                         Module1.command_mode = -1
+                                         Ex_exec_flg = False
+                                         File_ACT = "FUNC 44"
+                                         NETIMPRESSFile = New formNETIMPRESSFile
+                                         NETIMPRESSFile.Text1.Text = "UPME.BIN"
+                                         NETIMPRESSFile.SavePath.Text = back
+                                         NETIMPRESSFile.File_RW_Click(Nothing, New EventArgs())
+                                         File_ACT = ""
+                                         Module1.command_mode = 0
+                                     End Sub)
+                             Assert.Empty(_messages)
+                             Assert.Equal(data, IO.File.ReadAllBytes(Win(back, "UPME.BIN")))
+                         End Sub)
+        Finally
+            IO.Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Command13_Single_deletes_the_chosen_bundle_file()
+        Dim folder As String = TempFolder()
+        Try
+            _program.Run(Sub()
+                             Dim r As formRemote = Module1.Remote
+                             Connect(r)
+                             IO.File.WriteAllBytes(Win(folder, "gone.dat"), {9, 8, 7})
+                             IO.File.WriteAllBytes(Win(folder, "kept.dat"), {6, 5, 4})
+                             Assert.Equal(1S, Download(Win(folder, "gone.dat"), False))
+                             Assert.Equal(1S, Download(Win(folder, "kept.dat"), False))
+                             r.SSTab1.SelectedIndex = 5
+                             r.Command13_Single.Enabled = True
+                             _messages.Clear()
+                             Dim tries As Integer = 0
+                             Answering(Function(f)
+                                           If Not TypeOf f Is formPurgeLogFile Then Return False
+                                           Dim d As formPurgeLogFile = CType(f, formPurgeLogFile)
+                                           Dim i As Integer = d.lstLogFile.Items.IndexOf("GONE.DAT")
+                                           ' Its Load reconnects and lists the files while the dialog already shows.
+                                           tries += 1
+                                           If i < 0 AndAlso tries < 100 Then Return False
+                                           If i < 0 Then
+                                               d.cmdCancel.PerformClick()
+                                           Else
+                                               d.lstLogFile.SetSelected(i, True)
+                                               ' After this tick: the job's own boxes need the timer.
+                                               d.BeginInvoke(New Action(Sub() d.cmdPurge.PerformClick()))
+                                           End If
+                                           Return True
+                                       End Function, Sub() Press(r.Command13_Single))
+                             Assert.Contains("GONE.DAT" & vbCrLf & "Delete OK?", _messages)
+                             Connect(r)
+                             Assert.DoesNotContain("GONE.DAT", Items(r.PC_file))
+                             Assert.Contains("KEPT.DAT", Items(r.PC_file))
+                         End Sub)
+        Finally
+            IO.Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub A_module_is_created_selected_and_copied()
+        Dim folder As String = TempFolder()
+        Try
+            _program.Run(Sub()
+                             Dim r As formRemote = Module1.Remote
+                             Connect(r)
+                             Dim before As String = r.Get_Cmodule()
+                             ModuleJob("Create", "WORK1.YIM")
+                             Connect(r)
+                             Assert.Contains("WORK1.YIM", Items(r.M_list))
+                             ModuleJob("Select", "WORK1.YIM")
+                             Assert.Equal("WORK1.YIM", r.Get_Cmodule())
+                             Assert.Empty(Items(r.PC_file))
+                             IO.File.WriteAllBytes(Win(folder, "inwork.dat"), {1, 1, 2, 3, 5, 8})
+                             Assert.Equal(1S, Download(Win(folder, "inwork.dat"), False))
+                             ModuleJob("Copy", "WORK2.YIM")
+                             ModuleJob("Select", "WORK2.YIM")
+                             Assert.Equal("WORK2.YIM", r.Get_Cmodule())
+                             Assert.Contains("INWORK.DAT", Items(r.PC_file))
+                             ModuleJob("Select", before)
+                             Assert.Equal(before, r.Get_Cmodule())
+                         End Sub)
+        Finally
+            IO.Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SD_format_empties_the_lists()
+        Dim folder As String = TempFolder()
+        Try
+            _program.Run(Sub()
+                             Dim r As formRemote = Module1.Remote
+                             Connect(r)
+                             IO.File.WriteAllBytes(Win(folder, "before.dat"), {4, 3, 2, 1})
+                             Assert.Equal(1S, Download(Win(folder, "before.dat"), False))
+                             Assert.Equal(1S, Download(Win(folder, "before.dat"), True))
+                             Assert.NotEmpty(Items(r.R_list))
+                             r.SSTab1.SelectedIndex = 4
+                             r.sd_format.Enabled = True
+                             _messages.Clear()
+                             Quietly(Sub() r.sd_format.PerformClick())
+                             Assert.Equal("SD Card Format ?", _messages(0))
+                             Assert.Equal(0, CInt(Module1.command_mode))
+                             Assert.Empty(Items(r.PC_file))
+                             Assert.Empty(Items(r.R_list))
+                             Assert.Empty(Items(r.M_list))
+                             Assert.Equal("", r.Get_Cmodule())
+                             ' The other tests expect a current module.
+                             Connect(r)
+                             Assert.Equal("DEFAULT.YIM", r.Get_Cmodule())
+                         End Sub)
+        Finally
+            IO.Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub The_licence_list_is_empty_and_an_addition_is_refused()
+        Dim folder As String = TempFolder()
+        Try
+            _program.Run(Sub()
+                             Dim r As formRemote = Module1.Remote
+                             Connect(r)
+                             r.SSTab1.SelectedIndex = 4
+                             r.cmdReadLicence.Enabled = True
+                             _messages.Clear()
+                             Quietly(Sub() r.cmdReadLicence.PerformClick())
+                             Assert.Empty(_messages)
+                             Assert.Equal({"No License"}, LicenceLines(r))
+
+                             Dim lct As String = Win(folder, "TEST.LCT")
+                             IO.File.WriteAllBytes(lct, Text.Encoding.ASCII.GetBytes("LICENCE TEST" & vbCrLf))
+                             Module1.command_mode = &HAF
+                             command_str = lct
+                             command_err = ""
+                             Quietly(Sub() r.cmdAddLicence_Click(Nothing, New EventArgs()))
+                             Module1.command_mode = 0
+                             Assert.Contains("170:LICENSE ADD ERROR", String.Join("|", _messages) & "|" & command_err)
+                             _messages.Clear()
+                             Quietly(Sub() r.cmdReadLicence.PerformClick())
+                             Assert.Equal({"No License"}, LicenceLines(r))
+                             ' The stored licence file was purged again.
+                             Connect(r)
+                             Assert.DoesNotContain("TEST.LCT", Items(r.R_list))
+                         End Sub)
+        Finally
+            IO.Directory.Delete(folder, True)
+        End Try
+    End Sub
+End Class
