@@ -19,7 +19,7 @@ Public Class ProgramFixture
 
     Public Shared ReadOnly Property RepoRoot As String
         Get
-            Dim dir As String = AppDomain.CurrentDomain.BaseDirectory
+            Dim dir As String = IO.Path.GetDirectoryName(GetType(ProgramFixture).Assembly.Location)
             While Not IO.Directory.Exists(IO.Path.Combine(dir, ".ci"))
                 dir = IO.Path.GetDirectoryName(dir.TrimEnd("/"c))
             End While
