@@ -10,18 +10,25 @@ Partial Friend Class formRemote
 	' from NETIMPRESS and sets it with "UCA2".
 	Private Sub cmdTime_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdTime.Click
 		SystemTime = False
-		Call Time_Dialog()
+		Setting_Dialog(Function()
+						   frmTime = New formTime
+						   Return frmTime
+					   End Function)
 	End Sub
 
 	' System time: the same dialog on the system time of NETIMPRESS ("UCA1"), with its caution.
 	Private Sub cmdSystemTime_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSystemTime.Click
 		SystemTime = True
-		Call Time_Dialog()
+		Setting_Dialog(Function()
+						   frmTime = New formTime
+						   Return frmTime
+					   End Function)
 	End Sub
 
-	' formTime's Load runs COMM_TEST_GO, which shows the parameters of NETIMPRESS again, so edits
-	' not yet sent would be lost: they stop it, as a running command does.
-	Private Sub Time_Dialog()
+	' The setting dialogs of tab 6: busy and edit checks, then the dialog that create makes. formTime's
+	' Load runs COMM_TEST_GO, which shows the parameters of NETIMPRESS again, so edits not yet sent
+	' would be lost: they stop it, as a running command does.
+	Private Sub Setting_Dialog(ByVal create As Func(Of Form))
 		Dim response As DialogResult
 
 		If command_mode Then
@@ -36,8 +43,7 @@ Partial Friend Class formRemote
 		Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
 		Call Key_onoff(0)
 
-		frmTime = New formTime
-		frmTime.ShowDialog()
+		create().ShowDialog()
 
 		Call Key_onoff(1)
 		Me.Cursor = System.Windows.Forms.Cursors.Default
@@ -46,71 +52,26 @@ Partial Friend Class formRemote
 	' Log setting ("UCA0"): the dialog reads the current setting when it loads and sends the
 	' chosen one at OK.
 	Private Sub cmdLogSetting_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdLogSetting.Click
-		Dim response As DialogResult
-
-		If command_mode Then
-			response = MessageBox.Show("Other command executing." + vbCrLf + "NETIMPRESS is busy.", "NETIMPRESS ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
-			Exit Sub
-		End If
-		If iEDIT Then
-			response = MessageBox.Show("Parameters are not set into NETIMPRESS." + vbCrLf + "Push the ""OK""Button or ""Cancel""Button.", "Parameter set", MessageBoxButtons.OK, MessageBoxIcon.Error)
-			Exit Sub
-		End If
-
-		Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
-		Call Key_onoff(0)
-
-		frmLogSetting = New formLogSetting
-		frmLogSetting.ShowDialog()
-
-		Call Key_onoff(1)
-		Me.Cursor = System.Windows.Forms.Cursors.Default
+		Setting_Dialog(Function()
+						   frmLogSetting = New formLogSetting
+						   Return frmLogSetting
+					   End Function)
 	End Sub
 
 	' Probe select ("UCD0"): H/W, PROBE 1 or PROBE 2; the dialog also sets lbl_ProbeInfo.
 	Private Sub cmdProbeSelect_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdProbeSelect.Click
-		Dim response As DialogResult
-
-		If command_mode Then
-			response = MessageBox.Show("Other command executing." + vbCrLf + "NETIMPRESS is busy.", "NETIMPRESS ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
-			Exit Sub
-		End If
-		If iEDIT Then
-			response = MessageBox.Show("Parameters are not set into NETIMPRESS." + vbCrLf + "Push the ""OK""Button or ""Cancel""Button.", "Parameter set", MessageBoxButtons.OK, MessageBoxIcon.Error)
-			Exit Sub
-		End If
-
-		Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
-		Call Key_onoff(0)
-
-		frmProbeSelect = New formProbeSelect
-		frmProbeSelect.ShowDialog()
-
-		Call Key_onoff(1)
-		Me.Cursor = System.Windows.Forms.Cursors.Default
+		Setting_Dialog(Function()
+						   frmProbeSelect = New formProbeSelect
+						   Return frmProbeSelect
+					   End Function)
 	End Sub
 
 	' DIO input filter ("UCD2"), 1 to 255 ms.
 	Private Sub cmdDIOFilter_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdDIOFilter.Click
-		Dim response As DialogResult
-
-		If command_mode Then
-			response = MessageBox.Show("Other command executing." + vbCrLf + "NETIMPRESS is busy.", "NETIMPRESS ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
-			Exit Sub
-		End If
-		If iEDIT Then
-			response = MessageBox.Show("Parameters are not set into NETIMPRESS." + vbCrLf + "Push the ""OK""Button or ""Cancel""Button.", "Parameter set", MessageBoxButtons.OK, MessageBoxIcon.Error)
-			Exit Sub
-		End If
-
-		Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
-		Call Key_onoff(0)
-
-		frmDIOFilter = New formDIOFilter
-		frmDIOFilter.ShowDialog()
-
-		Call Key_onoff(1)
-		Me.Cursor = System.Windows.Forms.Cursors.Default
+		Setting_Dialog(Function()
+						   frmDIOFilter = New formDIOFilter
+						   Return frmDIOFilter
+					   End Function)
 	End Sub
 
 	' 10 key control (formKEY10, "Use only in [FUNCTION 8X]"): the keypad of NETIMPRESS on the
