@@ -887,7 +887,7 @@ ERROR_Dummy_Recv:
     End Function
 
     ''' <summary>
-    ''' Returns the text after the last backslash: "C:\a\b.txt" gives "b.txt". Inputs shorter than 4
+    ''' Returns the text after the last backslash (or "/" under Mono): "C:\a\b.txt" gives "b.txt". Inputs shorter than 4
     ''' characters, without a backslash, or ending in one give "". The Short index overflows past
     ''' 32767 characters, which lands in the error handler and also gives "".
     ''' </summary>
@@ -903,12 +903,12 @@ ERROR_Dummy_Recv:
             Exit Function
         End If
 
-        If InStr(strPath, PATH) = 0 Then
+        If InStr(strPath, PATH) = 0 And InStr(strPath, IO.Path.DirectorySeparatorChar) = 0 Then
             Exit Function
         End If
 
         For i = Len(strPath) To 1 Step -1
-            If Mid(strPath, i, 1) = PATH Then
+            If Mid(strPath, i, 1) = PATH Or Mid(strPath, i, 1) = IO.Path.DirectorySeparatorChar Then
                 get_file_name = Microsoft.VisualBasic.Right(strPath, Len(strPath) - i)
                 Exit Function
             End If

@@ -44,6 +44,12 @@ Partial Friend Class formFile
 					Call FUNC45_EXECUTE()
 				End If
 				Me.Close()
+			Case "FUNC B7"
+				Call Object_File_Layout("YIM Folder Load (FUNC B7)")
+				If YIM_Folder_Select() Then
+					Call FUNCB7_EXECUTE2()
+				End If
+				Me.Close()
 			Case Else
 		End Select
 	End Sub
@@ -64,6 +70,24 @@ Partial Friend Class formFile
 		Me.Controls.Add(Text1)
 		Me.Controls.Add(ProgressBar1)
 	End Sub
+
+	''' <summary>
+	''' Asks for the YIM folder, starting in the one loaded last (funcB7_folder, kept by Reg_Save).
+	''' False when the dialog is cancelled.
+	''' </summary>
+	Private Function YIM_Folder_Select() As Boolean
+		Dim Dialog As New System.Windows.Forms.FolderBrowserDialog()
+
+		Dialog.Description = "YIM Folder Select"
+		Dialog.SelectedPath = funcB7_folder
+		YIM_Folder_Select = False
+		If Dialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+			funcB7_folder = Dialog.SelectedPath
+			Text3.Text = funcB7_folder
+			YIM_Folder_Select = True
+		End If
+		Dialog.Dispose()
+	End Function
 
 	''' <summary>
 	''' Asks for the file, starting in the folder used last (func41_file / func42_file, kept by

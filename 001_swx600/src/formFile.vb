@@ -137,8 +137,66 @@ FUNC43_Err:
         Me.Cursor = System.Windows.Forms.Cursors.Default
     End Sub
 
+    ''' <summary>
+    ''' FUNC B7: the YIM folder funcB7_folder into the device as the module of its name. The module
+    ''' is created when the device has none of that name ("U0B1") and selected ("U0B0"); each file
+    ''' of the folder then goes in as FUNC 43 loads a bundle file (FUNC43_EXECUTE2, "U049"), and the
+    ''' lists are read again (COMM_TEST_GO, which shows no box for "FUNC B7"). Returns 1 when every
+    ''' file went in.
+    ''' </summary>
     Public Function FUNCB7_EXECUTE2() As Short
-        Return 0
+        Dim result As DialogResult
+        Dim caller_mode As Short
+        Dim folder As String
+        Dim reply As String
+        Dim files() As String
+        Dim i As Integer
+
+        FUNCB7_EXECUTE2 = 0
+        caller_mode = command_mode
+        folder = UCase(System.IO.Path.GetFileName(funcB7_folder.TrimEnd("\"c, "/"c)))
+        If Microsoft.VisualBasic.Right(folder, 4) <> ".YIM" Or Not System.IO.Directory.Exists(funcB7_folder) Then
+            tout_err_msg = "124:YIM Folder Name Error"
+            GoTo FUNCB7_Err
+        End If
+        tout_err_msg = ""
+        If Remote.Reset_ESC() = 0 Then GoTo FUNCB7_Err
+        ' Command_Send3 reports a device error ("%") itself; an empty reply is the time-out.
+        If Not Remote.M_list.Items.Contains(folder) Then
+            reply = Remote.Command_Send3("U0B1" & folder & vbCr & "U" & vbCr & vbCr)
+            If reply = "" Then GoTo FUNCB7_Err
+            If InStr(reply, "%") <> 0 Then GoTo FUNCB7_End
+        End If
+        reply = Remote.Command_Send3("U0B0" & folder & vbCr & "U" & vbCr & vbCr)
+        If reply = "" Then GoTo FUNCB7_Err
+        If InStr(reply, "%") <> 0 Then GoTo FUNCB7_End
+
+        files = System.IO.Directory.GetFiles(funcB7_folder)
+        For i = 0 To files.Length - 1
+            ' FUNC43_EXECUTE_END sets command_mode to 0 when the device has answered.
+            command_mode = IIf(caller_mode = 0, -1, caller_mode)
+            command_err = ""
+            Ex_exec_flg = False
+            func43_file = files(i)
+            If FUNC43_EXECUTE2() <> 1 Then GoTo FUNCB7_End
+            Do While command_mode <> 0
+                System.Windows.Forms.Application.DoEvents()
+            Loop
+            If command_err <> "" Then GoTo FUNCB7_End
+        Next i
+        FUNCB7_EXECUTE2 = 1
+        GoTo FUNCB7_End
+
+FUNCB7_Err:
+        If tout_err_msg = "" Then tout_err_msg = "111:NETIMPRESS Time Out 01"
+        If caller_mode > 0 Then
+            command_err = tout_err_msg
+        Else
+            result = MessageBox.Show(tout_err_msg, "NETIMPRESS ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
+FUNCB7_End:
+        command_mode = caller_mode
+        Call Remote.COMM_TEST_GO()
     End Function
 
     ''' <summary>

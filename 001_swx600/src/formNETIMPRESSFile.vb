@@ -1630,9 +1630,11 @@ Save_AllLogFiles_Exit:
     Try
       ' The base always ends in exactly one backslash, so "C:\data2" does not pass as being inside
       ' "C:\data". ".." is resolved first, and the comparison ignores case.
-      Dim basePath As String = IO.Path.GetFullPath(strBase & "\").TrimEnd("\"c) & "\"
+      ' GetFullPath gives the platform's separator ("\" on Windows, "/" under Mono).
+      Dim sep As Char = IO.Path.DirectorySeparatorChar
+      Dim basePath As String = IO.Path.GetFullPath(strBase & "\").TrimEnd(sep) & sep
       Dim fullPath As String = IO.Path.GetFullPath(strTarget)
-      Return fullPath.StartsWith(basePath, StringComparison.OrdinalIgnoreCase) OrElse (fullPath.TrimEnd("\"c) & "\").Equals(basePath, StringComparison.OrdinalIgnoreCase)
+      Return fullPath.StartsWith(basePath, StringComparison.OrdinalIgnoreCase) OrElse (fullPath.TrimEnd(sep) & sep).Equals(basePath, StringComparison.OrdinalIgnoreCase)
     Catch
       Return False
     End Try

@@ -311,10 +311,10 @@ L0:
         FileSize = FileLen(data)
 
         DT_SUM = Len(data)
-        ' filename is ByRef and is overwritten with the upper-cased text after the last backslash;
-        ' with no backslash the caller's value is used as passed.
+        ' filename is ByRef and is overwritten with the upper-cased text after the last backslash
+        ' (or the platform's "/" under Mono); with neither the caller's value is used as passed.
         For Work = DT_SUM To 1 Step -1
-            If Mid(data, Work, 1) = "\" Then
+            If Mid(data, Work, 1) = "\" Or Mid(data, Work, 1) = IO.Path.DirectorySeparatorChar Then
                 filename = UCase(Mid(data, Work + 1))
                 Exit For
             End If

@@ -1578,7 +1578,7 @@ Friend Class formTreeView
         ElseIf YIMFileCount > 0 Then
             Enabled = False
             Remote.Enabled = False
-            File_ACT = "FUNC_B7"
+            File_ACT = "FUNC B7"
             ' While the YIM folders are processed, iEDIT = 1 makes the menu handlers refuse with
             ' the "Parameters are not set" message. iEDIT and File_ACT are reset afterwards.
             iEDIT = 1

@@ -536,8 +536,11 @@ Public Class remote_class12
         Return Unsupported()
     End Function
 
+    ' FUNC AE: SD_Serial returns "" and leaves the number in SerialNo, or returns the error text.
     Public Function get_sd_serial_swx610(ByRef serial_no As String) As Boolean
-        Return Unsupported()
+        Dim ok As Boolean = Job(&HAE, Sub() command_err = Remote.SD_Serial())
+        serial_no = SerialNo
+        Return ok
     End Function
 
     ' FUNC CA2: formTime.Set_Time (the writer time) from "yyyy/MM/dd hh:mm".

@@ -30,6 +30,10 @@ Module Program
         Report("request_sum", com.request_sum(sum), "SUM " & Hex(sum))
         Report("START_program", com.START_program())
         Report("START_blank", com.START_blank())
+        ' A bundle file in the current module for file_load to find.
+        Dim sample As String = IO.Path.Combine(IO.Path.GetTempPath(), "SAMPLE.HEX")
+        IO.File.WriteAllText(sample, ":0400000001020304F2" & vbCrLf & ":00000001FF" & vbCrLf)
+        Report("START_dosfile_download", com.START_dosfile_download(sample), sample)
         Report("file_load", com.file_load("SAMPLE.HEX"), "SAMPLE.HEX")
 
         Dim data As String = ""

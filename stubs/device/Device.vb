@@ -54,6 +54,8 @@ Partial Public Class Device
         Restarting      ' after an update: nothing is taken until the link closes (DeviceService)
         FileLines       ' after U043/U4D0/U045/U049/U4D2/U046: the header, hex records (DeviceFiles)
         FileData        ' a binary file's bytes (ESC is data here) (DeviceFiles)
+        Choice          ' after U0F1/U0F2/U0F3: a file of the current module is chosen (DeviceFiles)
+        YimSave         ' after U0B8: each CR asks for the module's next file (DeviceFiles)
     End Enum
     Private inMode As Mode = Mode.Keys
     Private ReadOnly typed As New StringBuilder()   ' the line being typed or received
@@ -116,6 +118,8 @@ Partial Public Class Device
                     Case Mode.ParamLines, Mode.HexText, Mode.BinHeader : DataChar(c)
                     Case Mode.Setting, Mode.Entry, Mode.UnivData, Mode.Restarting : ServiceChar(c)
                     Case Mode.FileLines : FileChar(c)
+                    Case Mode.Choice : ChoiceChar(c)
+                    Case Mode.YimSave : If c = CR Then reply.Append(NextYimEntry())
                 End Select
             End If
         Next
@@ -154,7 +158,10 @@ Partial Public Class Device
                     StepView(If(c = "/"c, 1, -1))
                 Else
                     typed.Append(Char.ToUpperInvariant(c))
-                    If line1 Is Nothing Then StartSetting(typed.ToString())
+                    If line1 Is Nothing Then
+                        StartSetting(typed.ToString())
+                        StartChoice(typed.ToString())
+                    End If
                 End If
         End Select
     End Sub
@@ -236,6 +243,7 @@ Partial Public Class Device
             Case "U043", "U4D0", "U045", "U049", "U4D2", "U046" : StartFileTransfer(code)
             Case "U971", "U972", "U0B0", "U0B1", "U0B2", "U0B3", "U0FE", "U0FF", "U0F8", "U0F7", "U0F9", "U0FC", "UCBB", "U0AF", "UCA6" : result = FileCommand(code, args)
             Case "UCA3", "UCA4", "UCA5", "U04A", "U4D3", "U04C" : result = FileCommand(code, args)
+            Case "U0B8" : result = StartYimSave(args)
             Case "V8", "V9", "VC", "VD", "VE", "VF"
                 ' The chip takes time: the result comes after the echo, not with it.
                 pendingText = DeviceFunction(code)

@@ -73,8 +73,8 @@ Partial Public Class Device
         AbsorbNames()
         Dim r As String
         Select Case code
-            Case "U971" : r = ListReply("YIM-FILE-LIST", moduleFiles)
-            Case "U972" : r = ListReply("ROOT-FILE-LIST", rootFiles)
+            Case "U971" : r = params.GetText("current_file2").PadRight(255) & ListReply("YIM-FILE-LIST", moduleFiles)
+            Case "U972" : r = params.GetText("current_file2").PadRight(255) & ListReply("ROOT-FILE-LIST", rootFiles)
             Case "U0B0" : r = SelectModule(args)
             Case "U0B1" : r = CreateModule(args)
             Case "U0B2" : r = DeleteModule(args)
@@ -204,6 +204,121 @@ Partial Public Class Device
         If store Is Nothing OrElse Not store.ContainsKey(name) Then Return Fail(200, "FILE NOT FOUND")
         store.Remove(name)
         Return Done
+    End Function
+
+    ' ---- U0F1 / U0F2 / U0F3, typed without CR: the current module's files one at a time
+    ' ("[NAME]", "[NO FILES]"), " " the next, "/" the previous, both wrapping round; CR "U" CR
+    ' loads (U0F1) or saves (U0F2) the one shown, CR "U" CR CR purges it (U0F3) ----
+
+    Private choiceCode As String
+    Private choiceIndex As Integer
+    Private choiceKeys As String       ' what came after the name shown: CR, "U", CR, CR
+
+    Private Sub StartChoice(code As String)
+        If code <> "U0F1" AndAlso code <> "U0F2" AndAlso code <> "U0F3" Then Return
+        AbsorbNames()
+        SyncLists()
+        typed.Clear()
+        choiceCode = code
+        choiceIndex = 0
+        choiceKeys = ""
+        inMode = Mode.Choice
+        reply.Append(ChoiceName())
+    End Sub
+
+    Private Function ChoiceName() As String
+        If moduleFiles.Count = 0 Then Return "[NO FILES]"
+        Return "[" & moduleFiles(choiceIndex) & "]"
+    End Function
+
+    Private Sub ChoiceChar(c As Char)
+        If c = CR Then echo.Append(CRLF) Else echo.Append(c)
+        If c = LF Then Return
+        If choiceKeys = "" AndAlso (c = " "c OrElse c = "/"c) Then
+            If moduleFiles.Count > 0 Then choiceIndex = (choiceIndex + If(c = " "c, 1, moduleFiles.Count - 1)) Mod moduleFiles.Count
+            reply.Append(ChoiceName())
+            Return
+        End If
+        choiceKeys &= Char.ToUpperInvariant(c)
+        Dim confirm As String = CR & "U" & CR & If(choiceCode = "U0F3", CR, "")
+        If choiceKeys = confirm Then
+            inMode = Mode.Keys
+            Dim r As String = ChoiceDone()
+            reply.Append(r)
+            Trace(choiceCode & " -> " & Brief(r))
+        ElseIf Not confirm.StartsWith(choiceKeys) Then
+            inMode = Mode.Keys
+            reply.Append(Unsupported)
+        End If
+    End Sub
+
+    ' Load: the file's bytes into the buffer from MIN and it becomes the current file. Save: the
+    ' buffer into the file, which becomes the current file. Purge: the file goes.
+    Private Function ChoiceDone() As String
+        If moduleFiles.Count = 0 Then Return Fail(200, "FILE NOT FOUND")
+        Dim name As String = moduleFiles(choiceIndex)
+        Select Case choiceCode
+            Case "U0F1"
+                Dim data As Byte() = CurrentModule()(name)
+                For i As Integer = 0 To buffer.Length - 1
+                    buffer(i) = If(i < data.Length, data(i), CByte(&HFF))
+                Next
+                params.SetText("current_file2", name)
+            Case "U0F2"
+                CurrentModule()(name) = CType(buffer.Clone(), Byte())
+                params.SetText("current_file2", name)
+            Case Else
+                CurrentModule().Remove(name)
+                SyncLists()
+        End Select
+        LogFunction(choiceCode & " " & name)
+        Return Done
+    End Function
+
+    ' ---- U0B8<module> (or U0B8LOG, the log files): the module's files to the host, one each time the host sends CR (no
+    ' echo): a header line as FB8_Command's Get_Header reads it ("3030", then the path "\NAME",
+    ' the date and the size in decimal, each as hex pairs of its text, a space after each, then the
+    ' check byte as two hex pairs of its two hex digits), CR LF and the bytes; "[C]" ends ----
+
+    Private ReadOnly yimQueue As New Queue(Of KeyValuePair(Of String, Byte()))
+
+    Private Function StartYimSave(name As String) As String
+        yimQueue.Clear()
+        If name = "LOG" OrElse modules.ContainsKey(name) Then LogFunction("U0B8 " & name)
+        If name = "LOG" Then
+            ' the log folder (Save_AllLogFiles)
+            For Each n As String In logFiles.Keys
+                yimQueue.Enqueue(New KeyValuePair(Of String, Byte())(n, LogBytes(n)))
+            Next
+        ElseIf modules.ContainsKey(name) Then
+            For Each kv As KeyValuePair(Of String, Byte()) In modules(name)
+                yimQueue.Enqueue(kv)
+            Next
+        Else
+            Return Fail(201, "MODULE NOT FOUND")
+        End If
+        inMode = Mode.YimSave
+        Return NextYimEntry()
+    End Function
+
+    Private Function NextYimEntry() As String
+        If yimQueue.Count = 0 Then
+            inMode = Mode.Keys
+            Return Done
+        End If
+        Dim kv As KeyValuePair(Of String, Byte()) = yimQueue.Dequeue()
+        Dim stamp As String = DateTime.Now.Add(clockOffset).ToString("yyyy\/MM\/dd HH:mm:ss", CultureInfo.InvariantCulture)
+        Dim header As String = "3030" & HexOfText("\" & kv.Key) & " " & HexOfText(stamp) & " " & HexOfText(kv.Value.Length.ToString()) & " "
+        Dim sum As Integer = 0
+        For Each ch As Char In header
+            sum += AscW(ch)
+        Next
+        Dim sb As New StringBuilder(header & HexOfText(((255 - sum) And &HFF).ToString("X2")) & CRLF)
+        For Each b As Byte In kv.Value
+            sb.Append(ChrW(b))
+        Next
+        Trace("U0B8 -> " & kv.Key & " (" & kv.Value.Length & " bytes)")
+        Return sb.ToString()
     End Function
 
     ' ---- host -> device files: the header record, then hex records (type 02, a type 03 ends

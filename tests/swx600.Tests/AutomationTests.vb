@@ -110,6 +110,10 @@ Public Class AutomationTests
         Assert.Equal("caller", _e.GetAppText())
         _e.SetAppText("Init")
 
+        Dim serial As String = ""
+        Assert.True(_e.get_sd_serial_swx610(serial), _a.LastError())
+        Assert.Equal("SD00000001", serial)
+
         Dim info As String = _e.GetInfo(0)
         Assert.Contains("Name" & vbTab & vbTab & "= swx600 ", info)
         Assert.Contains("ExePath" & vbTab & vbTab & "= " & IO.Path.GetDirectoryName(GetType(remote_class12).Assembly.Location), info)
@@ -212,6 +216,71 @@ Public Class AutomationTests
             IO.File.WriteAllText(dos, "automation" & vbCrLf)
             Assert.True(_e.START_dosfile_download_swx610(WinPath(dos)), _a.LastError())
             Assert.True(_a.Trace().Exists(Function(l) l.Contains("U049 NOTE.TXT")))
+            ' Loaded and deleted at the device's file prompts; a name it does not list is not found.
+            Assert.True(_e.file_load_swx610("NOTE.TXT"), _a.LastError())
+            Assert.True(_a.Trace().Exists(Function(l) l.Contains("U0F1 -> [C]")))
+            Assert.True(_e.START_file_purge_swx610("NOTE.TXT"), _a.LastError())
+            Assert.True(_a.Trace().Exists(Function(l) l.Contains("U0F3 -> [C]")))
+            Assert.False(_e.file_load_swx610("NOTE.TXT"))
+            Assert.Equal("100:File not found.", _a.LastError())
+        Finally
+            IO.Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+    Private Shared Function TempFolder() As String
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
+        IO.Directory.CreateDirectory(folder)
+        Return folder
+    End Function
+
+    <Fact>
+    Public Sub A_module_goes_to_a_YIM_folder_and_back()
+        Dim folder As String = TempFolder()
+        Try
+            Dim data As Byte() = Enumerable.Range(0, 5000).Select(Function(i) CByte((i * 7) And 255)).ToArray()
+            IO.File.WriteAllBytes(IO.Path.Combine(folder, "PART.BIN"), data)
+            Assert.True(_e.create_module_swx610("AUTO.YIM"), _a.LastError())
+            Assert.True(_e.select_module2_swx610("AUTO.YIM"), _a.LastError())
+            Assert.True(_e.START_dosfile_download_swx610(WinPath(IO.Path.Combine(folder, "PART.BIN"))), _a.LastError())
+            Assert.True(_e.YIM_folder_save_swx610("AUTO.YIM", WinPath(folder)), _a.LastError())
+            Dim yim As String = IO.Path.Combine(folder, "AUTO.YIM")
+            Assert.Equal(data, IO.File.ReadAllBytes(IO.Path.Combine(yim, "PART.BIN")))
+
+            Assert.True(_e.delete_module_swx610("AUTO.YIM"), _a.LastError())
+            Assert.True(_e.YIM_folder_load_swx610(WinPath(yim)), _a.LastError())
+            Assert.True(_a.Trace().Exists(Function(l) l.Contains("U0B1 AUTO.YIM -> [C]")))
+            IO.Directory.Delete(yim, True)
+            Assert.True(_e.YIM_folder_save_swx610("AUTO.YIM", WinPath(folder)), _a.LastError())
+            Assert.Equal(data, IO.File.ReadAllBytes(IO.Path.Combine(yim, "PART.BIN")))
+            ' Only a folder named *.YIM is a module.
+            Assert.False(_e.YIM_folder_load_swx610(WinPath(folder)))
+            Assert.Equal("124:YIM Folder Name Error", _a.LastError())
+        Finally
+            _e.select_module2_swx610("DEFAULT.YIM")
+            IO.Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Logs_are_saved_and_purged()
+        Dim folder As String = TempFolder()
+        Try
+            Assert.True(_e.logfile_allupload_swx610(WinPath(folder)), _a.LastError())
+            Dim saved As String() = IO.Directory.GetFiles(folder)
+            Assert.NotEmpty(saved)
+            Dim name As String = IO.Path.GetFileName(saved(0))
+            Dim one As String = IO.Path.Combine(folder, "one")
+            IO.Directory.CreateDirectory(one)
+            Assert.True(_e.logfile_upload_swx610(WinPath(IO.Path.Combine(one, name))), _a.LastError())
+            Assert.Contains("U0B8 LOG OK", IO.File.ReadAllText(saved(0)))
+            Assert.Equal(IO.File.ReadAllText(saved(0)), IO.File.ReadAllText(IO.Path.Combine(one, name)))
+
+            Assert.True(_e.logfile_purge_swx610(name), _a.LastError())
+            Assert.False(_e.logfile_upload_swx610(WinPath(IO.Path.Combine(one, name))))
+            Assert.StartsWith("200:FILE NOT FOUND", _a.LastError())
+            Assert.True(_e.logfile_allpurge_swx610(), _a.LastError())
+            Assert.True(_a.Trace().Exists(Function(l) l.Contains("UCA6 -> [C]")))
         Finally
             IO.Directory.Delete(folder, True)
         End Try

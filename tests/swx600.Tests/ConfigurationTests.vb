@@ -30,7 +30,9 @@ Public Class ConfigurationTests
                                         Dim field = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                                         _messages.Add(If(field Is Nothing, f.Text, CStr(field.GetValue(f))))
                                         f.DialogResult = DialogResult.OK
-                                    ElseIf TypeOf f Is T Then
+                                    ElseIf TypeOf f Is T AndAlso Not f.UseWaitCursor Then
+                                        ' Mono shows a form before its Load ends; formTime's Load
+                                        ' keeps the wait cursor until its lists are filled.
                                         handled.Add(f)
                                         Dim d As T = CType(f, T)
                                         f.BeginInvoke(New MethodInvoker(Sub()

@@ -149,10 +149,7 @@ Public Class FileJobTests
         End Try
     End Sub
 
-    ' FUNC 44 writes the file only where IsPathInFolder (formNETIMPRESSFile) finds it inside the
-    ' chosen folder; under Mono Path.GetFullPath turns its "\" into "/", so the check always fails
-    ' ("133:Format error.") and the job cannot complete here.
-    <Fact(Skip:="formNETIMPRESSFile.IsPathInFolder fails under Mono (GetFullPath maps \ to /): 133:Format error.")>
+    <Fact>
     Public Sub A_bundle_file_uploads_byte_for_byte()
         Dim folder As String = TempFolder()
         Try
@@ -179,6 +176,78 @@ Public Class FileJobTests
                                      End Sub)
                              Assert.Empty(_messages)
                              Assert.Equal(data, IO.File.ReadAllBytes(Win(back, "UPME.BIN")))
+                         End Sub)
+        Finally
+            IO.Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+    ' Runs a formPurgeLogFile job (file_load / file_save) choosing name in its list.
+    Private Sub Choose(ByVal button As Button, ByVal name As String)
+        Answering(Function(f)
+                      If Not TypeOf f Is formPurgeLogFile Then Return False
+                      Dim d As formPurgeLogFile = CType(f, formPurgeLogFile)
+                      Dim i As Integer = d.lstLogFile.Items.IndexOf(name)
+                      If i < 0 Then Return False
+                      d.lstLogFile.SetSelected(i, True)
+                      d.BeginInvoke(New Action(Sub() d.cmdPurge.PerformClick()))
+                      Return True
+                  End Function, Sub() Press(button))
+    End Sub
+
+    <Fact>
+    Public Sub The_current_file_is_loaded_and_saved_at_the_device_prompts()
+        Dim folder As String = TempFolder()
+        Try
+            _program.Run(Sub()
+                             Dim r As formRemote = Module1.Remote
+                             Connect(r)
+                             IO.File.WriteAllBytes(Win(folder, "first.dat"), {1, 2, 3})
+                             IO.File.WriteAllBytes(Win(folder, "second.dat"), {4, 5, 6})
+                             Assert.Equal(1S, Download(Win(folder, "first.dat"), False))
+                             Assert.Equal(1S, Download(Win(folder, "second.dat"), False))
+                             _messages.Clear()
+                             Choose(r.file_load, "SECOND.DAT")
+                             Assert.Contains("Load of Current files was finished.", _messages)
+                             Assert.Equal("SECOND.DAT", r.C_file.Text)
+                             _messages.Clear()
+                             Choose(r.file_save, "FIRST.DAT")
+                             Assert.Contains("Over Write?", _messages)
+                             Assert.Contains("Save of Current files was finished.", _messages)
+                             Assert.Equal("FIRST.DAT", r.C_file.Text)
+                         End Sub)
+        Finally
+            IO.Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub A_control_module_goes_down_and_comes_back()
+        Dim folder As String = TempFolder()
+        Try
+            _program.Run(Sub()
+                             Dim r As formRemote = Module1.Remote
+                             Connect(r)
+                             Dim data As Byte() = Enumerable.Range(0, 2000).Select(Function(i) CByte((i * 3) And 255)).Where(Function(b) b <> 37).ToArray()
+                             IO.File.WriteAllBytes(Win(folder, "CTRL.BIN"), data)
+                             ' As Command6's and Command10's dialogs leave them.
+                             Quietly(Sub()
+                                         Module1.command_mode = -1
+                                         File_ACT = "FUNC 45"
+                                         Module1.File = New formFile
+                                         Module1.File.Text3.Text = folder & "\"
+                                         Module1.File.Text1.Text = "CTRL.BIN"
+                                         Module1.File.FUNC45_EXECUTE()
+                                         File_ACT = "FUNC 4B"
+                                         Module1.File.Text1.Text = "BACK"
+                                         func4B_file = folder
+                                         NETIMPRESSFile = New formNETIMPRESSFile
+                                         NETIMPRESSFile.File_RW_Click(Nothing, New EventArgs())
+                                         File_ACT = ""
+                                         Module1.command_mode = 0
+                                     End Sub)
+                             Assert.Empty(_messages)
+                             Assert.Equal(data, IO.File.ReadAllBytes(Win(folder, "BACK.CM")))
                          End Sub)
         Finally
             IO.Directory.Delete(folder, True)
