@@ -184,13 +184,19 @@ Public Class FileJobTests
 
     ' Runs a formPurgeLogFile job (file_load / file_save) choosing name in its list.
     Private Sub Choose(ByVal button As Button, ByVal name As String)
+        Dim tries As Integer = 0
         Answering(Function(f)
                       If Not TypeOf f Is formPurgeLogFile Then Return False
                       Dim d As formPurgeLogFile = CType(f, formPurgeLogFile)
                       Dim i As Integer = d.lstLogFile.Items.IndexOf(name)
-                      If i < 0 Then Return False
-                      d.lstLogFile.SetSelected(i, True)
-                      d.BeginInvoke(New Action(Sub() d.cmdPurge.PerformClick()))
+                      tries += 1
+                      If i < 0 AndAlso tries < 100 Then Return False
+                      If i < 0 Then
+                          d.cmdCancel.PerformClick()
+                      Else
+                          d.lstLogFile.SetSelected(i, True)
+                          d.BeginInvoke(New Action(Sub() d.cmdPurge.PerformClick()))
+                      End If
                       Return True
                   End Function, Sub() Press(button))
     End Sub
