@@ -264,7 +264,7 @@ Private Sub R_save_Click(ByVal eventSender As System.Object, ByVal eventArgs As 
 			command_mode = -1
 			Ex_exec_flg = True
 			File_ACT = "FUNC 44"
-			
+			NETIMPRESSFile = New formNETIMPRESSFile
 			NETIMPRESSFile.ShowDialog()
 			Ex_exec_flg = False
 			command_mode = 0

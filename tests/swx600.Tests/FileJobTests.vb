@@ -188,6 +188,14 @@ Public Class FileJobTests
         Answering(Function(f)
                       If Not TypeOf f Is formPurgeLogFile Then Return False
                       Dim d As formPurgeLogFile = CType(f, formPurgeLogFile)
+                      If name Is Nothing Then
+                          ' Nothing chosen: the program's own message, then Cancel.
+                          d.BeginInvoke(New Action(Sub()
+                                                       d.cmdPurge.PerformClick()
+                                                       d.cmdCancel.PerformClick()
+                                                   End Sub))
+                          Return True
+                      End If
                       Dim i As Integer = d.lstLogFile.Items.IndexOf(name)
                       tries += 1
                       If i < 0 AndAlso tries < 100 Then Return False
@@ -212,6 +220,9 @@ Public Class FileJobTests
                              IO.File.WriteAllBytes(Win(folder, "second.dat"), {4, 5, 6})
                              Assert.Equal(1S, Download(Win(folder, "first.dat"), False))
                              Assert.Equal(1S, Download(Win(folder, "second.dat"), False))
+                             _messages.Clear()
+                             Choose(r.file_load, Nothing)
+                             Assert.Equal({"Load Current File!"}, _messages)
                              _messages.Clear()
                              Choose(r.file_load, "SECOND.DAT")
                              Assert.Contains("Load of Current files was finished.", _messages)
@@ -254,6 +265,52 @@ Public Class FileJobTests
                                      End Sub)
                              Assert.Empty(_messages)
                              Assert.Equal(data, IO.File.ReadAllBytes(Win(folder, "BACK.CM")))
+                         End Sub)
+        Finally
+            IO.Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Root_files_come_back_and_are_purged_one_and_all()
+        Dim folder As String = TempFolder()
+        Try
+            _program.Run(Sub()
+                             Dim r As formRemote = Module1.Remote
+                             Connect(r)
+                             IO.File.WriteAllBytes(Win(folder, "root1.dat"), {7, 7, 1})
+                             IO.File.WriteAllBytes(Win(folder, "root2.dat"), {7, 7, 2})
+                             Assert.Equal(1S, Download(Win(folder, "root1.dat"), True))
+                             Assert.Equal(1S, Download(Win(folder, "root2.dat"), True))
+                             Dim back As String = Win(folder, "back")
+                             IO.Directory.CreateDirectory(back)
+                             ' R_save: the file chosen and the folder typed, then Save.
+                             Answering(Function(f)
+                                           If Not TypeOf f Is formNETIMPRESSFile Then Return False
+                                           Dim d As formNETIMPRESSFile = CType(f, formNETIMPRESSFile)
+                                           d.Text1.Text = "ROOT1.DAT"
+                                           d.SavePath.Text = back
+                                           d.BeginInvoke(New Action(Sub() d.File_RW_Click(Nothing, New EventArgs())))
+                                           Return True
+                                       End Function, Sub() Press(r.R_save))
+                             Assert.Equal(New Byte() {7, 7, 1}, IO.File.ReadAllBytes(Win(back, "ROOT1.DAT")))
+                             ' R_purge: the name shown is the list's selection; OK asks first.
+                             r.R_list.SelectedIndex = r.R_list.Items.IndexOf("ROOT2.DAT")
+                             _messages.Clear()
+                             Answering(Function(f)
+                                           If Not TypeOf f Is formFUNC123 Then Return False
+                                           Dim d As formFUNC123 = CType(f, formFUNC123)
+                                           d.BeginInvoke(New Action(Sub() d.FL_OK.PerformClick()))
+                                           Return True
+                                       End Function, Sub() Press(r.R_purge))
+                             Assert.Contains("ROOT2.DAT" & vbCrLf & "Delete OK?", _messages)
+                             Connect(r)
+                             Assert.Equal({"ROOT1.DAT"}, Items(r.R_list))
+                             _messages.Clear()
+                             Quietly(Sub() Press(r.R_all_del))
+                             Assert.Equal("Control File All Purge ?", _messages(0))
+                             Connect(r)
+                             Assert.Empty(Items(r.R_list))
                          End Sub)
         Finally
             IO.Directory.Delete(folder, True)
