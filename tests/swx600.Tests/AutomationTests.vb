@@ -110,10 +110,6 @@ Public Class AutomationTests
         Assert.Equal("caller", _e.GetAppText())
         _e.SetAppText("Init")
 
-        Dim serial As String = ""
-        Assert.True(_e.get_sd_serial_swx610(serial), _a.LastError())
-        Assert.Equal("SD00000001", serial)
-
         Dim info As String = _e.GetInfo(0)
         Assert.Contains("Name" & vbTab & vbTab & "= swx600 ", info)
         Assert.Contains("ExePath" & vbTab & vbTab & "= " & IO.Path.GetDirectoryName(GetType(remote_class12).Assembly.Location), info)
@@ -228,15 +224,9 @@ Public Class AutomationTests
         End Try
     End Sub
 
-    Private Shared Function TempFolder() As String
-        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
-        IO.Directory.CreateDirectory(folder)
-        Return folder
-    End Function
-
     <Fact>
     Public Sub A_module_goes_to_a_YIM_folder_and_back()
-        Dim folder As String = TempFolder()
+        Dim folder As String = FileJobTests.TempFolder()
         Try
             Dim data As Byte() = Enumerable.Range(0, 5000).Select(Function(i) CByte((i * 7) And 255)).ToArray()
             IO.File.WriteAllBytes(IO.Path.Combine(folder, "PART.BIN"), data)
@@ -264,7 +254,7 @@ Public Class AutomationTests
 
     <Fact>
     Public Sub Logs_are_saved_and_purged()
-        Dim folder As String = TempFolder()
+        Dim folder As String = FileJobTests.TempFolder()
         Try
             Assert.True(_e.logfile_allupload_swx610(WinPath(folder)), _a.LastError())
             Dim saved As String() = IO.Directory.GetFiles(folder)
@@ -281,6 +271,48 @@ Public Class AutomationTests
             Assert.StartsWith("200:FILE NOT FOUND", _a.LastError())
             Assert.True(_e.logfile_allpurge_swx610(), _a.LastError())
             Assert.True(_a.Trace().Exists(Function(l) l.Contains("UCA6 -> [C]")))
+        Finally
+            IO.Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Service_values_are_set_and_read_back()
+        Assert.True(_e.Set_SerialNumber_swx610("CF3", "SD87654321"), _a.LastError())
+        Dim serial As String = ""
+        Assert.True(_e.get_sd_serial_swx610(serial), _a.LastError())
+        Assert.Equal("SD87654321", serial)
+        Assert.True(_e.DIO_Set_Outport_Level_Exec_swx610("3", "1"), _a.LastError())
+        Dim level As String = ""
+        Assert.True(_e.DIO_Get_Inport_Level_Exec_swx610("3", level), _a.LastError())
+        Assert.Equal("1", level)
+        Dim delay As String = ""
+        Assert.True(_e.Func131_Exec_swx610(50, delay), _a.LastError())
+        Assert.True(_e.Func130_Exec_swx610(delay), _a.LastError())
+        Assert.Equal("50", delay)
+        Assert.True(_e.set_log_parameter_swx610(2), _a.LastError())
+        Assert.True(_a.Trace().Exists(Function(l) l.StartsWith("UCA0") OrElse l.Contains(" UCA0 ")))
+    End Sub
+
+    <Fact>
+    Public Sub Control_files_and_licences()
+        Dim folder As String = FileJobTests.TempFolder()
+        Try
+            IO.File.WriteAllText(IO.Path.Combine(folder, "CTRL.TXT"), "control" & vbCrLf)
+            Assert.True(_e.START_ctrl_dosfile_download_swx610(WinPath(IO.Path.Combine(folder, "CTRL.TXT"))), _a.LastError())
+            Dim back As String = IO.Path.Combine(folder, "back")
+            IO.Directory.CreateDirectory(back)
+            Assert.True(_e.ctrl_dosfile_upload_swx610(WinPath(IO.Path.Combine(back, "CTRL.TXT"))), _a.LastError())
+            Assert.Equal("control" & vbCrLf, IO.File.ReadAllText(IO.Path.Combine(back, "CTRL.TXT")))
+            Assert.True(_e.ctrl_file_purge_swx610("CTRL.TXT"), _a.LastError())
+            Assert.False(_e.ctrl_dosfile_upload_swx610(WinPath(IO.Path.Combine(back, "CTRL.TXT"))))
+            Assert.True(_e.ctrl_file_all_purge_swx610(), _a.LastError())
+
+            Dim licence As String = ""
+            Assert.True(_e.read_license_swx610(licence), _a.LastError())
+            IO.File.WriteAllText(IO.Path.Combine(folder, "TEST.LCT"), "LICENCE" & vbCrLf)
+            Assert.False(_e.add_license_swx610(WinPath(IO.Path.Combine(folder, "TEST.LCT"))))
+            Assert.Contains("170:LICENSE ADD ERROR", _a.LastError())
         Finally
             IO.Directory.Delete(folder, True)
         End Try

@@ -119,7 +119,7 @@ Public Class FileJobTests
         Return r.lstLicence.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text).ToArray()
     End Function
 
-    Private Shared Function TempFolder() As String
+    Friend Shared Function TempFolder() As String
         Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
         IO.Directory.CreateDirectory(folder)
         Return folder
