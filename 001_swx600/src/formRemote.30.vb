@@ -78,6 +78,8 @@ Partial Friend Class formRemote
 			frmPurgeLogFile = New formPurgeLogFile
 			frmPurgeLogFile.cmdPurge.Text = "Delete"
 			frmPurgeLogFile.ShowDialog()
+			' The list of the files deleted from: the current module's (U971) or the root's (U972).
+			Call func_97()
 			command_mode = 0
 			Me.Cursor = Cursors.Default
 			Call Key_onoff(1)

@@ -349,7 +349,6 @@ Public Class FileJobTests
                                            Return True
                                        End Function, Sub() Press(r.Command13_Single))
                              Assert.Contains("GONE.DAT" & vbCrLf & "Delete OK?", _messages)
-                             Connect(r)
                              Assert.DoesNotContain("GONE.DAT", Items(r.PC_file))
                              Assert.Contains("KEPT.DAT", Items(r.PC_file))
                          End Sub)
