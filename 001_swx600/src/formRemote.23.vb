@@ -12,6 +12,15 @@ Partial Friend Class formRemote
     'ping関連のメンバ
 
     Sub cmdPldUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPldUpdate.Click
+        Call Update_Execute("FPGA Update", "Update Files(*.HWL)|*.HWL")
+    End Sub
+
+    ''' <summary>
+    ''' The FPGA update and the firmware update (cmdFirmUpdate): the chosen file is stored on
+    ''' NETIMPRESS, "U0BE" makes it update itself from the file and restart, the link is opened
+    ''' again and the file purged. caption names the job in its dialogs, filter the files offered.
+    ''' </summary>
+    Private Sub Update_Execute(ByVal caption As String, ByVal filter As String)
         Dim file_name As String
         Dim result As String
         Dim temp_file As String
@@ -58,9 +67,9 @@ Partial Friend Class formRemote
             command_mode = -1
             Dim openFileDialog1 As New OpenFileDialog()
             openFileDialog1.InitialDirectory = update_file
-            openFileDialog1.Filter = "Update Files(*.HWL)|*.HWL"
+            openFileDialog1.Filter = filter
             openFileDialog1.FilterIndex = 0
-            openFileDialog1.Title = "FPGA Update.  File Select"
+            openFileDialog1.Title = caption & ".  File Select"
             If openFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 file_name = openFileDialog1.FileName
                 update_file = System.IO.Path.GetDirectoryName(file_name)
@@ -197,7 +206,7 @@ dec43_ret:
         Ex_exec_flg = False
         If command_err <> "" Then
             If Com_flag = False Then
-                ret = MessageBox.Show(command_err, "FPGA Update", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                ret = MessageBox.Show(command_err, caption, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Else
             End If
         Else

@@ -614,8 +614,13 @@ Public Class remote_class12
         Return ok
     End Function
 
+    ' FUNC BE as the PLD update below: cmdFirmUpdate_Click shares its routine (Update_Execute).
     Public Function netimpress_firmware_update_swx610(ByRef filepath As String) As Boolean
-        Return Unsupported()
+        Dim path As String = filepath
+        Return Job(&HBE, Sub()
+                             command_str = path
+                             Remote.cmdFirmUpdate_Click(Nothing, Nothing)
+                         End Sub)
     End Function
 
     ' FUNC BE: cmdPldUpdate_Click takes mode 190 with the file in command_str.
