@@ -29,19 +29,10 @@ Partial Friend Class formRemote
 
 	' Refresh: reads the parameters and the file lists from NETIMPRESS again.
 	Public Sub Command8_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command8.Click
-		Dim response As DialogResult
-
-		If command_mode Then
-			response = MessageBox.Show("Other command executing." + vbCrLf + "NETIMPRESS is busy.", "NETIMPRESS ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
-		Else
-			If iEDIT Then
-				response = MessageBox.Show("Parameters are not set into NETIMPRESS." + vbCrLf + "Push the ""OK""Button or ""Cancel""Button.", "Parameter set", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-			Else
-				command_mode = -1
-				COMM_TEST_GO()
-				command_mode = 0
-			End If
-		End If
+		If Not Job_Allowed() Then Exit Sub
+		command_mode = -1
+		COMM_TEST_GO()
+		command_mode = 0
 	End Sub
 
 	Public Sub CRTset_Target1()

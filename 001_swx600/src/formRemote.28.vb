@@ -8,58 +8,30 @@ Partial Friend Class formRemote
 
 	' COPY (Dev_mode 2, "V8"): the target's contents into the buffer RAM, then read back.
 	Private Sub copy_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles copy.Click
-		Dim response As DialogResult
-
-		If command_mode Then
-			response = MessageBox.Show("Other command executing." + vbCrLf + "NETIMPRESS is busy.", "NETIMPRESS ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
-		Else
-			If iEDIT Then
-				response = MessageBox.Show("Parameters are not set into NETIMPRESS." + vbCrLf + "Push the ""OK""Button or ""Cancel""Button.", "Parameter set", MessageBoxButtons.OK, MessageBoxIcon.Error)
-			Else
-				command_mode = -1
-				response = MessageBox.Show("COPY ?", "Device FUNCTION", MessageBoxButtons.OKCancel, MessageBoxIcon.Question)
-				If response = DialogResult.OK Then
-					Cursor = System.Windows.Forms.Cursors.WaitCursor
-					Dev_mode = 2
-					DEV_FUNC = New formDEV_FUNC
-					If DBG_FFG = True Then
-						DEV_FUNC.ShowDialog()
-					Else
-						DEV_FUNC.Show()
-					End If
-					Cursor = System.Windows.Forms.Cursors.Default
-				End If
-				command_mode = 0
-			End If
-		End If
-		PC_Card(0)
+		Call Device_Function("COPY ?", 2)
 	End Sub
 
 	' BLANK (Dev_mode 5, "V9"): checks that the target is erased.
 	Private Sub blank_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles blank.Click
-		Dim response As DialogResult
+		Call Device_Function("BLANK ?", 5)
+	End Sub
 
-		If command_mode Then
-			response = MessageBox.Show("Other command executing." + vbCrLf + "NETIMPRESS is busy.", "NETIMPRESS ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
-		Else
-			If iEDIT Then
-				response = MessageBox.Show("Parameters are not set into NETIMPRESS." + vbCrLf + "Push the ""OK""Button or ""Cancel""Button.", "Parameter set", MessageBoxButtons.OK, MessageBoxIcon.Error)
-			Else
-				command_mode = -1
-				response = MessageBox.Show("BLANK ?", "Device FUNCTION", MessageBoxButtons.OKCancel, MessageBoxIcon.Question)
-				If response = DialogResult.OK Then
-					Cursor = System.Windows.Forms.Cursors.WaitCursor
-					Dev_mode = 5
-					DEV_FUNC = New formDEV_FUNC
-					If DBG_FFG = True Then
-						DEV_FUNC.ShowDialog()
-					Else
-						DEV_FUNC.Show()
-					End If
-					Cursor = System.Windows.Forms.Cursors.Default
+	' A device function as epr_Click runs one: the question, then formDEV_FUNC with mode.
+	Private Sub Device_Function(ByVal question As String, ByVal mode As Short)
+		If Job_Allowed() Then
+			command_mode = -1
+			If MessageBox.Show(question, "Device FUNCTION", MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = DialogResult.OK Then
+				Cursor = System.Windows.Forms.Cursors.WaitCursor
+				Dev_mode = mode
+				DEV_FUNC = New formDEV_FUNC
+				If DBG_FFG = True Then
+					DEV_FUNC.ShowDialog()
+				Else
+					DEV_FUNC.Show()
 				End If
-				command_mode = 0
+				Cursor = System.Windows.Forms.Cursors.Default
 			End If
+			command_mode = 0
 		End If
 		PC_Card(0)
 	End Sub

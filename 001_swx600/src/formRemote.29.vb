@@ -29,16 +29,7 @@ Partial Friend Class formRemote
 	' Load runs COMM_TEST_GO, which shows the parameters of NETIMPRESS again, so edits not yet sent
 	' would be lost: they stop it, as a running command does.
 	Private Sub Setting_Dialog(ByVal create As Func(Of Form))
-		Dim response As DialogResult
-
-		If command_mode Then
-			response = MessageBox.Show("Other command executing." + vbCrLf + "NETIMPRESS is busy.", "NETIMPRESS ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
-			Exit Sub
-		End If
-		If iEDIT Then
-			response = MessageBox.Show("Parameters are not set into NETIMPRESS." + vbCrLf + "Push the ""OK""Button or ""Cancel""Button.", "Parameter set", MessageBoxButtons.OK, MessageBoxIcon.Error)
-			Exit Sub
-		End If
+		If Not Job_Allowed() Then Exit Sub
 
 		Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
 		Call Key_onoff(0)
