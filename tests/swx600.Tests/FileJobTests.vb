@@ -318,6 +318,30 @@ Public Class FileJobTests
     End Sub
 
     <Fact>
+    Public Sub The_tree_shows_the_modules_and_find_narrows_them()
+        _program.Run(Sub()
+                         Dim r As formRemote = Module1.Remote
+                         Connect(r)
+                         For Each name As String In {"FINDME.YIM", "OTHER.YIM"}
+                             If Not r.M_list.Items.Contains(name) Then ModuleJob("Create", name)
+                         Next
+                         Connect(r)
+                         Answering(Function(f)
+                                       If Not TypeOf f Is formFind Then Return False
+                                       Dim d As formFind = CType(f, formFind)
+                                       d.cmbFind.Text = "FIND*"
+                                       d.BeginInvoke(New Action(Sub() d.cmdFindOK.PerformClick()))
+                                       Return True
+                                   End Function, Sub() Press(frmTreeView.cmdFind))
+                         Dim shown As List(Of String) = frmTreeView.RootNode.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToList()
+                         Assert.Contains("FINDME.YIM", shown)
+                         Assert.Contains(r.Get_Cmodule(), shown)
+                         Assert.DoesNotContain("OTHER.YIM", shown)
+                         Assert.Equal("View : FIND* (Folder)", frmTreeView.Label1.Text)
+                     End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Command13_Single_deletes_the_chosen_bundle_file()
         Dim folder As String = TempFolder()
         Try
