@@ -253,11 +253,11 @@ Partial Friend Class formRemote
 		iEdit_set()
 	End Sub
 
-	Private Sub Ram_disk_faddr_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Ram_disk_faddr.TextChanged
+	Private Sub Ram_disk_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Ram_disk_faddr.TextChanged, Ram_disk_size.TextChanged
 		Call iEdit_set()
 	End Sub
 
-	Private Sub Ram_disk_faddr_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As KeyPressEventArgs) Handles Ram_disk_faddr.KeyPress
+	Private Sub Ram_disk_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As KeyPressEventArgs) Handles Ram_disk_faddr.KeyPress, Ram_disk_size.KeyPress
 		Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
 		KeyAscii = data1_chk(KeyAscii)
 		eventArgs.KeyChar = Chr(KeyAscii)
@@ -266,31 +266,10 @@ Partial Friend Class formRemote
 		End If
 	End Sub
 
-	Private Sub Ram_disk_faddr_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Ram_disk_faddr.Leave
-		Dim wk As String
-
-		wk = "00000000" & Ram_disk_faddr.Text
-		Ram_disk_faddr.Text = Microsoft.VisualBasic.Right(wk, 8)
-	End Sub
-
-	Private Sub Ram_disk_size_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Ram_disk_size.TextChanged
-		Call iEdit_set()
-	End Sub
-
-	Private Sub Ram_disk_size_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As KeyPressEventArgs) Handles Ram_disk_size.KeyPress
-		Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-		KeyAscii = data1_chk(KeyAscii)
-		eventArgs.KeyChar = Chr(KeyAscii)
-		If KeyAscii = 0 Then
-			eventArgs.Handled = True
-		End If
-	End Sub
-
-	Private Sub Ram_disk_size_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Ram_disk_size.Leave
-		Dim wk As String
-
-		wk = "00000000" & Ram_disk_size.Text
-		Ram_disk_size.Text = Microsoft.VisualBasic.Right(wk, 8)
+	' The RAM disk address and size: 8 hex digits, zeros in front.
+	Private Sub Ram_disk_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Ram_disk_faddr.Leave, Ram_disk_size.Leave
+		Dim box As TextBox = CType(eventSender, TextBox)
+		box.Text = Microsoft.VisualBasic.Right("00000000" & box.Text, 8)
 	End Sub
 
 	' The whole current file name, which the label may cut. Where the name is cleared, the

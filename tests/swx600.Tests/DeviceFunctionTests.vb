@@ -15,36 +15,8 @@ Public Class DeviceFunctionTests
         _program = program
     End Sub
 
-    ' Runs body while answer is offered each new visible dialog until it returns True for it.
     Private Sub Answering(ByVal answer As Func(Of Form, Boolean), ByVal body As Action)
-        Dim handled As New HashSet(Of Form)
-        Dim busy As Boolean = False
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If f Is Module1.Remote OrElse Not f.Visible OrElse handled.Contains(f) Then Continue For
-                                   If f.GetType().Name = "MessageBoxForm" Then
-                                       handled.Add(f)
-                                       Dim field = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                                       _messages.Add(CStr(field.GetValue(f)))
-                                       f.DialogResult = DialogResult.OK
-                                   ElseIf Not busy Then
-                                       busy = True
-                                       Try
-                                           If answer(f) Then handled.Add(f)
-                                       Finally
-                                           busy = False
-                                       End Try
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            body()
-        Finally
-            t.Stop()
-            t.Dispose()
-        End Try
+        ProgramFixture.Answering(_messages, answer, body)
     End Sub
 
     ' Clicks a button whose job opens no dialog but message boxes; returns the last message.

@@ -72,6 +72,42 @@ Public Class ProgramFixture
             End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Runs body on the program's thread while a timer there answers the dialogs: each message
+    ''' box gets OK and its text goes into messages; answer is offered each other new visible
+    ''' dialog until it returns True for it.
+    ''' </summary>
+    Public Shared Sub Answering(ByVal messages As List(Of String), ByVal answer As Func(Of System.Windows.Forms.Form, Boolean), ByVal body As Action)
+        Dim handled As New HashSet(Of System.Windows.Forms.Form)
+        Dim busy As Boolean = False
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               For Each f As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().ToList()
+                                   If f Is Module1.Remote OrElse Not f.Visible OrElse handled.Contains(f) Then Continue For
+                                   If f.GetType().Name = "MessageBoxForm" Then
+                                       handled.Add(f)
+                                       Dim field = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                       messages.Add(CStr(field.GetValue(f)))
+                                       f.DialogResult = System.Windows.Forms.DialogResult.OK
+                                   ElseIf Not busy Then
+                                       busy = True
+                                       Try
+                                           If answer(f) Then handled.Add(f)
+                                       Finally
+                                           busy = False
+                                       End Try
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        Try
+            body()
+        Finally
+            t.Stop()
+            t.Dispose()
+        End Try
+    End Sub
+
     ''' <summary>Runs a step on the program's thread and waits for it.</summary>
     Public Sub Run(ByVal stepToRun As Action)
         Module1.Remote.Invoke(stepToRun)
