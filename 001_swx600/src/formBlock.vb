@@ -83,8 +83,9 @@ Partial Friend Class formBlock
                 MessageBox.Show("Data Error", "Clear Buffer", MessageBoxButtons.OK, MessageBoxIcon.Hand)
             End If
         End If
-        ' The inputs are unlocked only in interactive mode; in command mode they stay locked.
-        If command_mode = 0 Then
+        ' The inputs are unlocked in interactive mode (-1 while FUNC_1 runs the dialog); in
+        ' command mode they stay locked.
+        If command_mode <= 0 Then
             FUNC1_FAD.ReadOnly = False
             FUNC1_LAD.ReadOnly = False
             FUNC1_DT.ReadOnly = False

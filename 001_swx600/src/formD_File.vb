@@ -459,9 +459,10 @@ Purge_Close:
 		ToolTip1.SetToolTip(F_Label, F_Label.Text)
 	End Sub
 	
-	Private Sub D_File_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated
+	Private Sub D_File_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated, MyBase.Shown
 		If command_mode > 0 Then Exit Sub
-		' Runs on every activation. In interactive mode PC_file must have a selected entry, since
+		' Runs when shown (Mono raises no Activated for a dialog that never gets the focus) and on
+		' every activation. In interactive mode PC_file must have a selected entry, since
 		' SelectedIndex -1 makes Items throw.
 		F_Label.Text = Remote.PC_file.Items(Remote.PC_file.SelectedIndex).ToString()
 	End Sub

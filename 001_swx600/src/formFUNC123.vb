@@ -829,7 +829,7 @@ Penet_NTS:
 
                 Remote.SSTab1.SelectedIndex = 5
             Case 2, 4
-                For c_cnt_Renamed = 0 To Remote.M_list.Items.Count
+                For c_cnt_Renamed = 1 To Remote.M_list.Items.Count
                     If Remote.M_list.Items(c_cnt_Renamed - 1).ToString = filename.Text Then
                         Exit For
                     End If

@@ -284,7 +284,7 @@ HD_To_Save_Err:
 
     ''' <summary>
     ''' The licence list as shown (lstLicence, read by cmdReadLicence) into the file
-    ''' licence_text\Text1, one line each. Returns 1 when written.
+    ''' licence_text\Text1, one line each with its columns joined by commas. Returns 1 when written.
     ''' </summary>
     Public Function SaveLicence() As Short
         Dim fno As Integer
@@ -294,7 +294,7 @@ HD_To_Save_Err:
         fno = FreeFile()
         FileOpen(fno, licence_text & "\" & Text1.Text, OpenMode.Output)
         For i = 0 To Remote.lstLicence.Items.Count - 1
-            PrintLine(fno, Remote.lstLicence.Items(i).ToString())
+            PrintLine(fno, String.Join(",", (From s As ListViewItem.ListViewSubItem In Remote.lstLicence.Items(i).SubItems Select s.Text).ToArray()))
         Next
         FileClose(fno)
         SaveLicence = 1

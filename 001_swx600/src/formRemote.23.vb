@@ -260,6 +260,7 @@ Err_End:
         Dim para_ok As Boolean
         Dim com_buf As Integer
         Dim bookmark As Boolean = True
+        Dim com_flag_before As Boolean = Com_flag
 
         para_ok = False
         ' Mode 1232 is let through so the update runs with the file name already held in
@@ -317,8 +318,8 @@ dec43_ret:
         para_ok = True
 
         com_buf = 0
-        ' Com_flag stays True from here, so later failures are stored in command_err instead of
-        ' being shown.
+        ' Com_flag is True from here to the end of the routine, so later failures are stored in
+        ' command_err instead of being shown.
         If Com_flag = False Then
             Com_flag = True
         Else
@@ -460,6 +461,7 @@ Err_end2:
             Call Reset_ESC()
         End If
 Err_End:
+        Com_flag = com_flag_before
         Call Key_onoff(1)
         Call ConfigurationTab_Enable(True)
         command_mode = 0

@@ -239,8 +239,8 @@ Partial Friend Class formRemote
             FUNC_93.Enabled = True
 
             EDIT_ON.Enabled = True
-            ' Tabs 1 to 7 are re-enabled here; tab 0 is not changed by either branch.
-            For iMODE = 1 To 7
+            ' All eight tabs are enabled again here, tab 0 included, which edit mode disabled.
+            For iMODE = 0 To 7
                 Remote.SSTab1.TabPages(iMODE).Enabled = True
             Next
             Remote.SSTab1.SelectedIndex = 0

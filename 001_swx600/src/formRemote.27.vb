@@ -280,4 +280,14 @@ Partial Friend Class formRemote
 		End If
 		ToolTip1.SetToolTip(C_file, C_file.Text)
 	End Sub
+
+	' The current module's name opens the tree window with that module selected. With no module,
+	' or an empty tree after a disconnect, nothing happens.
+	Private Sub C_module_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles C_module.Click
+		If C_module.Text = "" Or frmTreeView.TreeView1.Nodes.Count = 0 Then
+			Exit Sub
+		End If
+		frmTreeView.Visible = True
+		frmTreeView.SelectedNode = frmTreeView.GetFolderNode(C_module.Text)
+	End Sub
 End Class

@@ -446,7 +446,7 @@ Public Class ConfigurationTests
                              Dim r As formRemote = Module1.Remote
                              Connect(r)
                              Updating(r, Sub()
-                                             Answering(Of Form)(Sub(d) OpenFile(d, file), Sub() r.cmdFirmUpdate.PerformClick())
+                                             Answering(Of Form)(Sub(d) ProgramFixture.ChooseFile(d, file), Sub() r.cmdFirmUpdate.PerformClick())
                                          End Sub)
                              Assert.Empty(_messages)
                              Assert.Equal(IO.Path.GetDirectoryName(file), update_file)
@@ -460,51 +460,32 @@ Public Class ConfigurationTests
     End Sub
 
     <Fact>
-    Public Sub Pld_update_uploads_the_file_and_reconnects()
-        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "PLD" & Guid.NewGuid().ToString("N").Substring(0, 4).ToUpper() & ".HWL")
-        IO.File.WriteAllBytes(file, New Byte() {9, 8, 7, 6})
+    Public Sub Probe_update_uploads_the_file_and_Add_License_then_asks_and_shows_the_refusal()
+        Dim folder As String = FileJobTests.TempFolder()
+        Dim file As String = IO.Path.Combine(folder, "PROBE.PHX")
+        Dim lct As String = IO.Path.Combine(folder, "TEST.LCT")
+        IO.File.WriteAllBytes(file, New Byte() {5, 4, 3, 2})
+        IO.File.WriteAllBytes(lct, Text.Encoding.ASCII.GetBytes("LICENCE TEST" & vbCrLf))
         Try
             _program.Run(Sub()
                              Dim r As formRemote = Module1.Remote
                              Connect(r)
-                             ' Mode 190 runs the FPGA update on the file named in command_str, without
-                             ' the file dialog; the program takes a file's name after its last "".
-                             Updating(r, Sub()
-                                             command_mode = 190
-                                             command_str = file.Replace("/", "\")
-                                             r.cmdPldUpdate.PerformClick()
-                                         End Sub)
+                             command_err = ""
+                             Answering(Of Form)(Sub(d) ProgramFixture.ChooseFile(d, file), Sub() r.cmdProbeUpdate.PerformClick())
+                             Assert.Equal("", command_err)
                              Assert.Empty(_messages)
+                             ' The update leaves the window's jobs interactive: Add License asks first.
                              Connect(r)
-                             Assert.DoesNotContain(IO.Path.GetFileName(file), r.R_list.Items.Cast(Of Object)().Select(Function(o) o.ToString()))
+                             r.SSTab1.SelectedIndex = 4
+                             r.cmdAddLicence.Enabled = True
+                             Answering(Of Form)(Sub(d) ProgramFixture.ChooseFile(d, lct), Sub() r.cmdAddLicence.PerformClick())
+                             Assert.Equal("License Addition ?", _messages(0))
+                             Assert.Contains("170:LICENSE ADD ERROR", String.Join("|", _messages))
                          End Sub)
         Finally
-            IO.File.Delete(file)
+            IO.Directory.Delete(folder, True)
         End Try
     End Sub
-
-    ' Mono's file dialog (CommonDialog+DialogForm): the name typed into "File name:", then Open.
-    Private Shared Sub OpenFile(ByVal d As Form, ByVal file As String)
-        If d.GetType().Name <> "DialogForm" Then Return
-        For Each c As Control In AllControls(d)
-            If c.GetType() Is GetType(ComboBox) AndAlso c.Text = "" Then
-                c.Text = file
-                Exit For
-            End If
-        Next
-        For Each c As Control In AllControls(d)
-            If TypeOf c Is Button AndAlso c.Text = "Open" Then CType(c, Button).PerformClick()
-        Next
-    End Sub
-
-    Private Shared Iterator Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
-        For Each c As Control In parent.Controls
-            Yield c
-            For Each d As Control In AllControls(c)
-                Yield d
-            Next
-        Next
-    End Function
 
     ' An S1 record: count, the 4-digit address (here the command type), data, checksum.
     Private Shared Function SRecord(ByVal address As String, ByVal data As String) As String

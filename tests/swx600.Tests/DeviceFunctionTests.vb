@@ -88,6 +88,24 @@ Public Class DeviceFunctionTests
         _program.Run(Sub()
                          Dim r As formRemote = Module1.Remote
                          Connect(r)
+                         ' First after last: "Data Error", and the dialog takes input again.
+                         Dim unlocked As Boolean = False
+                         _messages.Clear()
+                         Answering(Function(f)
+                                       If Not TypeOf f Is formBlock Then Return False
+                                       Dim d As formBlock = CType(f, formBlock)
+                                       d.FUNC1_FAD.Text = Hex8(Min() + &H30F)
+                                       d.FUNC1_LAD.Text = Hex8(Min() + &H300)
+                                       ' After this tick: the box needs the timer.
+                                       d.BeginInvoke(New Action(Sub()
+                                                                    d.OK.PerformClick()
+                                                                    unlocked = d.OK.Enabled AndAlso d.CANCEL.Enabled AndAlso Not d.FUNC1_FAD.ReadOnly
+                                                                    d.Close()
+                                                                End Sub))
+                                       Return True
+                                   End Function, Sub() r.FUNC_1.PerformClick())
+                         Assert.Equal({"Data Error"}, _messages)
+                         Assert.True(unlocked)
                          Fill(r, Min() + &H300, Min() + &H30F, &H0)
                          Dim before As String = CheckSum(r)
                          Fill(r, Min() + &H300, Min() + &H30F, &H55)

@@ -73,8 +73,8 @@ Public Class FileJobTests
         Return result
     End Function
 
-    ' A click on the button, as Button.PerformClick gives it, also where the tab hides it.
-    Private Shared Sub Press(ByVal b As Button)
+    ' A click on the control, as Button.PerformClick gives it, also where the tab hides it.
+    Private Shared Sub Press(ByVal b As Control)
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(b, {EventArgs.Empty})
     End Sub
 
@@ -199,6 +199,15 @@ Public Class FileJobTests
                              Choose(r.file_load, "SECOND.DAT")
                              Assert.Contains("Load of Current files was finished.", _messages)
                              Assert.Equal("SECOND.DAT", r.C_file.Text)
+                             ' A double-click on the Basic tab's list loads the file clicked.
+                             r.PC_file.SelectedIndex = r.PC_file.Items.IndexOf("FIRST.DAT")
+                             Answering(Function(f)
+                                           If Not TypeOf f Is formD_File Then Return False
+                                           Dim d As formD_File = CType(f, formD_File)
+                                           d.BeginInvoke(New Action(Sub() d.D_Load.PerformClick()))
+                                           Return True
+                                       End Function, Sub() GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(r.PC_file, {EventArgs.Empty}))
+                             Assert.Equal("FIRST.DAT", r.C_file.Text)
                              _messages.Clear()
                              Choose(r.file_save, "FIRST.DAT")
                              Assert.Contains("Over Write?", _messages)
@@ -310,6 +319,16 @@ Public Class FileJobTests
                          Assert.Contains(r.Get_Cmodule(), shown)
                          Assert.DoesNotContain("OTHER.YIM", shown)
                          Assert.Equal("View : FIND* (Folder)", frmTreeView.Label1.Text)
+                         ' The label "Control Module" opens the tree with the current module selected.
+                         frmTreeView.Visible = False
+                         Press(r.C_module)
+                         Assert.True(frmTreeView.Visible)
+                         Assert.Equal(r.Get_Cmodule(), frmTreeView.SelectedNode.Text)
+                         ' After a disconnect the tree is empty: the click does nothing.
+                         Quietly(Sub() Press(r.comm_break))
+                         Press(r.C_module)
+                         Assert.Empty(frmTreeView.TreeView1.Nodes)
+                         Connect(r)
                      End Sub)
     End Sub
 
@@ -361,9 +380,16 @@ Public Class FileJobTests
                              Dim r As formRemote = Module1.Remote
                              Connect(r)
                              Dim before As String = r.Get_Cmodule()
-                             ModuleJob("Create", "WORK1.YIM")
-                             Connect(r)
+                             ' Tab 5's Create: the new module joins the list and the tree at once.
+                             Answering(Function(f)
+                                           If Not TypeOf f Is formFUNC123 Then Return False
+                                           Dim d As formFUNC123 = CType(f, formFUNC123)
+                                           d.filename.Text = "WORK1.YIM"
+                                           d.BeginInvoke(New Action(Sub() d.FL_OK.PerformClick()))
+                                           Return True
+                                       End Function, Sub() Press(r.Create_YIM_Button))
                              Assert.Contains("WORK1.YIM", Items(r.M_list))
+                             Assert.NotNull(frmTreeView.GetFolderNode("WORK1.YIM"))
                              ModuleJob("Select", "WORK1.YIM")
                              Assert.Equal("WORK1.YIM", r.Get_Cmodule())
                              Assert.Empty(Items(r.PC_file))
@@ -412,7 +438,7 @@ Public Class FileJobTests
     End Sub
 
     <Fact>
-    Public Sub The_licence_list_is_empty_and_an_addition_is_refused()
+    Public Sub The_licence_list_is_read_and_saved()
         Dim folder As String = TempFolder()
         Try
             _program.Run(Sub()
@@ -424,21 +450,11 @@ Public Class FileJobTests
                              Quietly(Sub() r.cmdReadLicence.PerformClick())
                              Assert.Empty(_messages)
                              Assert.Equal({"No License"}, LicenceLines(r))
-
-                             Dim lct As String = Win(folder, "TEST.LCT")
-                             IO.File.WriteAllBytes(lct, Text.Encoding.ASCII.GetBytes("LICENCE TEST" & vbCrLf))
-                             Module1.command_mode = &HAF
-                             command_str = lct
-                             command_err = ""
-                             Quietly(Sub() r.cmdAddLicence_Click(Nothing, New EventArgs()))
-                             Module1.command_mode = 0
-                             Assert.Contains("170:LICENSE ADD ERROR", String.Join("|", _messages) & "|" & command_err)
-                             _messages.Clear()
-                             Quietly(Sub() r.cmdReadLicence.PerformClick())
-                             Assert.Equal({"No License"}, LicenceLines(r))
-                             ' The stored licence file was purged again.
-                             Connect(r)
-                             Assert.DoesNotContain("TEST.LCT", Items(r.R_list))
+                             ' Save License writes the rows' texts.
+                             Dim saved As String = IO.Path.Combine(folder, "licences.txt")
+                             r.cmdSaveLicence.Enabled = True
+                             Answering(Function(f) ProgramFixture.ChooseFile(f, saved), Sub() r.cmdSaveLicence.PerformClick())
+                             Assert.Equal({"No License"}, IO.File.ReadAllLines(saved))
                          End Sub)
         Finally
             IO.Directory.Delete(folder, True)

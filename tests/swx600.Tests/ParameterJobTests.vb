@@ -132,26 +132,27 @@ Public Class ParameterJobTests
     End Sub
 
     <Fact>
-    Public Sub HD_To_Save_and_prm_load_execute_round_trip_through_a_prm_file()
-        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
-        IO.Directory.CreateDirectory(folder)
+    Public Sub Save_to_PC_then_Edit_Mode_loads_the_prm_file_and_Remote_Mode_gives_every_tab_back()
+        Dim folder As String = FileJobTests.TempFolder()
+        Dim messages As New List(Of String)
         Try
             WithSampleBlock(Sub(r)
+                                Dim prm As String = IO.Path.Combine(folder, "t.prm")
                                 Dim stored As String = M_ParaChr.Moto4K
-                                Module1.func62_file = folder
-                                Module1.File.Text1.Text = "t.prm"
-                                Assert.Equal(1, CInt(Module1.File.HD_To_Save()))
-                                Assert.Equal(128, IO.File.ReadAllLines(IO.Path.Combine(folder, "t.prm")).Length)
+                                ProgramFixture.Answering(messages, Function(f) ProgramFixture.ChooseFile(f, prm), Sub() r.HD_To_Save.PerformClick())
+                                Assert.Equal(128, IO.File.ReadAllLines(prm).Length)
 
                                 M_ParaChr.s_wdt = "0099"
-                                For i As Integer = 0 To 127
-                                    M_Para66(i) = New String("0"c, 66) & vbCrLf
-                                Next
-                                Module1.File.Text3.Text = folder & "\"
-                                Assert.Equal(1, CInt(Module1.File.prm_load_execute()))
+                                ProgramFixture.Answering(messages, Function(f) ProgramFixture.ChooseFile(f, prm), Sub() Module1.Option1(1).Checked = True,
+                                                         {"Change Edit Mode ?", "Load a parameter file?"})
                                 Assert.Equal(stored, M_ParaChr.Moto4K)
                                 Assert.Equal("10", r.WDT.Text)
                                 Assert.Equal("Edit Mode / t.prm", r.Text)
+                                Assert.False(r.SSTab1.TabPages(0).Enabled)
+                                ' Remote Mode reconnects and gives every tab back, the Interface tab too.
+                                ProgramFixture.Answering(messages, Function(f) False, Sub() Module1.Option1(0).Checked = True)
+                                Assert.True(r.SSTab1.TabPages(0).Enabled)
+                                Assert.True(r.SSTab1.TabPages(1).Enabled)
                             End Sub)
         Finally
             IO.Directory.Delete(folder, True)

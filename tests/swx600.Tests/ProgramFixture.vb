@@ -74,10 +74,10 @@ Public Class ProgramFixture
 
     ''' <summary>
     ''' Runs body on the program's thread while a timer there answers the dialogs: each message
-    ''' box gets OK and its text goes into messages; answer is offered each other new visible
-    ''' dialog until it returns True for it.
+    ''' box gets OK (Yes where its text is one of yes) and its text goes into messages; answer is
+    ''' offered each other new visible dialog until it returns True for it.
     ''' </summary>
-    Public Shared Sub Answering(ByVal messages As List(Of String), ByVal answer As Func(Of System.Windows.Forms.Form, Boolean), ByVal body As Action)
+    Public Shared Sub Answering(ByVal messages As List(Of String), ByVal answer As Func(Of System.Windows.Forms.Form, Boolean), ByVal body As Action, Optional ByVal yes As String() = Nothing)
         Dim handled As New HashSet(Of System.Windows.Forms.Form)
         Dim busy As Boolean = False
         Dim t As New System.Windows.Forms.Timer With {.Interval = 50}
@@ -88,7 +88,7 @@ Public Class ProgramFixture
                                        handled.Add(f)
                                        Dim field = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                                        messages.Add(CStr(field.GetValue(f)))
-                                       f.DialogResult = System.Windows.Forms.DialogResult.OK
+                                       f.DialogResult = If(yes IsNot Nothing AndAlso yes.Contains(messages.Last()), System.Windows.Forms.DialogResult.Yes, System.Windows.Forms.DialogResult.OK)
                                    ElseIf Not busy Then
                                        busy = True
                                        Try
@@ -107,6 +107,25 @@ Public Class ProgramFixture
             t.Dispose()
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Answers Mono's open or save file dialog (its DialogForm) with path; False for other forms.
+    ''' </summary>
+    Public Shared Function ChooseFile(ByVal d As System.Windows.Forms.Form, ByVal path As String) As Boolean
+        If d.GetType().Name <> "DialogForm" Then Return False
+        Dim all As New List(Of System.Windows.Forms.Control)
+        Dim pending As New Queue(Of System.Windows.Forms.Control)({d})
+        While pending.Count > 0
+            For Each c As System.Windows.Forms.Control In pending.Dequeue().Controls
+                all.Add(c)
+                pending.Enqueue(c)
+            Next
+        End While
+        all.First(Function(c) c.GetType() Is GetType(System.Windows.Forms.ComboBox) AndAlso c.Text = "").Text = path
+        Dim ok As System.Windows.Forms.Button = all.OfType(Of System.Windows.Forms.Button)().First(Function(b) b.Text = "Open" OrElse b.Text = "Save")
+        d.BeginInvoke(New Action(Sub() ok.PerformClick()))
+        Return True
+    End Function
 
     ''' <summary>Runs a step on the program's thread and waits for it.</summary>
     Public Sub Run(ByVal stepToRun As Action)
