@@ -222,7 +222,7 @@ err_date:
 	''' characters followed by hhmm. A prefix of "80" adds the offset and "00" subtracts it. Any
 	''' other prefix returns False.
 	''' </summary>
-	Private Function Get_WriterTime(ByRef intyear As Short, ByRef intmonth As Short, ByRef intday As Short, ByRef inttime As Short, ByRef intminute As Short) As Boolean
+	Friend Function Get_WriterTime(ByRef intyear As Short, ByRef intmonth As Short, ByRef intday As Short, ByRef inttime As Short, ByRef intminute As Short) As Boolean
 		Dim ret As Boolean
 		Dim i, j, k As Short
 		Dim sys_year As Short

@@ -532,8 +532,19 @@ Public Class remote_class12
         Return ok
     End Function
 
+    ' The current module, its version, the MP name and code and the current file, as the status
+    ' read shows them (C_module, Label29, MP_NM, CNT_CD, C_file).
     Public Function get_currentyim_info_swx610(ByRef cm_name As String, ByRef cm_ver As String, ByRef mp_name As String, ByRef prm_ver As String, ByRef current_file As String) As Boolean
-        Return Unsupported()
+        Dim info() As String = {"", "", "", "", ""}
+        Dim ok As Boolean = Job(&H28, Sub()
+                                          If Read_Block() = 1 Then info = New String() {Remote.Get_Cmodule(), Remote.Label29.Text, Remote.MP_NM.Text, Remote.CNT_CD.Text, Remote.C_file.Text}
+                                      End Sub)
+        cm_name = info(0)
+        cm_ver = info(1)
+        mp_name = info(2)
+        prm_ver = info(3)
+        current_file = info(4)
+        Return ok
     End Function
 
     ' FUNC AE: SD_Serial returns "" and leaves the number in SerialNo, or returns the error text.
@@ -637,8 +648,22 @@ Public Class remote_class12
         Return Job(&H102, Sub() Remote.F102_Exec(1, CInt(Val(data))))
     End Function
 
+    ' The writer time (FUNC CA2's) as formTime's Get_WriterTime works it out from the status read,
+    ' in set_programmer_time's form ("yyyy/MM/dd hh:mm").
     Public Function Get_Programmer_Time_swx610(ByRef programmer_time As String) As Boolean
-        Return Unsupported()
+        Dim time As String = ""
+        Dim ok As Boolean = Job(&HCA2, Sub()
+                                           Dim y, mo, d, h, mi As Short
+                                           If Read_Block() = 1 Then
+                                               If frmTime.Get_WriterTime(y, mo, d, h, mi) Then
+                                                   time = New Date(y, mo, d, h, mi, 0).ToString("yyyy/MM/dd HH:mm", Globalization.CultureInfo.InvariantCulture)
+                                               Else
+                                                   command_err = "129:Writer Time Error!"
+                                               End If
+                                           End If
+                                       End Sub)
+        programmer_time = time
+        Return ok
     End Function
 
     Public Function get_Subsystemver_swx610(ByRef Subsystemver As String) As Boolean
@@ -653,13 +678,18 @@ Public Class remote_class12
                           End Sub)
     End Function
 
-    ' FUNC CF2 / CF3: frmSerialSet's own write for cmd ("CF2" the hardware number, else the SD's).
+    ' FUNC CF2 / CF3: frmSerialSet's length check and own write for cmd ("CF2" the hardware number,
+    ' else the SD's).
     Public Function Set_SerialNumber_swx610(ByVal cmd As String, ByVal serial_no As String) As Boolean
         Dim code As Short = &HCF3
         If cmd = "CF2" Then code = &HCF2
         Return Job(code, Sub()
                              Dim formSerial As New frmSerialSet(cmd)
-                             formSerial.SetSerialNumber_CFx(serial_no)
+                             If Len(serial_no) <> 10 Then
+                                 command_err = "Serial Number Length Error."
+                             Else
+                                 formSerial.SetSerialNumber_CFx(serial_no)
+                             End If
                          End Sub)
     End Function
 

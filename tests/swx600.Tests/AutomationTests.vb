@@ -215,6 +215,9 @@ Public Class AutomationTests
             ' Loaded and deleted at the device's file prompts; a name it does not list is not found.
             Assert.True(_e.file_load_swx610("NOTE.TXT"), _a.LastError())
             Assert.True(_a.Trace().Exists(Function(l) l.Contains("U0F1 -> [C]")))
+            Dim cm_name As String = "", cm_ver As String = "", mp_name As String = "", prm_ver As String = "", current As String = ""
+            Assert.True(_e.get_currentyim_info_swx610(cm_name, cm_ver, mp_name, prm_ver, current), _a.LastError())
+            Assert.Equal({"DEFAULT.YIM", "1.00", "STANDIN-MP", "SI-FLASH128", "NOTE.TXT"}, {cm_name, cm_ver, mp_name, prm_ver, current})
             Assert.True(_e.START_file_purge_swx610("NOTE.TXT"), _a.LastError())
             Assert.True(_a.Trace().Exists(Function(l) l.Contains("U0F3 -> [C]")))
             Assert.False(_e.file_load_swx610("NOTE.TXT"))
@@ -279,6 +282,8 @@ Public Class AutomationTests
     <Fact>
     Public Sub Service_values_are_set_and_read_back()
         Assert.True(_e.Set_SerialNumber_swx610("CF3", "SD87654321"), _a.LastError())
+        Assert.False(_e.Set_SerialNumber_swx610("CF3", "SD876"))
+        Assert.Equal("Serial Number Length Error.", _a.LastError())
         Dim serial As String = ""
         Assert.True(_e.get_sd_serial_swx610(serial), _a.LastError())
         Assert.Equal("SD87654321", serial)
@@ -286,6 +291,12 @@ Public Class AutomationTests
         Dim level As String = ""
         Assert.True(_e.DIO_Get_Inport_Level_Exec_swx610("3", level), _a.LastError())
         Assert.Equal("1", level)
+        Assert.False(_e.DIO_Set_Outport_Level_Exec_swx610("8", "1"))
+        Assert.Equal("400:INVALID OUTPORT", _a.LastError())
+        Assert.True(_e.set_programmer_time_swx610("2031/12/31 23:59"), _a.LastError())
+        Dim time As String = ""
+        Assert.True(_e.Get_Programmer_Time_swx610(time), _a.LastError())
+        Assert.Equal("2031/12/31 23:59", time)
         Dim delay As String = ""
         Assert.True(_e.Func131_Exec_swx610(50, delay), _a.LastError())
         Assert.True(_e.Func130_Exec_swx610(delay), _a.LastError())
