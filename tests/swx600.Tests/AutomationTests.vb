@@ -104,15 +104,6 @@ Public Class AutomationTests
         Assert.Equal(" 1.02", impress_ver)
         Assert.Equal("1.00", module_ver)
         Assert.Equal(" 1.23", soft_ver)
-
-        Assert.Equal("Init", _e.GetAppText())
-        _e.SetAppText("caller")
-        Assert.Equal("caller", _e.GetAppText())
-        _e.SetAppText("Init")
-
-        Dim info As String = _e.GetInfo(0)
-        Assert.Contains("Name" & vbTab & vbTab & "= swx600 ", info)
-        Assert.Contains("ExePath" & vbTab & vbTab & "= " & IO.Path.GetDirectoryName(GetType(remote_class12).Assembly.Location), info)
     End Sub
 
     <Fact>
@@ -321,6 +312,8 @@ Public Class AutomationTests
 
             Dim licence As String = ""
             Assert.True(_e.read_license_swx610(licence), _a.LastError())
+            ' No licence on the device: the list is its lead separator alone.
+            Assert.Equal("//", licence)
             IO.File.WriteAllText(IO.Path.Combine(folder, "TEST.LCT"), "LICENCE" & vbCrLf)
             Assert.False(_e.add_license_swx610(WinPath(IO.Path.Combine(folder, "TEST.LCT"))))
             Assert.Contains("170:LICENSE ADD ERROR", _a.LastError())

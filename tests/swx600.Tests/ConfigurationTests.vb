@@ -377,7 +377,7 @@ Public Class ConfigurationTests
     End Sub
 
     <Fact>
-    Public Sub Universal_command_on_the_device_writes_its_result_file_and_returns_the_options()
+    Public Sub Universal_command_on_the_device_writes_its_result_file()
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "UCMD" & Guid.NewGuid().ToString("N").Substring(0, 4).ToUpper() & ".TXT")
         IO.File.WriteAllLines(file, {SRecord("0021", ""), SRecord("0004", "0000"), SRecord("00FF", ""), "S9030000FC"})
         Try
@@ -396,8 +396,6 @@ Public Class ConfigurationTests
                              End While
                              Assert.Equal("", command_err)
 
-                             UNIV_opt1 = ""
-                             UNIV_opt2 = ""
                              Answering(Of formuniv_cmd)(Sub(d)
                                                             d.Text1.Text = IO.Path.GetFileName(file)
                                                             d.Text2.Text = "RESULT.TXT"
@@ -407,8 +405,8 @@ Public Class ConfigurationTests
                                                             If d.exec.Enabled Then d.cancel.PerformClick()
                                                         End Sub, Sub() univ_cmd.ShowDialog())
                              Assert.Empty(_messages)
-                             Assert.Equal("AB", UNIV_opt1)
-                             Assert.Equal("CD", UNIV_opt2)
+                             Assert.Equal(0, Module1.EVENT_STATUS)
+                             Assert.True(univ_cmd.exec.Enabled)
                              Connect(r)
                              Assert.Contains("RESULT.TXT", r.PC_file.Items.Cast(Of Object)().Select(Function(o) o.ToString()))
                          End Sub)

@@ -13,10 +13,10 @@ Public Class ConnectionTests
     Public Sub Communication_test_reads_the_device_and_disconnect_closes_the_link()
         _program.Run(Sub()
                          Dim r As formRemote = Module1.Remote
-                         ' 40 is the automation com_check's mode: no "Connected" box.
-                         Module1.command_mode = 40
-                         Assert.Equal(1S, r.COMM_TEST_GO())
-                         Module1.command_mode = 0
+                         Dim messages As New List(Of String)
+                         r.SSTab1.SelectedIndex = 0
+                         ProgramFixture.Answering(messages, Function(f) False, Sub() r.Comm_Test.PerformClick())
+                         Assert.Equal({"Connected to NETIMPRESS."}, messages)
                          Assert.Equal(WinSock.sckConnected, r.WinSock1(Module1.socket_no).CtlState)
                          Assert.Equal(0S, r.Comm_Err)
                          Assert.Equal("STANDIN FLASH 128K", r.MCU_NM.Text)

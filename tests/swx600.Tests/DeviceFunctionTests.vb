@@ -289,34 +289,12 @@ Public Class DeviceFunctionTests
                              ' A binary file goes to the buffer I/O area's first address (FUNC F5).
                              Dim binAt As Long = CLng("&H" & r.F_F5_F.Text)
 
-                             Dim saved As formFile = Module1.File
-                             Try
-                                 For Each name As String In {"small.hex", "small.bin"}
-                                     ' As FUNC_41_Click and the file choice leave it.
-                                     Module1.command_mode = -1
-                                     File_ACT = "FUNC 41"
-                                     Module1.File = New formFile
-                                     Module1.File.Text3.Text = folder & "\"
-                                     Module1.File.Text1.Text = name
-                                     Dim result As Short = 0
-                                     Answering(Function(f) False, Sub() result = Module1.File.FUNC41_EXECUTE())
-                                     Module1.command_mode = 0
-                                     Assert.Equal(1S, result)
-                                 Next
-                                 Module1.command_mode = -1
-                                 File_ACT = "FUNC 42"
-                                 Module1.File = New formFile
-                                 Module1.File.Text3.Text = folder & "\"
-                                 Module1.File.Text1.Text = "up.hex"
-                                 Dim uploaded As Short = 0
-                                 Answering(Function(f) False, Sub() uploaded = Module1.File.FUNC42_EXECUTE())
-                                 Module1.command_mode = 0
-                                 Assert.Equal(1S, uploaded)
-                             Finally
-                                 Module1.command_mode = 0
-                                 File_ACT = ""
-                                 Module1.File = saved
-                             End Try
+                             _messages.Clear()
+                             For Each name As String In {"small.hex", "small.bin"}
+                                 Answering(Function(f) ProgramFixture.ChooseFile(f, IO.Path.Combine(folder, name)), Sub() r.FUNC_41.PerformClick())
+                             Next
+                             Answering(Function(f) ProgramFixture.ChooseFile(f, IO.Path.Combine(folder, "up.hex")), Sub() r.FUNC_42.PerformClick())
+                             Assert.Equal(0, CInt(Module1.command_mode))
                              Assert.Empty(_messages)
 
                              Dim mem As Dictionary(Of Long, Byte) = HexBytes(IO.Path.Combine(folder, "up.hex"))

@@ -69,6 +69,5 @@ Public Class TcpClientHandlerTests
         failed = False
         sock.SendData("@")
         Assert.True(failed)
-        sock.ConfigureOsKeepAlive(True, 60000, 60000)
     End Sub
 End Class
