@@ -477,6 +477,17 @@ Module Module1
             ' ESC to previous form
             Remote.tab_stop()
 
+            ' Mono makes each message box an owned form of the window whose message loop shows it
+            ' (a dialog's own while the dialog is up) and disposes neither. A form finalized while
+            ' it still owns its boxes lays itself out on the finalizer thread, where its fonts may
+            ' be gone already, and the program dies: each form lets its boxes go when it closes.
+            AddHandler Application.Idle, Sub()
+                                             For Each f As Form In Application.OpenForms
+                                                 RemoveHandler f.FormClosed, AddressOf Boxes_Go
+                                                 AddHandler f.FormClosed, AddressOf Boxes_Go
+                                             Next
+                                         End Sub
+
             ' Blocks until Remote closes; only then is Remote disposed and cleared.
             Application.Run(Remote)
 
@@ -486,6 +497,12 @@ Module Module1
         End If
 
 
+    End Sub
+
+    Private Sub Boxes_Go(ByVal sender As Object, ByVal e As FormClosedEventArgs)
+        For Each box As Form In CType(sender, Form).OwnedForms
+            CType(sender, Form).RemoveOwnedForm(box)
+        Next
     End Sub
 
     ''' <summary>

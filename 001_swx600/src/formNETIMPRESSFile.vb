@@ -350,9 +350,10 @@ Friend Class formNETIMPRESSFile
                         rcount = rptbl.Length
                         tyube = ""
 
-                        ' A "%" in the header text means the device sent an error. The message
-                        ' shown is the text before the "%".
-                        If InStr(W_BL2, "%") <> 0 Then
+                        ' A "%" in the header text (up to its LF: data may follow in the same
+                        ' read) means the device sent an error. The message shown is the text
+                        ' before the "%".
+                        If InStr(Split(W_BL2, vbLf)(0), "%") <> 0 Then
                             ret = Send(1, "@")
                             If command_mode > 1 Then
                                 command_err = Microsoft.VisualBasic.Left(W_BL2, InStr(W_BL2, "%") - 1)

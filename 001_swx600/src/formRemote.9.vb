@@ -506,9 +506,10 @@ Reset_Cm_Send:
         wa_page_no = 0
         ' 前０２＋データ　＋　後　＋　ＣＲＬＦ
         While Not EOF(1)
+            ' The last piece shrinks the buffer to the bytes left, as in File_bin_Send: a read past
+            ' the end of the file fails.
+            If bin_len < 1024 Then ReDim work(bin_len - 1)
             FileGet(1, work)
-            ' Only the first bin_len bytes of the last read are new, and the rest of work still
-            ' holds the previous chunk. That is why the loop stops at wa_send_num.
             If bin_len > 1024 Then
                 wa_send_num = 1024
             Else

@@ -242,7 +242,7 @@ Partial Public Class Device
             Case "V0" : result = UniversalCommand(args)
             Case "U043", "U4D0", "U045", "U049", "U4D2", "U046" : StartFileTransfer(code)
             Case "U971", "U972", "U0B0", "U0B1", "U0B2", "U0B3", "U0FE", "U0FF", "U0F8", "U0F7", "U0F9", "U0FC", "UCBB", "U0AF", "UCA6" : result = FileCommand(code, args)
-            Case "UCA3", "UCA4", "UCA5", "U04A", "U4D3", "U04C" : result = FileCommand(code, args)
+            Case "UCA3", "UCA4", "UCA5", "U04A", "U4D3", "U04C", "U0BC", "U0BD" : result = FileCommand(code, args)
             Case "U0B8" : result = StartYimSave(args)
             Case "V8", "V9", "VC", "VD", "VE", "VF"
                 ' The chip takes time: the result comes after the echo, not with it.
@@ -474,7 +474,13 @@ Partial Public Class Device
     End Sub
 
     Private Sub EndTransfer(result As String, nextMode As Mode)
-        reply.Append(result)
+        If transferCode = "U061" Then
+            ' The block is checked and stored first: the answer comes after the echo, not with it.
+            pendingText = result
+            pendingDue = DateTime.UtcNow.AddMilliseconds(FunctionDelayMs)
+        Else
+            reply.Append(result)
+        End If
         Trace(transferCode & " -> " & Brief(result) & If(loadedBytes > 0, " (" & loadedBytes & " bytes)", ""))
         inMode = nextMode
         typed.Clear()

@@ -15,6 +15,7 @@ Partial Public Class Device
     ' log files: name -> lines; each function run is a line of the newest log file
     Private ReadOnly logFiles As New Dictionary(Of String, List(Of String))(StringComparer.OrdinalIgnoreCase)
     Private logNumber As Integer = 0
+    Private ymnFile As String = ""     ' the .YMN root file U0BC chose, the one U0BD executes
 
     ' the file transfer that runs (U043/U4D0/U045 hex records, U049/U4D2/U046 binary)
     Private fileCode As String
@@ -115,6 +116,13 @@ Partial Public Class Device
             Case "UCA4"
                 If Not logFiles.ContainsKey(args) Then Return Fail(200, "FILE NOT FOUND")
                 r = FileReply(args, LogBytes(args))
+            Case "U0BC"
+                If Not rootStore.ContainsKey(args) Then Return Fail(200, "FILE NOT FOUND")
+                ymnFile = args
+                r = Done
+            Case "U0BD"
+                If Not rootStore.ContainsKey(ymnFile) Then Return Fail(200, "FILE NOT FOUND")
+                r = Done
             Case Else : Return Nothing
         End Select
         SyncLists()

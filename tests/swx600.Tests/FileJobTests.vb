@@ -128,8 +128,7 @@ Public Class FileJobTests
             _program.Run(Sub()
                              Dim r As formRemote = Module1.Remote
                              Connect(r)
-                             ' No "%" in the data: the program takes one in the first part of the reply for an error.
-                             Dim data As Byte() = Enumerable.Range(0, 3000).Select(Function(i) CByte((i * 13) And 255)).Where(Function(b) b <> 37).ToArray()
+                             Dim data As Byte() = Enumerable.Range(0, 3000).Select(Function(i) CByte((i * 13) And 255)).ToArray()
                              IO.File.WriteAllBytes(Win(folder, "upme.bin"), data)
                              Assert.Equal(1S, Download(Win(folder, "upme.bin"), False))
                              Dim back As String = Win(folder, "back")
@@ -217,26 +216,30 @@ Public Class FileJobTests
             _program.Run(Sub()
                              Dim r As formRemote = Module1.Remote
                              Connect(r)
-                             Dim data As Byte() = Enumerable.Range(0, 2000).Select(Function(i) CByte((i * 3) And 255)).Where(Function(b) b <> 37).ToArray()
-                             IO.File.WriteAllBytes(Win(folder, "CTRL.BIN"), data)
-                             ' As Command6's and Command10's dialogs leave them.
-                             Quietly(Sub()
-                                         Module1.command_mode = -1
-                                         File_ACT = "FUNC 45"
-                                         Module1.File = New formFile
-                                         Module1.File.Text3.Text = folder & "\"
-                                         Module1.File.Text1.Text = "CTRL.BIN"
-                                         Module1.File.FUNC45_EXECUTE()
-                                         File_ACT = "FUNC 4B"
-                                         Module1.File.Text1.Text = "BACK"
-                                         func4B_file = folder
-                                         NETIMPRESSFile = New formNETIMPRESSFile
-                                         NETIMPRESSFile.File_RW_Click(Nothing, New EventArgs())
-                                         File_ACT = ""
-                                         Module1.command_mode = 0
-                                     End Sub)
-                             Assert.Empty(_messages)
-                             Assert.Equal(data, IO.File.ReadAllBytes(Win(folder, "BACK.CM")))
+                             Dim data As Byte() = Enumerable.Range(0, 2500).Select(Function(i) CByte((i * 3) And 255)).ToArray()
+                             ' A .BIN file goes as binary (Cm_Bin_Send), any other as hex records (Cm_Send).
+                             For Each name As String In {"CTRL.BIN", "CTRL.CM"}
+                                 IO.File.WriteAllBytes(Win(folder, name), data)
+                                 ' As Command6's and Command10's dialogs leave them.
+                                 Quietly(Sub()
+                                             Module1.command_mode = -1
+                                             File_ACT = "FUNC 45"
+                                             Module1.File = New formFile
+                                             Module1.File.Text3.Text = folder & "\"
+                                             Module1.File.Text1.Text = name
+                                             Module1.File.FUNC45_EXECUTE()
+                                             File_ACT = "FUNC 4B"
+                                             Module1.File.Text1.Text = "BACK"
+                                             func4B_file = folder
+                                             NETIMPRESSFile = New formNETIMPRESSFile
+                                             NETIMPRESSFile.File_RW_Click(Nothing, New EventArgs())
+                                             File_ACT = ""
+                                             Module1.command_mode = 0
+                                         End Sub)
+                                 Assert.Empty(_messages)
+                                 Assert.Equal(data, IO.File.ReadAllBytes(Win(folder, "BACK.CM")))
+                                 IO.File.Delete(Win(folder, "BACK.CM"))
+                             Next
                          End Sub)
         Finally
             IO.Directory.Delete(folder, True)
@@ -250,7 +253,7 @@ Public Class FileJobTests
             _program.Run(Sub()
                              Dim r As formRemote = Module1.Remote
                              Connect(r)
-                             IO.File.WriteAllBytes(Win(folder, "root1.dat"), {7, 7, 1})
+                             IO.File.WriteAllBytes(Win(folder, "root1.dat"), {7, 37, 1})
                              IO.File.WriteAllBytes(Win(folder, "root2.dat"), {7, 7, 2})
                              Assert.Equal(1S, Download(Win(folder, "root1.dat"), True))
                              Assert.Equal(1S, Download(Win(folder, "root2.dat"), True))
@@ -265,7 +268,7 @@ Public Class FileJobTests
                                            d.BeginInvoke(New Action(Sub() d.File_RW_Click(Nothing, New EventArgs())))
                                            Return True
                                        End Function, Sub() Press(r.R_save))
-                             Assert.Equal(New Byte() {7, 7, 1}, IO.File.ReadAllBytes(Win(back, "ROOT1.DAT")))
+                             Assert.Equal(New Byte() {7, 37, 1}, IO.File.ReadAllBytes(Win(back, "ROOT1.DAT")))
                              ' R_purge: the name shown is the list's selection; OK asks first.
                              r.R_list.SelectedIndex = r.R_list.Items.IndexOf("ROOT2.DAT")
                              _messages.Clear()
@@ -283,6 +286,31 @@ Public Class FileJobTests
                              Assert.Equal("Control File All Purge ?", _messages(0))
                              Connect(r)
                              Assert.Empty(Items(r.R_list))
+                         End Sub)
+        Finally
+            IO.Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Execute_YMN_runs_the_chosen_root_file()
+        Dim folder As String = TempFolder()
+        Try
+            _program.Run(Sub()
+                             Dim r As formRemote = Module1.Remote
+                             Connect(r)
+                             IO.File.WriteAllBytes(Win(folder, "run.ymn"), {65, 13, 10})
+                             Assert.Equal(1S, Download(Win(folder, "run.ymn"), True))
+                             _messages.Clear()
+                             Answering(Function(f)
+                                           If Not TypeOf f Is formYMN_exec Then Return False
+                                           Dim d As formYMN_exec = CType(f, formYMN_exec)
+                                           d.List1.SelectedItem = "RUN.YMN"
+                                           d.BeginInvoke(New Action(Sub() d.OK.PerformClick()))
+                                           Return True
+                                       End Function, Sub() Press(r.exec_ymn))
+                             Assert.Empty(_messages)
+                             Assert.Equal(0, CInt(Module1.command_mode))
                          End Sub)
         Finally
             IO.Directory.Delete(folder, True)

@@ -159,6 +159,30 @@ Public Class ParameterJobTests
     End Sub
 
     <Fact>
+    Public Sub OK_sends_an_edited_Basic_field_every_time()
+        _program.Run(Sub()
+                         Dim r As formRemote = Module1.Remote
+                         Dim messages As New List(Of String)
+                         Module1.command_mode = 40
+                         Assert.Equal(1S, r.COMM_TEST_GO())
+                         Module1.command_mode = 0
+                         iEDIT = 0
+                         r.SSTab1.SelectedIndex = 1
+                         Dim last As String = r.F_F0_L.Text
+                         ' Six sends, the last one putting the area back: each answer comes a while after the echo.
+                         For i As Integer = 5 To 0 Step -1
+                             Dim sent As String = Hex(CLng("&H" & last) - i).PadLeft(8, "0"c)
+                             r.F_F0_L.Text = sent
+                             messages.Clear()
+                             ProgramFixture.Answering(messages, Function(f) False, Sub() r.ALL_SEND.PerformClick())
+                             Assert.Equal({"Set parameter to NETIMPRESS."}, messages)
+                             Assert.Equal(0, CInt(iEDIT))
+                             Assert.Equal(sent, r.F_F0_L.Text)
+                         Next
+                     End Sub)
+    End Sub
+
+    <Fact>
     Public Sub CAN_Para_set_shows_the_CAN_bit_timing_of_the_block()
         WithSampleBlock(Sub(r)
                             ' Tseg1 - 2, Tseg2 - 1, SJW - 1, prescaler - 1.
