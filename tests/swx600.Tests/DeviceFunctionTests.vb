@@ -290,11 +290,13 @@ Public Class DeviceFunctionTests
                              Dim binAt As Long = CLng("&H" & r.F_F5_F.Text)
 
                              _messages.Clear()
+                             r.SSTab1.SelectedIndex = 5
                              For Each name As String In {"small.hex", "small.bin"}
                                  Answering(Function(f) ProgramFixture.ChooseFile(f, IO.Path.Combine(folder, name)), Sub() r.FUNC_41.PerformClick())
                              Next
                              Answering(Function(f) ProgramFixture.ChooseFile(f, IO.Path.Combine(folder, "up.hex")), Sub() r.FUNC_42.PerformClick())
                              Assert.Equal(0, CInt(Module1.command_mode))
+                             r.SSTab1.SelectedIndex = 1
                              Assert.Empty(_messages)
 
                              Dim mem As Dictionary(Of Long, Byte) = HexBytes(IO.Path.Combine(folder, "up.hex"))

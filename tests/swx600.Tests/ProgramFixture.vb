@@ -109,7 +109,9 @@ Public Class ProgramFixture
     End Sub
 
     ''' <summary>
-    ''' Answers Mono's open or save file dialog (its DialogForm) with path; False for other forms.
+    ''' Answers Mono's open or save file dialog (its DialogForm) with path: types it and presses
+    ''' Open or Save. Always False, so that it is offered again while the dialog stays open: a press
+    ''' that comes before the dialog's modal loop runs is lost.
     ''' </summary>
     Public Shared Function ChooseFile(ByVal d As System.Windows.Forms.Form, ByVal path As String) As Boolean
         If d.GetType().Name <> "DialogForm" Then Return False
@@ -121,10 +123,10 @@ Public Class ProgramFixture
                 pending.Enqueue(c)
             Next
         End While
-        all.First(Function(c) c.GetType() Is GetType(System.Windows.Forms.ComboBox) AndAlso c.Text = "").Text = path
+        all.First(Function(c) c.GetType() Is GetType(System.Windows.Forms.ComboBox) AndAlso (c.Text = "" OrElse c.Text = path)).Text = path
         Dim ok As System.Windows.Forms.Button = all.OfType(Of System.Windows.Forms.Button)().First(Function(b) b.Text = "Open" OrElse b.Text = "Save")
         d.BeginInvoke(New Action(Sub() ok.PerformClick()))
-        Return True
+        Return False
     End Function
 
     ''' <summary>Runs a step on the program's thread and waits for it.</summary>
