@@ -36,7 +36,7 @@ Partial Friend Class formRemote
 	End Sub
 
 	Public Sub CRTset_Target1()
-		Dim i As Integer
+		Dim i, j As Integer
 		Dim first As Int64
 		Dim wk As String
 
@@ -78,6 +78,20 @@ Partial Friend Class formRemote
 		Ram_disk_faddr.Text = VB.Right("00000000" & Hex(CInt64("&H" & M_ParaChr.s_ram_disk_first) + first), 8)
 		Ram_disk_size.Text = VB.Right("00000000" & Hex(CInt64("&H" & M_ParaChr.s_ram_disk_size)), 8)
 
+		' The interfaces in s_tgt_mode's order (0 CSI, 1 UART, 2 HCAN), each with its list of the
+		' block's rates (16 characters of text as hex pairs each, an empty one ends the list); the
+		' rates chosen for CSI and UART are indexes into that list. HCAN's has no field.
+		If TgtInterfaceType.Items.Count = 0 Then TgtInterfaceType.Items.AddRange(New Object() {"CSI", "UART", "HCAN", "CAN", "CAN-FD"})
+		For j = 0 To 2
+			TgtBaudRateList(j).Items.Clear()
+			For i = 0 To MAX_BAUD_LIST - 1
+				wk = ByteToMoji(M_ParaChr.baudrate_list(i))
+				If wk = "" Then Exit For
+				TgtBaudRateList(j).Items.Add(wk)
+			Next i
+		Next j
+		InterfaceBaudRateList_0.SelectedIndex = Val(M_ParaChr.s_tgt_csi_baud)
+		InterfaceBaudRateList_1.SelectedIndex = Val(M_ParaChr.s_tgt_uart_baud)
 		TgtInterfaceType.SelectedIndex = Val(M_ParaChr.s_tgt_if)
 		' An unchanged index raises no SelectedIndexChanged, so the CAN timing is shown here too.
 		Select Case TgtInterfaceType.SelectedItem
@@ -180,6 +194,14 @@ Partial Friend Class formRemote
 		If TgtInterfaceType.Items.Count < Val(M_ParaChr.s_tgt_if) + 1 Then
 		Else
 			M_ParaChr.s_tgt_if = VB.Right("0000" & Trim(Str(TgtInterfaceType.SelectedIndex)), 4)
+		End If
+		If InterfaceBaudRateList_0.Items.Count < Val(M_ParaChr.s_tgt_csi_baud) + 1 Then
+		Else
+			M_ParaChr.s_tgt_csi_baud = VB.Right("0000" & Trim(Str(InterfaceBaudRateList_0.SelectedIndex)), 4)
+		End If
+		If InterfaceBaudRateList_1.Items.Count < Val(M_ParaChr.s_tgt_uart_baud) + 1 Then
+		Else
+			M_ParaChr.s_tgt_uart_baud = VB.Right("0000" & Trim(Str(InterfaceBaudRateList_1.SelectedIndex)), 4)
 		End If
 		' The CAN timing goes where CAN_Para_set reads it.
 		temp1 = M_ParaChr.s_tgt_define1

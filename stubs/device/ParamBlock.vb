@@ -20,7 +20,9 @@ Public Class ParamBlock
         "curfile_time:4 reserv011:4 out_first:8 out_last:8 reserv02:40 tgt_define2:32 mem_type:8 " &
         "rom_config1:112 block_reserve:8 erase_block:224 tgt_if:4 tgt_uart_baud:4 tgt_csi_baud:4 " &
         "tgt_tvcc_threshold:4 tgt_freq:4 tgt_channel:4 tgt_erase_init:4 tgt_tvcc_th2:4 tgt_reset:4 " &
-        "tgt_mode:4 prm_str:256 wdt:4 reserv04:724 current_file2:520"
+        "tgt_mode:4 prm_str:256 wdt:4 reserv04:724 current_file2:520 reserve05:504 tgt_define3:128 " &
+        "ram_disk_first:8 ram_disk_size:8 reserve06:880 probe_name:96 probe_tgt_if:2 reserve07:30 " &
+        "baudrate_list:3456"
 
     Private Shared ReadOnly fieldPos As New Dictionary(Of String, Integer)
     Private Shared ReadOnly fieldWidth As New Dictionary(Of String, Integer)
@@ -37,7 +39,8 @@ Public Class ParamBlock
     End Sub
 
     ' Defaults: a 128 KB buffer at address 0 whose whole range is both the device function area
-    ' (FUNC 0) and the buffer I/O area (FUNC F5); Intel HEX output, load-data check on.
+    ' (FUNC 0) and the buffer I/O area (FUNC F5); Intel HEX output, load-data check on; a list of
+    ' baud rates (text, 8 characters each) with the target on interface 1 (UART) at entry 4.
     Public Sub New()
         block = New String("0"c, Chars).ToCharArray()
         SetText("mcu", "STANDIN FLASH 128K")
@@ -56,6 +59,9 @@ Public Class ParamBlock
         SetField("buffer_ram_initial_mode", "00")
         SetField("ldata_chk", "00")
         SetField("hst_data_format", "0000")
+        SetText("baudrate_list", String.Concat(Array.ConvertAll({"9600", "19200", "38400", "57600", "115200", "250000", "500000", "1000000"}, Function(r) r.PadRight(8, ChrW(0)))))
+        SetField("tgt_if", "0001")
+        SetField("tgt_uart_baud", "0004")
     End Sub
 
     Public Function GetField(name As String) As String

@@ -81,6 +81,37 @@ Public Class ParameterJobTests
                         End Sub)
     End Sub
 
+    ' Refresh connects; OK sends the Target 1 tab (the stand-in's zero TVcc, clock and WDT would
+    ' fail CHK_Tgt1) and Refresh reads it back. Then CAN with a preset rate shows its timing.
+    <Fact>
+    Public Sub Target1_interface_and_rate_sent_with_OK_come_back_after_Refresh()
+        Dim messages As New List(Of String)
+        _program.Run(Sub()
+                         Dim r As formRemote = Module1.Remote
+                         ProgramFixture.Answering(messages, Function(f) False, Sub() r.Command8.PerformClick())
+                         r.SSTab1.SelectedIndex = 2
+                         r.TVcc.Text = "3.3"
+                         r.MCU_Freq.Text = "12"
+                         r.WDT.Text = "10"
+                         r.TgtInterfaceType.SelectedItem = "CSI"
+                         r.InterfaceBaudRateList_0.SelectedItem = "38400"
+                         ProgramFixture.Answering(messages, Function(f) False, Sub() r.ALL_SEND.PerformClick())
+                         ProgramFixture.Answering(messages, Function(f) False, Sub() r.Command8.PerformClick())
+                         r.SSTab1.SelectedIndex = 2
+                         Assert.Equal("CSI", r.TgtInterfaceType.Text)
+                         Assert.Equal("38400", r.InterfaceBaudRateList_0.Text)
+
+                         r.TgtInterfaceType.SelectedItem = "CAN"
+                         Assert.True(r.CANFrame.Visible)
+                         r.CAN_BaudRate_1.SelectedItem = "500Kbps"
+                         r.Sampling_1.SelectedItem = "75%"
+                         Assert.Equal("15", r.S_Tseg1_Pra.Text)
+                         Assert.Equal("5", r.S_Tseg2_Pra.Text)
+                         Assert.Equal("4", r.S_Prescaler_Pra.Text)
+                         r.CANCEL.PerformClick()
+                     End Sub)
+    End Sub
+
     <Fact>
     Public Sub Fields_edited_on_tab_2_reach_the_block()
         WithSampleBlock(Sub(r)
