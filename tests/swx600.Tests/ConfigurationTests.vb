@@ -444,7 +444,7 @@ Public Class ConfigurationTests
                              Dim r As formRemote = Module1.Remote
                              Connect(r)
                              Updating(r, Sub()
-                                             ProgramFixture.Answering(_messages, Function(d) ProgramFixture.ChooseFile(d, file), Sub() r.cmdFirmUpdate.PerformClick())
+                                             Answering(Of Form)(Sub(d) ProgramFixture.ChooseFile(d, file), Sub() r.cmdFirmUpdate.PerformClick())
                                          End Sub)
                              Assert.Empty(_messages)
                              Assert.Equal(IO.Path.GetDirectoryName(file), update_file)
@@ -469,14 +469,14 @@ Public Class ConfigurationTests
                              Dim r As formRemote = Module1.Remote
                              Connect(r)
                              command_err = ""
-                             ProgramFixture.Answering(_messages, Function(d) ProgramFixture.ChooseFile(d, file), Sub() r.cmdProbeUpdate.PerformClick())
+                             Answering(Of Form)(Sub(d) ProgramFixture.ChooseFile(d, file), Sub() r.cmdProbeUpdate.PerformClick())
                              Assert.Equal("", command_err)
                              Assert.Empty(_messages)
                              ' The update leaves the window's jobs interactive: Add License asks first.
                              Connect(r)
                              r.SSTab1.SelectedIndex = 4
                              r.cmdAddLicence.Enabled = True
-                             ProgramFixture.Answering(_messages, Function(d) ProgramFixture.ChooseFile(d, lct), Sub() r.cmdAddLicence.PerformClick())
+                             Answering(Of Form)(Sub(d) ProgramFixture.ChooseFile(d, lct), Sub() r.cmdAddLicence.PerformClick())
                              Assert.Equal("License Addition ?", _messages(0))
                              Assert.Contains("170:LICENSE ADD ERROR", String.Join("|", _messages))
                          End Sub)

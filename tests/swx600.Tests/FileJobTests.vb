@@ -481,6 +481,8 @@ Public Class FileJobTests
                              ' Save License writes the rows' texts.
                              Dim saved As String = IO.Path.Combine(folder, "licences.txt")
                              r.cmdSaveLicence.Enabled = True
+                             ' The dialog starts in the folder used last (else Mono's Desktop, missing here).
+                             Module1.licence_text = folder
                              Answering(Function(f) ProgramFixture.ChooseFile(f, saved), Sub() r.cmdSaveLicence.PerformClick())
                              Assert.Equal({"No License"}, IO.File.ReadAllLines(saved))
                          End Sub)

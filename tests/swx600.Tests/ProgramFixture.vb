@@ -108,13 +108,15 @@ Public Class ProgramFixture
         End Try
     End Sub
 
+    Private Shared ReadOnly _pressing As New HashSet(Of System.Windows.Forms.Form)
+
     ''' <summary>
     ''' Answers Mono's open or save file dialog (its DialogForm) with path: types it and presses
-    ''' Open or Save. Always False, so that it is offered again while the dialog stays open: a press
-    ''' that comes before the dialog's modal loop runs is lost.
+    ''' Open or Save. Always False, so the press is made again while the dialog stays open (Mono
+    ''' can lose one made as the dialog comes up), but never while the last one still runs.
     ''' </summary>
     Public Shared Function ChooseFile(ByVal d As System.Windows.Forms.Form, ByVal path As String) As Boolean
-        If d.GetType().Name <> "DialogForm" Then Return False
+        If d.GetType().Name <> "DialogForm" OrElse _pressing.Contains(d) Then Return False
         Dim all As New List(Of System.Windows.Forms.Control)
         Dim pending As New Queue(Of System.Windows.Forms.Control)({d})
         While pending.Count > 0
@@ -125,7 +127,11 @@ Public Class ProgramFixture
         End While
         all.First(Function(c) c.GetType() Is GetType(System.Windows.Forms.ComboBox) AndAlso (c.Text = "" OrElse c.Text = path)).Text = path
         Dim ok As System.Windows.Forms.Button = all.OfType(Of System.Windows.Forms.Button)().First(Function(b) b.Text = "Open" OrElse b.Text = "Save")
-        d.BeginInvoke(New Action(Sub() ok.PerformClick()))
+        _pressing.Add(d)
+        d.BeginInvoke(New Action(Sub()
+                                     ok.PerformClick()
+                                     _pressing.Remove(d)
+                                 End Sub))
         Return False
     End Function
 
