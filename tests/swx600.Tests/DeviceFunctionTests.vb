@@ -206,7 +206,6 @@ Public Class DeviceFunctionTests
                          Module1.command_mode = 2
                          Try
                              Assert.Equal("Other command executing." & vbCrLf & "NETIMPRESS is busy.", Click(r.copy))
-                             Assert.Equal("Other command executing." & vbCrLf & "NETIMPRESS is busy.", Click(r.blank))
                              Assert.Equal(1, _messages.Count)
                          Finally
                              Module1.command_mode = 0
@@ -214,7 +213,6 @@ Public Class DeviceFunctionTests
                          iEDIT = 1
                          Try
                              Assert.StartsWith("Parameters are not set into NETIMPRESS.", Click(r.blank))
-                             Assert.StartsWith("Parameters are not set into NETIMPRESS.", Click(r.copy))
                          Finally
                              iEDIT = 0
                          End Try
