@@ -104,10 +104,14 @@ Public Class FileJobTests
             _program.Run(Sub()
                              Dim r As formRemote = Module1.Remote
                              Connect(r)
-                             IO.File.WriteAllBytes(Win(folder, "bundle1.dat"), {1, 2, 3, 0, 255, 27, 64})
-                             IO.File.WriteAllBytes(Win(folder, "bundle2.dat"), Enumerable.Range(0, 40000).Select(Function(i) CByte(i Mod 251)).ToArray())
-                             Assert.Equal(1S, Download(Win(folder, "bundle1.dat"), False))
-                             Assert.Equal(1S, Download(Win(folder, "bundle2.dat"), False))
+                             IO.File.WriteAllBytes(IO.Path.Combine(folder, "bundle1.dat"), {1, 2, 3, 0, 255, 27, 64})
+                             IO.File.WriteAllBytes(IO.Path.Combine(folder, "bundle2.dat"), Enumerable.Range(0, 40000).Select(Function(i) CByte(i Mod 251)).ToArray())
+                             ' The dialog starts in the folder of the file loaded last.
+                             func43_file = IO.Path.Combine(folder, "bundle1.dat")
+                             _messages.Clear()
+                             For Each name As String In {"bundle1.dat", "bundle2.dat"}
+                                 Answering(Function(f) ProgramFixture.ChooseFile(f, IO.Path.Combine(folder, name)), Sub() Press(r.Command4))
+                             Next
                              Assert.Empty(_messages)
                              Assert.Contains("BUNDLE1.DAT", Items(r.PC_file))
                              Assert.Contains("BUNDLE2.DAT", Items(r.PC_file))
@@ -133,18 +137,16 @@ Public Class FileJobTests
                              Assert.Equal(1S, Download(Win(folder, "upme.bin"), False))
                              Dim back As String = Win(folder, "back")
                              IO.Directory.CreateDirectory(back)
-                             ' As Command5's dialog leaves it: the file chosen, the folder typed.
-                             Quietly(Sub()
-                                         Module1.command_mode = -1
-                                         Ex_exec_flg = False
-                                         File_ACT = "FUNC 44"
-                                         NETIMPRESSFile = New formNETIMPRESSFile
-                                         NETIMPRESSFile.Text1.Text = "UPME.BIN"
-                                         NETIMPRESSFile.SavePath.Text = back
-                                         NETIMPRESSFile.File_RW_Click(Nothing, New EventArgs())
-                                         File_ACT = ""
-                                         Module1.command_mode = 0
-                                     End Sub)
+                             ' Command5's dialog: the file chosen, the folder typed, then Save.
+                             _messages.Clear()
+                             Answering(Function(f)
+                                           If Not TypeOf f Is formNETIMPRESSFile Then Return False
+                                           Dim d As formNETIMPRESSFile = CType(f, formNETIMPRESSFile)
+                                           d.Text1.Text = "UPME.BIN"
+                                           d.SavePath.Text = back
+                                           d.BeginInvoke(New Action(Sub() d.File_RW_Click(Nothing, New EventArgs())))
+                                           Return True
+                                       End Function, Sub() Press(r.Command5))
                              Assert.Empty(_messages)
                              Assert.Equal(data, IO.File.ReadAllBytes(Win(back, "UPME.BIN")))
                          End Sub)
@@ -227,27 +229,17 @@ Public Class FileJobTests
                              Connect(r)
                              Dim data As Byte() = Enumerable.Range(0, 2500).Select(Function(i) CByte((i * 3) And 255)).ToArray()
                              ' A .BIN file goes as binary (Cm_Bin_Send), any other as hex records (Cm_Send).
+                             _messages.Clear()
                              For Each name As String In {"CTRL.BIN", "CTRL.CM"}
-                                 IO.File.WriteAllBytes(Win(folder, name), data)
-                                 ' As Command6's and Command10's dialogs leave them.
-                                 Quietly(Sub()
-                                             Module1.command_mode = -1
-                                             File_ACT = "FUNC 45"
-                                             Module1.File = New formFile
-                                             Module1.File.Text3.Text = folder & "\"
-                                             Module1.File.Text1.Text = name
-                                             Module1.File.FUNC45_EXECUTE()
-                                             File_ACT = "FUNC 4B"
-                                             Module1.File.Text1.Text = "BACK"
-                                             func4B_file = folder
-                                             NETIMPRESSFile = New formNETIMPRESSFile
-                                             NETIMPRESSFile.File_RW_Click(Nothing, New EventArgs())
-                                             File_ACT = ""
-                                             Module1.command_mode = 0
-                                         End Sub)
+                                 IO.File.WriteAllBytes(IO.Path.Combine(folder, name), data)
+                                 ' Both file dialogs start in the folder used last.
+                                 func45_file = folder
+                                 func4B_file = folder
+                                 Answering(Function(f) ProgramFixture.ChooseFile(f, IO.Path.Combine(folder, name)), Sub() Press(r.Command6))
+                                 Answering(Function(f) ProgramFixture.ChooseFile(f, IO.Path.Combine(folder, "BACK.CM")), Sub() Press(r.Command10))
                                  Assert.Empty(_messages)
-                                 Assert.Equal(data, IO.File.ReadAllBytes(Win(folder, "BACK.CM")))
-                                 IO.File.Delete(Win(folder, "BACK.CM"))
+                                 Assert.Equal(data, IO.File.ReadAllBytes(IO.Path.Combine(folder, "BACK.CM")))
+                                 IO.File.Delete(IO.Path.Combine(folder, "BACK.CM"))
                              Next
                          End Sub)
         Finally
@@ -459,6 +451,35 @@ Public Class FileJobTests
                              ' The other tests expect a current module.
                              Connect(r)
                              Assert.Equal("DEFAULT.YIM", r.Get_Cmodule())
+                         End Sub)
+        Finally
+            IO.Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Logs_are_purged_saved_and_deleted_through_their_buttons()
+        Dim folder As String = TempFolder()
+        Try
+            _program.Run(Sub()
+                             Dim r As formRemote = Module1.Remote
+                             Connect(r)
+                             _messages.Clear()
+                             Quietly(Sub() Press(r.cmdPurgeAllLog))
+                             Assert.Equal({"Delete All Log Files ?", "Delete of log files was finished."}, _messages)
+                             ' Save All: the folder typed, then Save; the device's one log now begins with UCA6.
+                             Answering(Function(f)
+                                           If Not TypeOf f Is formNETIMPRESSFile Then Return False
+                                           Dim d As formNETIMPRESSFile = CType(f, formNETIMPRESSFile)
+                                           d.SavePath.Text = folder
+                                           d.BeginInvoke(New Action(Sub() d.File_RW_Click(Nothing, New EventArgs())))
+                                           Return True
+                                       End Function, Sub() Press(r.cmdSaveAllLog))
+                             Dim saved As String = Assert.Single(IO.Directory.GetFiles(folder))
+                             Assert.EndsWith(" UCA6 OK", IO.File.ReadAllLines(saved)(0))
+                             _messages.Clear()
+                             Choose(r.cmdPurgeLog, IO.Path.GetFileName(saved))
+                             Assert.Equal({"Delete of log files was finished."}, _messages)
                          End Sub)
         Finally
             IO.Directory.Delete(folder, True)
