@@ -51,6 +51,8 @@ Public Class ParameterJobTests
                          ' Para_Set changes the tab; the empty txt_F_SJW would stop the test with its
                          ' Validating box if it held the focus.
                          r.txt_F_SJW.CausesValidation = False
+                         ' No edit left pending by an earlier test: a tab change would ask about it.
+                         iEDIT = 0
                          Try
                              StoreSampleBlock(r)
                              body(r)
