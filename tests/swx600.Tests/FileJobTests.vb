@@ -78,6 +78,19 @@ Public Class FileJobTests
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(b, {EventArgs.Empty})
     End Sub
 
+    ' The upload dialog (formNETIMPRESSFile) answered as a user would: the file chosen, the folder
+    ' typed, then Save.
+    Private Shared Function SaveTo(ByVal name As String, ByVal folder As String) As Func(Of Form, Boolean)
+        Return Function(f)
+                   If Not TypeOf f Is formNETIMPRESSFile Then Return False
+                   Dim d As formNETIMPRESSFile = CType(f, formNETIMPRESSFile)
+                   d.Text1.Text = name
+                   d.SavePath.Text = folder
+                   d.BeginInvoke(New Action(Sub() d.File_RW_Click(Nothing, New EventArgs())))
+                   Return True
+               End Function
+    End Function
+
     Private Shared Function Items(ByVal list As ListBox) As List(Of String)
         Return list.Items.Cast(Of Object)().Select(Function(o) o.ToString()).ToList()
     End Function
@@ -139,14 +152,7 @@ Public Class FileJobTests
                              IO.Directory.CreateDirectory(back)
                              ' Command5's dialog: the file chosen, the folder typed, then Save.
                              _messages.Clear()
-                             Answering(Function(f)
-                                           If Not TypeOf f Is formNETIMPRESSFile Then Return False
-                                           Dim d As formNETIMPRESSFile = CType(f, formNETIMPRESSFile)
-                                           d.Text1.Text = "UPME.BIN"
-                                           d.SavePath.Text = back
-                                           d.BeginInvoke(New Action(Sub() d.File_RW_Click(Nothing, New EventArgs())))
-                                           Return True
-                                       End Function, Sub() Press(r.Command5))
+                             Answering(SaveTo("UPME.BIN", back), Sub() Press(r.Command5))
                              Assert.Empty(_messages)
                              Assert.Equal(data, IO.File.ReadAllBytes(Win(back, "UPME.BIN")))
                          End Sub)
@@ -261,14 +267,7 @@ Public Class FileJobTests
                              Dim back As String = Win(folder, "back")
                              IO.Directory.CreateDirectory(back)
                              ' R_save: the file chosen and the folder typed, then Save.
-                             Answering(Function(f)
-                                           If Not TypeOf f Is formNETIMPRESSFile Then Return False
-                                           Dim d As formNETIMPRESSFile = CType(f, formNETIMPRESSFile)
-                                           d.Text1.Text = "ROOT1.DAT"
-                                           d.SavePath.Text = back
-                                           d.BeginInvoke(New Action(Sub() d.File_RW_Click(Nothing, New EventArgs())))
-                                           Return True
-                                       End Function, Sub() Press(r.R_save))
+                             Answering(SaveTo("ROOT1.DAT", back), Sub() Press(r.R_save))
                              Assert.Equal(New Byte() {7, 37, 1}, IO.File.ReadAllBytes(Win(back, "ROOT1.DAT")))
                              ' R_purge: the name shown is the list's selection; OK asks first.
                              r.R_list.SelectedIndex = r.R_list.Items.IndexOf("ROOT2.DAT")
