@@ -51,8 +51,8 @@ Partial Friend Class formRemote
 		Sleep_Time = CInt(GetSetting("SWX600", "TIMEOUT", "SLEEP", "10"))
 
 		CAN_Setting_Init()
-		Reg_LOAD()
 		Init_Set()
+		Reg_LOAD()
 		Comm_Init()
 
 		If Not IsNothing(WAIT_DISP) Then WAIT_DISP.Close()

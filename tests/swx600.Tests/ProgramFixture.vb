@@ -14,6 +14,8 @@ Public Class ProgramFixture
     Implements IDisposable
 
     Public ReadOnly DevicePort As Integer
+    ''' <summary>The IP Address list as the program's start leaves it, before any connection.</summary>
+    Public StartAddresses As String()
     Private ReadOnly _device As Process
     Private ReadOnly _main As Thread
 
@@ -30,6 +32,8 @@ Public Class ProgramFixture
     Public Sub New()
         Dim exeDir As String = IO.Path.GetDirectoryName(GetType(formRemote).Assembly.Location)
         Microsoft.Win32.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\RALMEDEX INSIGHT Tools\SWX600\Basic", "ExePath", exeDir)
+        ' One stored address from an earlier run, behind the INI entry in the address list.
+        SaveSetting("SWX600", "IP", "IP1", "localhost")
 
         ' The port box holds four hex digits that Val reads as a Short, so the port stays below &H8000.
         For DevicePort = 20000 To 32000
@@ -67,6 +71,7 @@ Public Class ProgramFixture
             Thread.Sleep(50)
         End While
         Run(Sub()
+                StartAddresses = Module1.Remote.cmbAddress.Items.Cast(Of String)().ToArray()
                 Module1.Remote.cmbAddress.Text = "127.0.0.1"
                 Module1.Remote.cmbPort.Text = Hex(DevicePort)
             End Sub)

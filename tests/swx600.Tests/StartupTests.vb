@@ -20,7 +20,10 @@ Public Class StartupTests
                          Assert.Same(r._FUNC8_1_CHR_8, Module1.FUNC8_1_CHR(8))
                          Assert.Same(r._G_MTY_13, Module1.G_MTY(13))
                          Assert.Same(r.InterfaceBaudRateList_2, Module1.TgtBaudRateList(2))
-                         Assert.Equal("127.0.0.1", r.cmbAddress.Items(0))
+                         ' The INI entry first, the stored address after it, which is stored again as at Exit.
+                         Assert.Equal({"127.0.0.1", "localhost"}, _program.StartAddresses)
+                         r.GetType().GetMethod("Reg_Save", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(r, Nothing)
+                         Assert.Equal("localhost", GetSetting("SWX600", "IP", "IP1"))
                          Assert.Equal("HEX", r.oFormat.Text)
                          Assert.NotNull(r.WinSock1(1))
                          Assert.False(Module1.WAIT_DISP.Visible)
