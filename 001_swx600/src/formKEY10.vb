@@ -51,12 +51,22 @@ Friend Class formKEY10
 				Me.Close()
 		End Select
 
-		' For other keys dummy stays empty, so InputWait skips the receive.
+		' For other keys dummy stays empty, so InputWait skips the receive. A mapped key is not
+		' passed on to the focused button, and the guard is Key_Click's.
+		eventArgs.SuppressKeyPress = dummy <> ""
+		Me.Enabled = False
+		tmrRecv.Enabled = False
 		Send(1, dummy)
 		KeyCode = 0
 
 		InputWait()
+		Me.Enabled = True
+		tmrRecv.Enabled = True
 
+	End Sub
+	Private Sub KEY10_KeyUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
+		' Space is SET in KEY10_KeyDown, so the focused button does not click on its release too.
+		eventArgs.Handled = eventArgs.KeyCode = System.Windows.Forms.Keys.Space
 	End Sub
 	Private Sub KEY10_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
 		Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
@@ -65,8 +75,12 @@ Friend Class formKEY10
 
 		' The extra parentheses pass a copy of KeyAscii, so InputKey's uppercase change never
 		' reaches eventArgs.KeyChar.
+		Me.Enabled = False
+		tmrRecv.Enabled = False
 		Call InputKey((KeyAscii))
 		Call InputWait()
+		Me.Enabled = True
+		tmrRecv.Enabled = True
 
 		eventArgs.KeyChar = Chr(KeyAscii)
 		If KeyAscii = 0 Then

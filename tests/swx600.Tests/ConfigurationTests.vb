@@ -288,16 +288,29 @@ Public Class ConfigurationTests
         _program.Run(Sub()
                          Dim r As formRemote = Module1.Remote
                          Connect(r)
-                         Dim shown As String = Nothing
+                         Dim shown As String = Nothing, typed As String = Nothing
                          Answering(Of formKEY10)(Sub(d)
                                        ' FUNC 1 3 0 SET FUNC SET: the TCK delay.
                                        For Each k As Button In {d._Key_16, d._Key_1, d._Key_3, d._Key_0, d._Key_5, d._Key_16, d._Key_5}
                                            k.PerformClick()
                                        Next
                                        shown = d.Display.Text
+                                       ' FUNC 0 9 3 SET FUNC SET typed, as the focused "0" button gets the keys (the
+                                       ' form previews them). D0..D9 and Space have their characters' codes, so one
+                                       ' wParam serves WM_KEYDOWN, WM_CHAR and WM_KEYUP.
+                                       d.Display.Text = ""
+                                       Dim processKey = GetType(Control).GetMethod("ProcessKeyMessage", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                       For Each k As Keys In {Keys.F1, Keys.D0, Keys.D9, Keys.D3, Keys.Space, Keys.F1, Keys.Space}
+                                           For Each msg As Integer In If(k = Keys.F1, {&H100, &H101}, {&H100, &H102, &H101})
+                                               processKey.Invoke(d._Key_0, {Message.Create(d._Key_0.Handle, msg, New IntPtr(k), IntPtr.Zero)})
+                                           Next
+                                       Next
+                                       typed = d.Display.Text
                                        d.Command1.PerformClick()
                                    End Sub, Sub() r.Command7.PerformClick())
                          Assert.Contains("[C]", shown)
+                         Assert.StartsWith("093" & vbCrLf, typed)
+                         Assert.Contains("[C]", typed)
                          Assert.Equal(0, Module1.command_mode)
                      End Sub)
     End Sub
