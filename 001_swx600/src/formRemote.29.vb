@@ -75,12 +75,14 @@ Partial Friend Class formRemote
 			Exit Sub
 		End If
 
-		' The keypad reads the link itself (tmrRecv), so no other command may run while it is open.
+		' The keypad reads the link itself (tmrRecv), so no other command may run while it is open,
+		' and it is disposed when it closes: its timer would go on taking the replies of later commands.
 		Call Key_onoff(0)
 		command_mode = -1
 
 		KEY10 = New formKEY10
 		KEY10.ShowDialog()
+		KEY10.Dispose()
 
 		command_mode = 0
 		Call Key_onoff(1)

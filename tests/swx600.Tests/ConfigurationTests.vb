@@ -312,6 +312,7 @@ Public Class ConfigurationTests
                          Assert.StartsWith("093" & vbCrLf, typed)
                          Assert.Contains("[C]", typed)
                          Assert.Equal(0, Module1.command_mode)
+                         Assert.False(Module1.KEY10.tmrRecv.Enabled)
                      End Sub)
     End Sub
 
