@@ -78,13 +78,13 @@ Public Class FileJobTests
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(b, {EventArgs.Empty})
     End Sub
 
-    ' The upload dialog (formNETIMPRESSFile) answered as a user would: the file chosen, the folder
-    ' typed, then Save.
+    ' The upload dialog (formNETIMPRESSFile) answered as a user would: the file chosen (none for
+    ' Save All), the folder typed, then Save.
     Private Shared Function SaveTo(ByVal name As String, ByVal folder As String) As Func(Of Form, Boolean)
         Return Function(f)
                    If Not TypeOf f Is formNETIMPRESSFile Then Return False
                    Dim d As formNETIMPRESSFile = CType(f, formNETIMPRESSFile)
-                   d.Text1.Text = name
+                   If name IsNot Nothing Then d.Text1.Text = name
                    d.SavePath.Text = folder
                    d.BeginInvoke(New Action(Sub() d.File_RW_Click(Nothing, New EventArgs())))
                    Return True
@@ -467,13 +467,7 @@ Public Class FileJobTests
                              Quietly(Sub() Press(r.cmdPurgeAllLog))
                              Assert.Equal({"Delete All Log Files ?", "Delete of log files was finished."}, _messages)
                              ' Save All: the folder typed, then Save; the device's one log now begins with UCA6.
-                             Answering(Function(f)
-                                           If Not TypeOf f Is formNETIMPRESSFile Then Return False
-                                           Dim d As formNETIMPRESSFile = CType(f, formNETIMPRESSFile)
-                                           d.SavePath.Text = folder
-                                           d.BeginInvoke(New Action(Sub() d.File_RW_Click(Nothing, New EventArgs())))
-                                           Return True
-                                       End Function, Sub() Press(r.cmdSaveAllLog))
+                             Answering(SaveTo(Nothing, folder), Sub() Press(r.cmdSaveAllLog))
                              Dim saved As String = Assert.Single(IO.Directory.GetFiles(folder))
                              Assert.EndsWith(" UCA6 OK", IO.File.ReadAllLines(saved)(0))
                              _messages.Clear()
