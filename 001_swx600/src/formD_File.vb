@@ -67,7 +67,7 @@ Friend Class formD_File
 		time_out = False
 		Remote.Timer1.Enabled = True
 		bak = ""
-		' Pages through the unit's file list until the uppercased reply contains data. It leaves
+		' Pages through the unit's file list until the uppercased reply holds "[" data "]". It leaves
 		' the loop only on a match, a timeout, "[NO FILES]", or a page whose first tag repeats the
 		' first page's tag. A repeated tag means the list wrapped round without a match.
 		Do 
@@ -114,7 +114,7 @@ Friend Class formD_File
                         End If
                     End If
                     ' Only the reply is uppercased, so data must already be upper case to match.
-                    If InStr(UCase(bakup), data) <> 0 Then
+                    If InStr(UCase(bakup), "[" & data & "]") <> 0 Then
                         Exit Do
                     End If
                     ' Clearing bakup before asking for the next page keeps the next tag comparison

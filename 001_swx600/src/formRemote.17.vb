@@ -322,7 +322,7 @@ L0:
         FLAG = False
         ' Name, a 21-character date stamp with its surrounding spaces, then the byte size
         ' zero-padded to 16 digits. FileLen and FileDateTime throw if the path does not exist.
-        Header_main = filename & Format(FileDateTime(data), " yyyy\/MM\/dd hh:mm:ss ") & Format(FileSize, "0000000000000000")
+        Header_main = filename & Format(FileDateTime(data), " yyyy\/MM\/dd HH:mm:ss ") & Format(FileSize, "0000000000000000")
 
         All_SUM = 0
         Header_size = ""

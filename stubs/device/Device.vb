@@ -522,7 +522,7 @@ Partial Public Class Device
         End Select
     End Sub
 
-    ' U047/U048 header: LL "01" <name + " yyyy/MM/dd hh:mm:ss " + 16-digit size, as hex pairs>
+    ' U047/U048 header: LL "01" <name + " yyyy/MM/dd HH:mm:ss " + 16-digit size, as hex pairs>
     ' CS, where the text's bytes + CS + 2 make 0 mod 256. U047 loads at the I/O area's first
     ' address, U048 at MIN.
     Private Sub HeaderLine(line As String)

@@ -362,7 +362,7 @@ Partial Public Class Device
         End If
     End Sub
 
-    ' LL "01" <name + " yyyy/MM/dd hh:mm:ss " + 16-digit size, as hex pairs> CS (Header_Make).
+    ' LL "01" <name + " yyyy/MM/dd HH:mm:ss " + 16-digit size, as hex pairs> CS (Header_Make).
     Private Sub FileHeader(line As String)
         Dim text As New StringBuilder()
         Dim sum As Integer = 0

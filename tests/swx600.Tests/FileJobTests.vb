@@ -391,6 +391,44 @@ Public Class FileJobTests
         End Try
     End Sub
 
+    ' The device pages through a module's files in the order they came: XOBJ.HEX, whose name holds
+    ' OBJ.HEX's, comes first. Each file goes down with a header dated in the afternoon.
+    <Fact>
+    Public Sub A_file_is_loaded_and_deleted_by_its_own_name()
+        Dim folder As String = TempFolder()
+        Try
+            _program.Run(Sub()
+                             Dim r As formRemote = Module1.Remote
+                             Connect(r)
+                             Dim before As String = r.Get_Cmodule()
+                             ModuleJob("Create", "NAMES.YIM")
+                             ModuleJob("Select", "NAMES.YIM")
+                             For Each name As String In {"xobj.hex", "obj.hex"}
+                                 IO.File.WriteAllBytes(Win(folder, name), {1, 2, 3})
+                                 IO.File.SetLastWriteTime(Win(folder, name), New Date(2026, 12, 15, 17, 50, 41))
+                                 Assert.Equal(1S, Download(Win(folder, name), False))
+                             Next
+                             Assert.Contains(String.Concat(" 17:50:41 ".Select(Function(c) AscW(c).ToString("X2"))), r.Header_Make(Win(folder, "obj.hex"), ""))
+                             For Each job As String In {"Load", "Delete"}
+                                 r.PC_file.SelectedIndex = r.PC_file.Items.IndexOf("OBJ.HEX")
+                                 Answering(Function(f)
+                                               If Not TypeOf f Is formD_File Then Return False
+                                               Dim d As formD_File = CType(f, formD_File)
+                                               d.BeginInvoke(New Action(Sub() If job = "Load" Then d.D_Load.PerformClick() Else d.D_Purge.PerformClick()))
+                                               Return True
+                                           End Function, Sub() GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(r.PC_file, {EventArgs.Empty}))
+                                 ' A new connection shows the device's own current file and files.
+                                 Connect(r)
+                                 If job = "Load" Then Assert.Equal("OBJ.HEX", r.C_file.Text)
+                             Next
+                             Assert.Equal({"XOBJ.HEX"}, Items(r.PC_file))
+                             ModuleJob("Select", before)
+                         End Sub)
+        Finally
+            IO.Directory.Delete(folder, True)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub A_module_is_created_selected_and_copied()
         Dim folder As String = TempFolder()
