@@ -159,7 +159,11 @@ Public Class remote_class12
                 command_err = ""
                 command_mode = &H41
                 EVENT_STATUS = busy
-                If busy = 21 Then
+                ' As FUNC41_EXECUTE: ESC first ends what the device still takes as data.
+                If Remote.Reset_ESC() = 0 Then
+                    command_err = "111:NETIMPRESS Time Out 01"
+                    File.FUNC41_EXECUTE_END()
+                ElseIf busy = 21 Then
                     If Remote.Pro_bin_Send_start(data, data2) <> 1 Then File.FUNC41_EXECUTE_END()
                 Else
                     If Remote.Pro_Send_start(data) <> 1 Then File.FUNC41_EXECUTE_END()
@@ -312,12 +316,12 @@ Public Class remote_class12
     End Function
 
     ' The communication test on address:port (the port box holds hex); mode 40 shows no
-    ' "Connected" box.
+    ' "Connected" box. The status is read as the window's connect reads it (lists and tree).
     Public Function com_check_swx610(ByVal com_port As Integer, ByVal com_address As String) As Boolean
         Return Job(&H28, Sub()
                              Remote.cmbAddress.Text = com_address
                              Remote.cmbPort.Text = Hex(com_port)
-                             Remote.COMM_TEST_GO()
+                             Read_Block()
                          End Sub)
     End Function
 

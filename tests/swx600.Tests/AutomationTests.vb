@@ -97,7 +97,7 @@ Public Class AutomationTests
     <Fact>
     Public Sub Connection_and_information()
         Assert.True(_e.com_check_swx610(_a.DevicePort, "127.0.0.1"))
-        Assert.True(_a.Trace().Exists(Function(l) l.Contains("NAK")))
+        Assert.True(_a.Trace().Exists(Function(l) l.Contains("U06F -> DEVICE STATUS")))
 
         Dim impress_ver As String = "", module_ver As String = "", soft_ver As String = ""
         Assert.True(_e.get_ver_swx610(impress_ver, module_ver, soft_ver))
@@ -191,6 +191,8 @@ Public Class AutomationTests
             Assert.True(_e.request_sum_swx610(cleared))
             Dim obj As String = IO.Path.Combine(folder, "OBJ.HEX")
             IO.File.WriteAllLines(obj, {HexRecord(&H100, {1, 2, 3, 4, 5, 6, 7, 8}), ":00000001FF"})
+            ' A file that is not there leaves the device in its data mode; the next download ends it.
+            Assert.False(_e.START_file_download_swx610(WinPath(IO.Path.Combine(folder, "NONE.HEX"))))
             Assert.True(_e.START_file_download_swx610(WinPath(obj)), _a.LastError())
             Assert.True(_e.request_sum_swx610(loaded))
             Assert.NotEqual(cleared, loaded)
@@ -314,11 +316,25 @@ Public Class AutomationTests
             Assert.True(_e.read_license_swx610(licence), _a.LastError())
             ' No licence on the device: the list is its lead separator alone.
             Assert.Equal("//", licence)
-            IO.File.WriteAllText(IO.Path.Combine(folder, "TEST.LCT"), "LICENCE" & vbCrLf)
-            Assert.False(_e.add_license_swx610(WinPath(IO.Path.Combine(folder, "TEST.LCT"))))
-            Assert.Contains("170:LICENSE ADD ERROR", _a.LastError())
         Finally
             IO.Directory.Delete(folder, True)
         End Try
+    End Sub
+
+    ' On an engine of its own, com_check the one call before: the licence addition's end works on
+    ' the lists and the tree that com_check's status read fills.
+    <Fact>
+    Public Sub A_licence_addition_right_after_com_check_gets_the_device_s_refusal()
+        Dim folder As String = FileJobTests.TempFolder()
+        Using fresh As New AutomationFixture()
+            Try
+                Assert.True(fresh.Engine.com_check_swx610(fresh.DevicePort, "127.0.0.1"), fresh.LastError())
+                IO.File.WriteAllText(IO.Path.Combine(folder, "TEST.LCT"), "LICENCE" & vbCrLf)
+                Assert.False(fresh.Engine.add_license_swx610(WinPath(IO.Path.Combine(folder, "TEST.LCT"))))
+                Assert.Contains("170:LICENSE ADD ERROR", fresh.LastError())
+            Finally
+                IO.Directory.Delete(folder, True)
+            End Try
+        End Using
     End Sub
 End Class
