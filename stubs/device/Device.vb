@@ -56,6 +56,7 @@ Partial Public Class Device
         FileData        ' a binary file's bytes (ESC is data here) (DeviceFiles)
         Choice          ' after U0F1/U0F2/U0F3: a file of the current module is chosen (DeviceFiles)
         YimSave         ' after U0B8: each CR asks for the module's next file (DeviceFiles)
+        Folders         ' after UC00: "A" + path lines list a folder, "-" ends (DeviceFiles)
     End Enum
     Private inMode As Mode = Mode.Keys
     Private ReadOnly typed As New StringBuilder()   ' the line being typed or received
@@ -120,6 +121,7 @@ Partial Public Class Device
                     Case Mode.FileLines : FileChar(c)
                     Case Mode.Choice : ChoiceChar(c)
                     Case Mode.YimSave : If c = CR Then reply.Append(NextYimEntry())
+                    Case Mode.Folders : FolderChar(c)
                 End Select
             End If
         Next
@@ -244,6 +246,8 @@ Partial Public Class Device
             Case "U971", "U972", "U0B0", "U0B1", "U0B2", "U0B3", "U0FE", "U0FF", "U0F8", "U0F7", "U0F9", "U0FC", "UCBB", "U0AF", "UCA6" : result = FileCommand(code, args)
             Case "UCA3", "UCA4", "UCA5", "U04A", "U4D3", "U04C", "U0BC", "U0BD" : result = FileCommand(code, args)
             Case "U0B8" : result = StartYimSave(args)
+            Case "U098" : result = If(CurrentModule() Is Nothing, Fail(201, "MODULE NOT FOUND"), Done)
+            Case "UC00" : inMode = Mode.Folders
             Case "V8", "V9", "VC", "VD", "VE", "VF"
                 ' The chip takes time: the result comes after the echo, not with it.
                 pendingText = DeviceFunction(code)

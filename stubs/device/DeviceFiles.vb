@@ -132,6 +132,34 @@ Partial Public Class Device
         Return r
     End Function
 
+    ' After UC00, with no echo: "A" + path + CR lists the root (":\": the modules as folders, the
+    ' root files as files) or a module (":\NAME.YIM"): CR LF, one record per line ("+NAME" a
+    ' folder, "F" + NAME a file), then CR LF "[C]"; "-" ends the listing with "[C]".
+    Private Sub FolderChar(c As Char)
+        If c = "-"c AndAlso typed.Length = 0 Then
+            inMode = Mode.Keys
+            reply.Append(Done)
+        ElseIf c = CR Then
+            Dim path As String = typed.ToString().Substring(Math.Min(1, typed.Length))
+            typed.Clear()
+            Dim records As New List(Of String)
+            If path = ":\" Then
+                records.AddRange(modules.Keys.Select(Function(n) "+" & n))
+                records.AddRange(rootStore.Keys.Select(Function(n) "F" & n))
+            ElseIf path.StartsWith(":\") AndAlso modules.ContainsKey(path.Substring(2)) Then
+                records.AddRange(modules(path.Substring(2)).Keys.Select(Function(n) "F" & n))
+            Else
+                reply.Append(CRLF & Fail(201, "MODULE NOT FOUND"))
+                Trace("UC00 A" & path & " -> 201:MODULE NOT FOUND%")
+                Return
+            End If
+            reply.Append(CRLF & String.Join(CRLF, records) & CRLF & Done)
+            Trace("UC00 A" & path & " -> " & records.Count & " records")
+        ElseIf c <> LF Then
+            typed.Append(Char.ToUpperInvariant(c))
+        End If
+    End Sub
+
     Private Shared Function ListReply(marker As String, names As List(Of String)) As String
         Dim sb As New StringBuilder()
         AppendList(sb, marker, names)

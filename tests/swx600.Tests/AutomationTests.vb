@@ -104,6 +104,7 @@ Public Class AutomationTests
         Assert.Equal(" 1.02", impress_ver)
         Assert.Equal("1.00", module_ver)
         Assert.Equal(" 1.23", soft_ver)
+        Assert.True(_e.check_ysm_swx610(), _a.LastError())
     End Sub
 
     <Fact>
@@ -244,6 +245,26 @@ Public Class AutomationTests
             Assert.Equal("124:YIM Folder Name Error", _a.LastError())
         Finally
             _e.select_module2_swx610("DEFAULT.YIM")
+            IO.Directory.Delete(folder, True)
+        End Try
+    End Sub
+
+    ' The device's root lists its modules before "//" and its root files after it.
+    <Fact>
+    Public Sub Folders_and_files_are_listed_by_mask()
+        Dim folder As String = FileJobTests.TempFolder()
+        Try
+            IO.File.WriteAllText(IO.Path.Combine(folder, "LISTED.TXT"), "root" & vbCrLf)
+            Assert.True(_e.START_ctrl_dosfile_download_swx610(WinPath(IO.Path.Combine(folder, "LISTED.TXT"))), _a.LastError())
+            Assert.True(_e.create_module_swx610("LISTED.YIM"), _a.LastError())
+            Dim list As String = ""
+            Assert.True(_e.folder_file_get_swx610(":\", "LISTED*", list), _a.LastError())
+            Assert.Equal("LISTED.YIM//LISTED.TXT", list)
+            Assert.False(_e.folder_file_get_swx610(":\NONE.YIM", "*", list))
+            Assert.Equal("201:MODULE NOT FOUND", _a.LastError())
+        Finally
+            _e.delete_module_swx610("LISTED.YIM")
+            _e.ctrl_file_purge_swx610("LISTED.TXT")
             IO.Directory.Delete(folder, True)
         End Try
     End Sub
