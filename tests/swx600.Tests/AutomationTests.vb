@@ -13,7 +13,6 @@ Public Class AutomationFixture
     Public ReadOnly DevicePort As Integer
     Private ReadOnly _device As Process
     Private ReadOnly _trace As New List(Of String)
-    Private ReadOnly _domain As AppDomain
 
     Public Sub New()
         Dim exeDir As String = IO.Path.GetDirectoryName(GetType(remote_class12).Assembly.Location)
@@ -43,20 +42,25 @@ Public Class AutomationFixture
                                                    If e.Data IsNot Nothing Then SyncLock _trace : _trace.Add(e.Data) : End SyncLock
                                                End Sub
         _device.BeginOutputReadLine()
-        Dim until As Date = Date.Now.AddSeconds(20)
-        While Date.Now < until AndAlso Trace().Count = 0
-            Threading.Thread.Sleep(50)
-        End While
+        Traced(Function(l) True)
 
-        _domain = AppDomain.CreateDomain("exec", Nothing, New AppDomainSetup With {.ApplicationBase = exeDir})
-        Engine = CType(_domain.CreateInstanceAndUnwrap(GetType(remote_class12).Assembly.FullName, GetType(remote_class12).FullName), remote_class12)
+        Dim domain As AppDomain = AppDomain.CreateDomain("exec", Nothing, New AppDomainSetup With {.ApplicationBase = exeDir})
+        Engine = CType(domain.CreateInstanceAndUnwrap(GetType(remote_class12).Assembly.FullName, GetType(remote_class12).FullName), remote_class12)
     End Sub
 
-    ''' <summary>The stand-in's trace lines so far, one per command.</summary>
-    Public Function Trace() As List(Of String)
-        SyncLock _trace
-            Return New List(Of String)(_trace)
-        End SyncLock
+    ''' <summary>
+    ''' Whether the stand-in has printed a trace line (one per command) that matches, waiting up to
+    ''' 20 s: the lines come in on a reader thread of their own, which can lag behind the replies.
+    ''' </summary>
+    Public Function Traced(ByVal match As Predicate(Of String)) As Boolean
+        Dim until As Date = Date.Now.AddSeconds(20)
+        Do
+            SyncLock _trace
+                If _trace.Exists(match) Then Return True
+            End SyncLock
+            Threading.Thread.Sleep(20)
+        Loop While Date.Now < until
+        Return False
     End Function
 
     ''' <summary>The error text of the last job, as status returns it.</summary>
@@ -66,13 +70,11 @@ Public Class AutomationFixture
         Return data
     End Function
 
+    ' The engine's link is closed; its thread (a background one) and domain end with the process:
+    ' Mono now and then aborts the process when it aborts that thread (thread_abort, Unload) while
+    ' the thread is running a posted call.
     Public Sub Dispose() Implements IDisposable.Dispose
-        Try
-            Engine.FormClose()
-            Engine.thread_abort()
-            AppDomain.Unload(_domain)
-        Catch ex As Exception
-        End Try
+        Engine.FormClose()
         If Not _device.HasExited Then _device.Kill()
     End Sub
 End Class
@@ -82,6 +84,7 @@ End Class
 ''' calls it. Every job runs in command mode: a failure is a False result and its text in
 ''' command_err (status), never a box.
 ''' </summary>
+<Collection("Automation")>
 Public Class AutomationTests
     Implements IClassFixture(Of AutomationFixture)
 
@@ -97,7 +100,7 @@ Public Class AutomationTests
     <Fact>
     Public Sub Connection_and_information()
         Assert.True(_e.com_check_swx610(_a.DevicePort, "127.0.0.1"))
-        Assert.True(_a.Trace().Exists(Function(l) l.Contains("U06F -> DEVICE STATUS")))
+        Assert.True(_a.Traced(Function(l) l.Contains("U06F -> DEVICE STATUS")))
 
         Dim impress_ver As String = "", module_ver As String = "", soft_ver As String = ""
         Assert.True(_e.get_ver_swx610(impress_ver, module_ver, soft_ver))
@@ -114,10 +117,10 @@ Public Class AutomationTests
             Assert.True(_e.parameter_upload_swx610(prm), _a.LastError())
             Dim lines() As String = IO.File.ReadAllLines(prm)
             Assert.Equal(128, lines.Length)
-            Assert.True(_a.Trace().Exists(Function(l) l.Contains("U06F -> DEVICE STATUS")))
+            Assert.True(_a.Traced(Function(l) l.Contains("U06F -> DEVICE STATUS")))
 
             Assert.True(_e.parameter_download_swx610(prm), _a.LastError())
-            Assert.True(_a.Trace().Exists(Function(l) l.Contains("U061")))
+            Assert.True(_a.Traced(Function(l) l.Contains("U061")))
         Finally
             IO.File.Delete(prm)
         End Try
@@ -129,7 +132,7 @@ Public Class AutomationTests
         Assert.True(_e.START_buffer_clear_swx610(), _a.LastError())
         Assert.True(_e.request_sum_swx610(cleared), _a.LastError())
         Assert.True(_e.block_store_swx610(&H10, &H2F, &H5A), _a.LastError())
-        Assert.True(_a.Trace().Exists(Function(l) l.Contains("U001 00000010 0000002F 5A")))
+        Assert.True(_a.Traced(Function(l) l.Contains("U001 00000010 0000002F 5A")))
         Assert.True(_e.request_sum_swx610(filled))
         Assert.NotEqual(cleared, filled)
 
@@ -158,8 +161,8 @@ Public Class AutomationTests
 
         Assert.True(_e.START_epr_swx610(), _a.LastError())
         Assert.True(_e.START_copy_swx610(), _a.LastError())
-        Assert.True(_a.Trace().Exists(Function(l) l.Contains("VF -> ")))
-        Assert.True(_a.Trace().Exists(Function(l) l.Contains("V8 -> ")))
+        Assert.True(_a.Traced(Function(l) l.Contains("VF -> ")))
+        Assert.True(_a.Traced(Function(l) l.Contains("V8 -> ")))
     End Sub
 
     ' One Intel HEX data record: length, address, type 00, the bytes, the check byte.
@@ -176,7 +179,7 @@ Public Class AutomationTests
 
     ' The callers' paths are Windows paths; the program takes a file's name after the last "\"
     ' (MONO_IOMAP=all maps them here).
-    Private Shared Function WinPath(ByVal path As String) As String
+    Friend Shared Function WinPath(ByVal path As String) As String
         Return path.Replace("/", "\")
     End Function
 
@@ -205,15 +208,15 @@ Public Class AutomationTests
             Dim dos As String = IO.Path.Combine(folder, "NOTE.TXT")
             IO.File.WriteAllText(dos, "automation" & vbCrLf)
             Assert.True(_e.START_dosfile_download_swx610(WinPath(dos)), _a.LastError())
-            Assert.True(_a.Trace().Exists(Function(l) l.Contains("U049 NOTE.TXT")))
+            Assert.True(_a.Traced(Function(l) l.Contains("U049 NOTE.TXT")))
             ' Loaded and deleted at the device's file prompts; a name it does not list is not found.
             Assert.True(_e.file_load_swx610("NOTE.TXT"), _a.LastError())
-            Assert.True(_a.Trace().Exists(Function(l) l.Contains("U0F1 -> [C]")))
+            Assert.True(_a.Traced(Function(l) l.Contains("U0F1 -> [C]")))
             Dim cm_name As String = "", cm_ver As String = "", mp_name As String = "", prm_ver As String = "", current As String = ""
             Assert.True(_e.get_currentyim_info_swx610(cm_name, cm_ver, mp_name, prm_ver, current), _a.LastError())
             Assert.Equal({"DEFAULT.YIM", "1.00", "STANDIN-MP", "SI-FLASH128", "NOTE.TXT"}, {cm_name, cm_ver, mp_name, prm_ver, current})
             Assert.True(_e.START_file_purge_swx610("NOTE.TXT"), _a.LastError())
-            Assert.True(_a.Trace().Exists(Function(l) l.Contains("U0F3 -> [C]")))
+            Assert.True(_a.Traced(Function(l) l.Contains("U0F3 -> [C]")))
             Assert.False(_e.file_load_swx610("NOTE.TXT"))
             Assert.Equal("100:File not found.", _a.LastError())
         Finally
@@ -236,7 +239,7 @@ Public Class AutomationTests
 
             Assert.True(_e.delete_module_swx610("AUTO.YIM"), _a.LastError())
             Assert.True(_e.YIM_folder_load_swx610(WinPath(yim)), _a.LastError())
-            Assert.True(_a.Trace().Exists(Function(l) l.Contains("U0B1 AUTO.YIM -> [C]")))
+            Assert.True(_a.Traced(Function(l) l.Contains("U0B1 AUTO.YIM -> [C]")))
             IO.Directory.Delete(yim, True)
             Assert.True(_e.YIM_folder_save_swx610("AUTO.YIM", WinPath(folder)), _a.LastError())
             Assert.Equal(data, IO.File.ReadAllBytes(IO.Path.Combine(yim, "PART.BIN")))
@@ -287,7 +290,7 @@ Public Class AutomationTests
             Assert.False(_e.logfile_upload_swx610(WinPath(IO.Path.Combine(one, name))))
             Assert.StartsWith("200:FILE NOT FOUND", _a.LastError())
             Assert.True(_e.logfile_allpurge_swx610(), _a.LastError())
-            Assert.True(_a.Trace().Exists(Function(l) l.Contains("UCA6 -> [C]")))
+            Assert.True(_a.Traced(Function(l) l.Contains("UCA6 -> [C]")))
         Finally
             IO.Directory.Delete(folder, True)
         End Try
@@ -316,7 +319,7 @@ Public Class AutomationTests
         Assert.True(_e.Func130_Exec_swx610(delay), _a.LastError())
         Assert.Equal("50", delay)
         Assert.True(_e.set_log_parameter_swx610(2), _a.LastError())
-        Assert.True(_a.Trace().Exists(Function(l) l.StartsWith("UCA0") OrElse l.Contains(" UCA0 ")))
+        Assert.True(_a.Traced(Function(l) l.StartsWith("UCA0") OrElse l.Contains(" UCA0 ")))
     End Sub
 
     <Fact>
@@ -341,21 +344,33 @@ Public Class AutomationTests
             IO.Directory.Delete(folder, True)
         End Try
     End Sub
+End Class
 
-    ' On an engine of its own, com_check the one call before: the licence addition's end works on
-    ' the lists and the tree that com_check's status read fills.
+''' <summary>
+''' A program of its own, whose one call before the job is com_check: the licence addition's end
+''' (func_97) works on the tree that com_check's status read fills. In the automation collection, so
+''' that the two engines run one after the other.
+''' </summary>
+<Collection("Automation")>
+Public Class FreshAutomationTests
+    Implements IClassFixture(Of AutomationFixture)
+
+    Private ReadOnly _a As AutomationFixture
+
+    Public Sub New(ByVal automation As AutomationFixture)
+        _a = automation
+    End Sub
+
     <Fact>
     Public Sub A_licence_addition_right_after_com_check_gets_the_device_s_refusal()
         Dim folder As String = FileJobTests.TempFolder()
-        Using fresh As New AutomationFixture()
-            Try
-                Assert.True(fresh.Engine.com_check_swx610(fresh.DevicePort, "127.0.0.1"), fresh.LastError())
-                IO.File.WriteAllText(IO.Path.Combine(folder, "TEST.LCT"), "LICENCE" & vbCrLf)
-                Assert.False(fresh.Engine.add_license_swx610(WinPath(IO.Path.Combine(folder, "TEST.LCT"))))
-                Assert.Contains("170:LICENSE ADD ERROR", fresh.LastError())
-            Finally
-                IO.Directory.Delete(folder, True)
-            End Try
-        End Using
+        Try
+            Assert.True(_a.Engine.com_check_swx610(_a.DevicePort, "127.0.0.1"), _a.LastError())
+            IO.File.WriteAllText(IO.Path.Combine(folder, "TEST.LCT"), "LICENCE" & vbCrLf)
+            Assert.False(_a.Engine.add_license_swx610(AutomationTests.WinPath(IO.Path.Combine(folder, "TEST.LCT"))))
+            Assert.Contains("170:LICENSE ADD ERROR", _a.LastError())
+        Finally
+            IO.Directory.Delete(folder, True)
+        End Try
     End Sub
 End Class
