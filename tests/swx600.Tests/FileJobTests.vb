@@ -188,6 +188,18 @@ Public Class FileJobTests
                   End Function, Sub() Press(button))
     End Sub
 
+    ' A double-click on name in the Basic tab's file list, then the button of the formD_File it
+    ' opens that press picks.
+    Private Sub FromFileList(ByVal r As formRemote, ByVal name As String, ByVal press As Func(Of formD_File, Button))
+        r.PC_file.SelectedIndex = r.PC_file.Items.IndexOf(name)
+        Answering(Function(f)
+                      If Not TypeOf f Is formD_File Then Return False
+                      Dim d As formD_File = CType(f, formD_File)
+                      d.BeginInvoke(New Action(Sub() press(d).PerformClick()))
+                      Return True
+                  End Function, Sub() GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(r.PC_file, {EventArgs.Empty}))
+    End Sub
+
     <Fact>
     Public Sub The_current_file_is_loaded_and_saved_at_the_device_prompts()
         Dim folder As String = TempFolder()
@@ -207,13 +219,7 @@ Public Class FileJobTests
                              Assert.Contains("Load of Current files was finished.", _messages)
                              Assert.Equal("SECOND.DAT", r.C_file.Text)
                              ' A double-click on the Basic tab's list loads the file clicked.
-                             r.PC_file.SelectedIndex = r.PC_file.Items.IndexOf("FIRST.DAT")
-                             Answering(Function(f)
-                                           If Not TypeOf f Is formD_File Then Return False
-                                           Dim d As formD_File = CType(f, formD_File)
-                                           d.BeginInvoke(New Action(Sub() d.D_Load.PerformClick()))
-                                           Return True
-                                       End Function, Sub() GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(r.PC_file, {EventArgs.Empty}))
+                             FromFileList(r, "FIRST.DAT", Function(d) d.D_Load)
                              Assert.Equal("FIRST.DAT", r.C_file.Text)
                              _messages.Clear()
                              Choose(r.file_save, "FIRST.DAT")
@@ -410,13 +416,7 @@ Public Class FileJobTests
                              Next
                              Assert.Contains(String.Concat(" 17:50:41 ".Select(Function(c) AscW(c).ToString("X2"))), r.Header_Make(Win(folder, "obj.hex"), ""))
                              For Each job As String In {"Load", "Delete"}
-                                 r.PC_file.SelectedIndex = r.PC_file.Items.IndexOf("OBJ.HEX")
-                                 Answering(Function(f)
-                                               If Not TypeOf f Is formD_File Then Return False
-                                               Dim d As formD_File = CType(f, formD_File)
-                                               d.BeginInvoke(New Action(Sub() If job = "Load" Then d.D_Load.PerformClick() Else d.D_Purge.PerformClick()))
-                                               Return True
-                                           End Function, Sub() GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(r.PC_file, {EventArgs.Empty}))
+                                 FromFileList(r, "OBJ.HEX", Function(d) If(job = "Load", d.D_Load, d.D_Purge))
                                  ' A new connection shows the device's own current file and files.
                                  Connect(r)
                                  If job = "Load" Then Assert.Equal("OBJ.HEX", r.C_file.Text)
