@@ -43,8 +43,8 @@ Module AZ291_S2
         dt_date = Today()
         dt_time = TimeOfDay()
         date_wk = Format(dt_date, "yyyyMMdd")
-        ' "hh" is the 12-hour hour with no AM/PM marker.
-        time_wk = Format(dt_time, "hhmmss")
+        ' "HH" is the 24-hour hour.
+        time_wk = Format(dt_time, "HHmmss")
 
         ' This base name is shared by the "_0.tmp" converted file and the "_1.tmp" log file.
         file_wk = App.DirectoryPath & "\" & date_wk & "_" & time_wk
