@@ -640,6 +640,9 @@ ERROR_BufferClear:
 ERROR_Send:
         Remote.Timer3.Enabled = False
         Send = False
+        If (data = Chr(&H1B) Or data = Chr(&H40)) And warning_time > 0 Then
+            Remote.Timer3.Interval = warning_time
+        End If
         ' After an error on "@", the keep-alive goes back to the 60000 setting and KA_Exec_Type to
         ' "NRM".
         If (data = Chr(&H40)) Then
@@ -997,9 +1000,9 @@ ERROR_get_file_name:
 
         Dim l As Long
 
-        ' Two hex digits or fewer return 0, so "&H1F" gives 0, not 31. Longer values parse as
+        ' An empty value returns 0. Other values parse as
         ' unsigned and throw if above 7FFFFFFFFFFFFFFF when stored in Long.
-        If str.Length <= 2 Then
+        If str.Length = 0 Then
             Return 0
         End If
 
@@ -1188,8 +1191,8 @@ ERROR_get_file_name:
 
         If bRet = True Then
             ' MAX_adr is buffer size plus first address, kept to the low 8 hex digits: size
-            ' "100000" and first "00080000" give "00180000". A size of one or two hex digits
-            ' counts as 0 here, as CInt64 returns 0 for those.
+            ' "100000" and first "00080000" give "00180000". An empty size
+            ' counts as 0 here, as CInt64 returns 0 for that.
             lLastAddr = CInt64("&H" & M_ParaChr.s_tgt_buf_size) + CInt64("&H" & strFirstAddr)
 
             MAX_adr = Microsoft.VisualBasic.Right("00000000" & Hex(lLastAddr), 8)
