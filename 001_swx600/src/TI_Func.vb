@@ -139,7 +139,7 @@ MessageBoxIcon.Error)
         Else
             ' 改行コード"\r" "\n"が返ってこなかった場合、タイムアウン倒し
             If Left(rcvcmd, 2) <> vbCrLf Then
-                tout_err_msg = Left(rcvcmd, InStr(rcvcmd, "%") - 1)
+                tout_err_msg = Left(rcvcmd, Math.Max(InStr(rcvcmd, "%") - 1, 0))
                 Call Remote.Reset_ESC()
                 GoTo com_tout_err
             Else
