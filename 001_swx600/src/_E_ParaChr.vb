@@ -283,8 +283,8 @@ Public Class _E_ParaChr
         ' At this point the widths sum to 1600: 160 through e_getway, 1024 through e_dummy3, and
         ' 512 for e_c_module at the end.
         MyBase.Init(items.max)
-        ' This is set after Init, so the 1152 applies to ParaAll reads and writes but was not
+        ' This is set after Init, so the 1600 applies to ParaAll reads and writes but was not
         ' among the widths Init(items.max) saw.
-        _siz(items.ParaAll) = 1152
+        _siz(items.ParaAll) = 1600
     End Sub
 End Class
