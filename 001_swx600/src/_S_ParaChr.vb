@@ -515,15 +515,14 @@ Public Class _S_ParaChr
         End Set
     End Property
     ''' <summary>
-    ''' Unlike the indexed form, this form goes through s_erase_block_array, which is a separate
-    ''' slot.
+    ''' The whole-field form goes through the same s_erase_block slot as the indexed form.
     ''' </summary>
     Public Property s_erase_block As String
         Get
-            Return GetValue(items.s_erase_block_array)
+            Return GetValue(items.s_erase_block)
         End Get
         Set(value As String)
-            SetValue(items.s_erase_block_array, value)
+            SetValue(items.s_erase_block, value)
         End Set
     End Property
     Public Property s_tgt_if As String
