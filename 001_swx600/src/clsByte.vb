@@ -35,6 +35,10 @@ Public Class clsByte
 
     Public Function Clone() As clsByte
         Clone = New clsByte
+        Clone._siz = _siz
+        Clone._pos = _pos
+        Clone._max = _max
+        Clone._buf = New Byte(_max - 1) {}
         CopyTo(Clone)
     End Function
 
