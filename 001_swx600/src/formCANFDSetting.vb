@@ -16,6 +16,10 @@ Public Class formCANFDSetting
         Dim Errflg As Boolean = False
 
         If SettingFlg Then
+            If Not AllFieldsAreIntegers() Then
+                MessageBox.Show("A parameter is out of range", "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End If
             '各種パラメータのチェックを行う
             If 4 > Int32.Parse(S_Tseg1_Pra.Text) Or Int32.Parse(S_Tseg1_Pra.Text) > 128 Then
                 s = "S_Tseg_1 is out of range"
@@ -33,8 +37,8 @@ Public Class formCANFDSetting
                 s = "S_SJW is out of range"
                 Errflg = True
             End If
-            ' Only the upper bound of the prescaler is checked.
-            If 255 < Int32.Parse(S_Prescaler_Pra.Text) Then
+            ' The prescaler must be between 1 and 255.
+            If 1 > Int32.Parse(S_Prescaler_Pra.Text) Or 255 < Int32.Parse(S_Prescaler_Pra.Text) Then
                 s = "S_Prescaler is out of range"
                 Errflg = True
             End If
@@ -54,7 +58,7 @@ Public Class formCANFDSetting
                 s = "F_SJW is out of range"
                 Errflg = True
             End If
-            If 255 < Int32.Parse(F_Prescaler_Pra.Text) Then
+            If 1 > Int32.Parse(F_Prescaler_Pra.Text) Or 255 < Int32.Parse(F_Prescaler_Pra.Text) Then
                 s = "F_Prescaler is out of range"
                 Errflg = True
             End If
@@ -150,6 +154,13 @@ Public Class formCANFDSetting
         End If
 
     End Sub
+    Private Function AllFieldsAreIntegers() As Boolean
+        Dim v As Integer
+        For Each t As String In New String() {S_Tseg1_Pra.Text, S_Tseg2_Pra.Text, S_SJW_Pra.Text, S_Prescaler_Pra.Text, F_Tseg1_Pra.Text, F_Tseg2_Pra.Text, F_SJW_Pra.Text, F_Prescaler_Pra.Text}
+            If Not Int32.TryParse(t, v) Then Return False
+        Next
+        Return True
+    End Function
     Private Sub CANFD_Parameter_Reset()
         Dim sampling As Double
         Dim hanni As Integer
