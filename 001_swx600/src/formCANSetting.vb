@@ -31,6 +31,10 @@ Public Class formCANSetting
         ' With no keystroke since loading, OK stores nothing and closes as Cancel.
         If SettingFlg = True Then    'Parameter is modified
             ' Checking Process is here
+            If S_Tseg1_Pra.Text = "" Or S_Tseg2_Pra.Text = "" Or S_SJW_Pra.Text = "" Or S_Prescaler_Pra.Text = "" Then
+                MessageBox.Show("A parameter is empty", "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            End If
             If (2 > Integer.Parse(S_Tseg1_Pra.Text)) Or (Integer.Parse(S_Tseg1_Pra.Text) > 65) Then
                 Messagelbl = "Tseg_1 is out of range"
                 Messageflg = True
@@ -43,8 +47,8 @@ Public Class formCANSetting
                 Messagelbl = "SJW exceeds the value of Tseg_2"
                 Messageflg = True
             End If
-            If Integer.Parse(S_Tseg2_Pra.Text) < 1 Or Integer.Parse(S_Tseg2_Pra.Text) > 16 Then
-                Messagelbl = "SJW exceeds the value of Tseg_2"
+            If Integer.Parse(S_SJW_Pra.Text) < 1 Or Integer.Parse(S_SJW_Pra.Text) > 16 Then
+                Messagelbl = "SJW is out of range"
                 Messageflg = True
             End If
             If Integer.Parse(S_Prescaler_Pra.Text) > 255 Then
