@@ -58,10 +58,10 @@ Friend Class formCheck_Sum
         End If
         Command1.Enabled = True
         Me.Cursor = System.Windows.Forms.Cursors.Default
-        ' In scripted mode the dialog closes only when command_disp asks for display.
+        ' In scripted mode the dialog closes at once unless command_disp asks for display.
         If command_mode > 0 Then
             Remote.Reset_ESC()
-            If command_disp = True Then Me.Close()
+            If command_disp = False Then Me.Close()
         End If
         Exit Sub
 L1:

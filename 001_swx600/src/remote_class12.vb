@@ -94,8 +94,7 @@ Public Class remote_class12
         Return Job(&H98, Sub() Remote.Check_YSM_main())
     End Function
 
-    ' FUNC 93: formCheck_Sum's query without showing the dialog (with command_disp False it would
-    ' stay open); command_sum holds the device's sum.
+    ' FUNC 93: formCheck_Sum's query without showing the dialog; command_sum holds the device's sum.
     Public Function request_sum_swx610(ByRef sum As Integer) As Boolean
         Dim ok As Boolean = Job(&H93, Sub()
                                           Check_Sum = New formCheck_Sum
