@@ -288,7 +288,7 @@ FUNC_FIN:
             End If           'OK disp
         Else                                                'complete disp
             ' After a successful COPY the remote copy file name and its tooltip are cleared.
-            If sCap(iMODE) = "COPY" Then Remote.C_file.Text = "" : Remote.ToolTip1.SetToolTip(Remote.C_file, "")
+            If sCap(iMODE) = "COPY" And (s_W <> 0 Or s_SL <> 0) Then Remote.C_file.Text = "" : Remote.ToolTip1.SetToolTip(Remote.C_file, "")
         End If
         If s_SL = 0 Then
             Call Remote.Reset_ESC()                        '((N00000000;0 send))
@@ -458,8 +458,7 @@ FUNC_WAIT:
                 End If
             End If
         Else
-            ' A reply with no [C], [D] or "%" is dropped, and waiting goes on.
-            sDATA = ""
+            ' A reply with no [C], [D] or "%" is kept, and waiting goes on.
             top_Flg = False
             GoTo NEXT_LOOP
         End If
@@ -475,7 +474,7 @@ FUNC_FIN:
                 ans = MessageBox.Show(VB.Left(sDATA, Len(sDATA) - 1), "NETIMPRESS ERR", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If           'OK disp
         Else
-            If sCap(iMODE) = "COPY" Then
+            If sCap(iMODE) = "COPY" And (s_W <> 0 Or s_SL <> 0) Then
                 Remote.C_file.Text = ""
                 Remote.ToolTip1.SetToolTip(Remote.C_file, "")
             End If
