@@ -257,8 +257,11 @@ transfer_error:
         ret_st = DIO_Get_Inport_Level_Exec(port_num, port_level)
         command_mode = 0
 
-        ' Only "0" shows Low. An empty level left by a failed read shows High.
-        If port_level = "0" Then
+        ' A failed read shows "-". Otherwise only "0" shows Low.
+        If Not ret_st Then
+            lblLvl.Text = "-"
+            lblLvl.BackColor = SystemColors.Control
+        ElseIf port_level = "0" Then
             lblLvl.Text = "Low"
             lblLvl.BackColor = SystemColors.HotTrack
         Else
@@ -280,6 +283,11 @@ transfer_error:
         Dim ret_st As Boolean
 
         lvl = cmbOutPort.SelectedIndex
+
+        If cmbOutPort.SelectedIndex < 0 Then
+            MessageBox.Show("232:DIO Control Setting Error", "DIO Control", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
 
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor  ' Change the Mouse Cursor
         cmbOutPort.Enabled = False
