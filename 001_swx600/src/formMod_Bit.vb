@@ -33,7 +33,9 @@ Friend Class formMod_Bit
 			End If
 			
 			' A reply containing "[C]" or "[D]" ends the search and closes the dialog.
-			If (start_200 = 0) And (start_0 = 0) Then
+			If InStr(data_rx, "[") = 0 Then
+				' No address in the reply; the fields keep their values.
+			ElseIf (start_200 = 0) And (start_0 = 0) Then
 				
 				address_string = Mid(data_rx, InStr(data_rx, "["))
 				' Characters 2-7 after "[" hold the address. Padding with zeros and keeping the
@@ -87,6 +89,11 @@ Friend Class formMod_Bit
 		If minus_button <> 1 Then
 			minus_button = 1
 			UPDOWN("/")
+			If Err.Number <> 0 Then
+				MOD_PREV.Enabled = True
+				MOD_NEXT.Enabled = True
+				Me.Cursor = System.Windows.Forms.Cursors.Default
+			End If
 			MOD_NEXT.Focus()
 			minus_button = 0
 		End If
@@ -98,6 +105,11 @@ Friend Class formMod_Bit
 		If plus_button <> 1 Then
 			plus_button = 1
 			UPDOWN(" ")
+			If Err.Number <> 0 Then
+				MOD_PREV.Enabled = True
+				MOD_NEXT.Enabled = True
+				Me.Cursor = System.Windows.Forms.Cursors.Default
+			End If
 			MOD_PREV.Focus()
 			plus_button = 0
 		End If
