@@ -133,7 +133,7 @@ Friend Class formNETIMPRESSFile
         ' A definition program must be selected unless the control area is chosen or a log file is
         ' being saved.
         If Remote.C_module.Text = "" And Ex_exec_flg = False And File_ACT <> "FUNC CA4" Then
-            If command_mode Then
+            If command_mode > 0 Then
                 command_err = "200:Definition Program Undefined."
             Else
                 MessageBox.Show("200:Definition Program Undefined", "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -564,6 +564,10 @@ Friend Class formNETIMPRESSFile
 
         ' The tail loop sends "@" after every chunk read. It stops once the text collected so far
         ' ends with "]".
+        over_min = Time_Out_Set_Fun - 1
+        Remote.Timer1.Interval = 60000
+        time_out = False
+        Remote.Timer1.Enabled = True
         Do Until end_flg
             System.Windows.Forms.Application.DoEvents()
             rcount = Remote.WinSock1(socket_no).BytesReceived
@@ -577,6 +581,15 @@ Friend Class formNETIMPRESSFile
                     Exit Do
                 End If
                 ret = Send(1, "@")
+                over_min = Time_Out_Set_Fun - 1
+                Remote.Timer1.Interval = 60000
+                time_out = False
+                Remote.Timer1.Enabled = True
+            End If
+            If time_out = True Then
+                tmp_w_fna = ""
+                tout_err_msg = "111:NETIMPRESS Time Out 01"
+                GoTo QQQ
             End If
         Loop
 
@@ -597,15 +610,15 @@ Friend Class formNETIMPRESSFile
 
             '07_Write File Open
             FileOpen(1, tmp_file, OpenMode.Binary, OpenAccess.Read, OpenShare.LockWrite)
+            ' FUNC 4B saves under the name typed by the user, not the name in the device header.
+            If File_ACT = "FUNC 4B" Then
+                R_FILE = W_FILE
+            End If
+
             ' A Binary FileOpen does not truncate an existing file, so the old target is deleted
             ' first. Otherwise bytes from a longer old file would stay at its end.
             If Dir(W_DIR & "\" & R_FILE) <> vbNullString Then
                 Kill(W_DIR & "\" & R_FILE)
-            End If
-
-            ' FUNC 4B saves under the name typed by the user, not the name in the device header.
-            If File_ACT = "FUNC 4B" Then
-                R_FILE = W_FILE
             End If
 
             FileOpen(2, W_DIR & "\" & R_FILE, OpenMode.Binary, OpenAccess.Write, OpenShare.LockReadWrite)
@@ -665,12 +678,12 @@ Friend Class formNETIMPRESSFile
                 End If
             End If
 
-            If Dir(W_DIR & "\" & R_FILE) <> vbNullString Then
-                Kill(W_DIR & "\" & R_FILE)
-            End If
-
             If File_ACT = "FUNC 4B" Then
                 R_FILE = W_FILE
+            End If
+
+            If Dir(W_DIR & "\" & R_FILE) <> vbNullString Then
+                Kill(W_DIR & "\" & R_FILE)
             End If
 
             FileOpen(2, W_DIR & "\" & R_FILE, OpenMode.Binary, OpenAccess.Write, OpenShare.LockReadWrite)
@@ -694,7 +707,8 @@ QQQ:
         ProgressBar1_NETIMPRESS.Visible = False
         If sb > 0 Then
             FileClose(1)
-        ElseIf sb > 1 Then
+        End If
+        If sb > 1 Then
             FileClose(2)
         End If
 
@@ -865,11 +879,11 @@ File_RW_Click_Err:
 		File_RW.Enabled = True
 		CANCEL.Enabled = True
         If func44_file <> "" And File_ACT = "FUNC 44" Then
-            FolderBrowserDialog1.RootFolder = CType(func44_file, Environment.SpecialFolder)
+            FolderBrowserDialog1.SelectedPath = func44_file
             SavePath.Text = func44_file
         End If
         If funcCA4_file <> "" And (File_ACT = "FUNC CA4" Or File_ACT = "SAVE ALL LOG") Then
-            FolderBrowserDialog1.RootFolder = CType(funcCA4_file, Environment.SpecialFolder)
+            FolderBrowserDialog1.SelectedPath = funcCA4_file
             SavePath.Text = funcCA4_file
         End If
 
@@ -1251,7 +1265,7 @@ Loop2:
 
                   If Dir(strfolderpath & yimWork, FileAttribute.Directory) = vbNullString Then
                     MkDir(strfolderpath & yimWork)
-                  ElseIf (GetAttr(strfolderpath) And FileAttribute.Directory) <> FileAttribute.Directory Then
+                  ElseIf (GetAttr(strfolderpath & yimWork) And FileAttribute.Directory) <> FileAttribute.Directory Then
                     FB8_Command = "125:kakunin YIM Folder Save Error."
                     MsgBox("125: kakunin YIM Folder Save Error.")
                     GoTo Chk_First_Err

@@ -112,7 +112,7 @@ Partial Public Class Device
             Case "U4D3" : r = SendFile(rootStore, args)
             Case "U04C"
                 If controlModuleName = "" Then Return Fail(200, "FILE NOT FOUND")
-                r = FileReply(args, controlModule)
+                r = FileReply(controlModuleName, controlModule)
             Case "UCA4"
                 If Not logFiles.ContainsKey(args) Then Return Fail(200, "FILE NOT FOUND")
                 r = FileReply(args, LogBytes(args))

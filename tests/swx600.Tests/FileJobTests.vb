@@ -250,6 +250,8 @@ Public Class FileJobTests
                                  Answering(Function(f) ProgramFixture.ChooseFile(f, IO.Path.Combine(folder, name)), Sub() Press(r.Command6))
                                  Answering(Function(f) ProgramFixture.ChooseFile(f, IO.Path.Combine(folder, "BACK.CM")), Sub() Press(r.Command10))
                                  Assert.Empty(_messages)
+                                 ' The file named as the device's module, in the same folder, stays.
+                                 Assert.Equal(data, IO.File.ReadAllBytes(IO.Path.Combine(folder, name)))
                                  Assert.Equal(data, IO.File.ReadAllBytes(IO.Path.Combine(folder, "BACK.CM")))
                                  IO.File.Delete(IO.Path.Combine(folder, "BACK.CM"))
                              Next
