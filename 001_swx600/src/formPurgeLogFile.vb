@@ -64,6 +64,7 @@ Friend Class formPurgeLogFile
                 If flg = False Then
                     Cursor = System.Windows.Forms.Cursors.Default
                     Me.Close()
+                    Exit Sub
                 End If
                 stscnt = stscnt + 1
             End If
@@ -233,10 +234,10 @@ Friend Class formPurgeLogFile
                     s2_logfile = Mid(filestr, InStr(filestr, "[") + 1, InStr(filestr, "]") - InStr(filestr, "[") - 1)
 
                     msg = " "
-                    ' FindString matches any item that starts with the name, ignoring case. The
+                    ' Items.Contains matches only an item equal to the name. The
                     ' device listing is taken to wrap around, so the first name already present
                     ' ends the loop.
-                    If lstLogFile.FindString(s2_logfile) = -1 Then
+                    If Not lstLogFile.Items.Contains(s2_logfile) Then
                         lstLogFile.Items.Add(s2_logfile)
                     Else
                         Exit Do
@@ -475,6 +476,9 @@ c_err:
             End If
             msg = " "
             filestr = Remote.Command_Send3(msg)
+            If (filestr = "") Or (InStr(filestr, "%") <> 0) Then
+                GoTo l_err
+            End If
         Loop
 
         ' CR, "U", CR after the matching entry acts on that entry; the reply decides whether the
@@ -567,6 +571,9 @@ l_err:
 
             msg = " "
             filestr = Remote.Command_Send3(msg)
+            If (filestr = "") Or (InStr(filestr, "%") <> 0) Then
+                GoTo s_err
+            End If
         Loop
 
         ' file_flg_over becomes -1 when the PC list already has the name, and that triggers the
@@ -596,7 +603,10 @@ l_err:
                 M_ParaChr.s_current_file2 = Remote.MojiToByte(Remote.C_file.Text, 520)
                 Me.Close()
             Else
-                ' Cancel on the overwrite prompt leaves the dialog open and sends nothing more.
+                ' Cancel on the overwrite prompt ends the listing and closes the dialog without a summary.
+                Remote.Reset_ESC()
+                command_err = "RET_ERR"
+                Me.Close()
                 Exit Sub
             End If
         Else
@@ -612,6 +622,10 @@ l_err:
             filestr = Remote.Command_Send3(savefile)
 
             If filestr = "" Then
+                GoTo s_err
+            End If
+            If (InStr(filestr, "%") > 0) Then
+                tout_err_msg = filestr.Substring(0, filestr.Length - 1)
                 GoTo s_err
             End If
 
@@ -693,6 +707,8 @@ s_err:
                 M_ParaChr.s_current_file2 = Remote.MojiToByte(Remote.C_file.Text, 520)
             End If
 
+        Else
+            command_err = "RET_ERR"
         End If
 
         ' s_current_file2 is rebuilt from C_file on every path that ends the delete, whether or
@@ -890,8 +906,11 @@ FuncB0Mode2:
                     command_mode = x
 
                 Case 2, 4
-                    ' Adds the folder to M_list only when the last entry has been checked without
-                    ' a match, so a name is never listed twice.
+                    ' Adds the folder to M_list when the list is empty or the last entry has been
+                    ' checked without a match, so a name is never listed twice.
+                    If (Remote.M_list.Items.Count = 0) Then
+                        Remote.M_list.Items.Add(strlogfile)
+                    End If
                     For x = 1 To Remote.M_list.Items.Count Step 1
                         If (strlogfile = Remote.M_list.Items(x - 1).ToString()) Then
                             Exit For
@@ -977,7 +996,7 @@ FuncB0Mode2:
 
         exchange_flg = False
         Me.Close()
-        Return (False)
+        Return (InStr(filestr, "%") = 0)
 
 io_err:
         If tout_err_msg = "" Then

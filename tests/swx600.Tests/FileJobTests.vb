@@ -391,6 +391,7 @@ Public Class FileJobTests
                                            Return True
                                        End Function, Sub() Press(r.Command13_Single))
                              Assert.Contains("GONE.DAT" & vbCrLf & "Delete OK?", _messages)
+                             Assert.Contains("Delete of Current files was finished.", _messages)
                              Assert.DoesNotContain("GONE.DAT", Items(r.PC_file))
                              Assert.Contains("KEPT.DAT", Items(r.PC_file))
                          End Sub)
