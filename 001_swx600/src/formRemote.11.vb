@@ -166,6 +166,9 @@ ErrL1:
 					If Para_Get_Flag = 2 Or Para_Rcv_Flag = True Then
 						Call frmTreeView.NodeClear(frmTreeView.SelectedNode, 9)
 					End If
+				Else
+					tout_err_msg = Microsoft.VisualBasic.Left(recv, InStr(recv, "%") - 1)
+					i = 1
 				End If
 			End If
 		End If
@@ -286,6 +289,7 @@ IRREGULAR_ERR:
 		key = 1
 		Call Key_onoff(key)
 		
+		all_ok = 0
 		command_mode = 0
 		Me.Cursor = Cursors.Default
 		
