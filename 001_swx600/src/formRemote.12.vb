@@ -42,13 +42,8 @@ Partial Friend Class formRemote
                     ' Dev_mode tells formDEV_FUNC which operation to run: 1 here, 3 for erase.
                     Dev_mode = 1
                     DEV_FUNC = New formDEV_FUNC
-                    ' ShowDialog holds the busy flag until DEV_FUNC closes. With Show the call
-                    ' returns at once, and command_mode is cleared while the window is still open.
-                    If DBG_FFG = True Then
-                        DEV_FUNC.ShowDialog()
-                    Else
-                        DEV_FUNC.Show()
-                    End If
+                    ' ShowDialog holds the busy flag until DEV_FUNC closes.
+                    DEV_FUNC.ShowDialog()
                     Cursor = System.Windows.Forms.Cursors.Default
                 End If
                 command_mode = 0

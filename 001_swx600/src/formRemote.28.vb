@@ -24,11 +24,7 @@ Partial Friend Class formRemote
 				Cursor = System.Windows.Forms.Cursors.WaitCursor
 				Dev_mode = mode
 				DEV_FUNC = New formDEV_FUNC
-				If DBG_FFG = True Then
-					DEV_FUNC.ShowDialog()
-				Else
-					DEV_FUNC.Show()
-				End If
+				DEV_FUNC.ShowDialog()
 				Cursor = System.Windows.Forms.Cursors.Default
 			End If
 			command_mode = 0
