@@ -172,11 +172,14 @@ Public Sub R_all_del_Click(ByVal eventSender As System.Object, ByVal eventArgs A
 				Dim wbf2 As String
 				wbf = "U0F9" & vbCr & "U" & vbCr & vbCr
 				wbf2 = Command_Send3(wbf)
-				' An empty reply is treated as a timeout. A reply containing "%" jumps to L0 with
-				' R1 still 0, so no message is shown and the lists are left as they were.
+				' An empty reply is treated as a timeout. A reply containing "%" is reported with the
+				' text before "%", and the lists are left as they were.
 				If wbf2 = "" Then
 					R1 = 1
 				ElseIf InStr(wbf2, "%") Then
+					tout_err_msg = VB.Left(wbf2, InStr(wbf2, "%") - 1)
+					R1 = 1
+					Reset_ESC()
 					GoTo L0
 				Else
 					R_list.Items.Clear()
@@ -517,9 +520,11 @@ Public Sub Comm_Default_Set()
 	kb = WritePrivateProfileString("HOST_FORMAT", "HOST_FORMAT_DEF", Msg, INIFILE)
 	
 End Sub
+Private sstab_prev As Short = 0
 Private Sub SSTab1_Selecting(ByVal sender As Object, ByVal e As System.Windows.Forms.TabControlCancelEventArgs) Handles SSTab1.Selecting
 	Dim tb As TabControl = CType(sender, TabControl)
 	Dim tce As System.Windows.Forms.TabControlCancelEventArgs = e
+	sstab_prev = tb.SelectedIndex
 	' A disabled TabPage can still be selected in WinForms, so the switch is cancelled here.
 	If Not tb.TabPages(tce.TabPageIndex).Enabled Then
 		tce.Cancel = True
@@ -528,9 +533,9 @@ Private Sub SSTab1_Selecting(ByVal sender As Object, ByVal e As System.Windows.F
 End Sub
 Private Sub SSTab1_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SSTab1.SelectedIndexChanged
 	' Static holds the previously selected tab across calls. It is initialised only once, with the
-	' index at the first call, and is used to move back when the user declines or the password
+	' index held before the first change, and is used to move back when the user declines or the password
 	' fails.
-	Static i As Short = SSTab1.SelectedIndex
+	Static i As Short = sstab_prev
 	Dim MsgInfo As System.Windows.Forms.DialogResult
 	
 	tab_stop()
