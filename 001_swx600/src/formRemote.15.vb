@@ -106,11 +106,11 @@ Partial Friend Class formRemote
                                     GoTo chk_end
                                 End If
                             End If
-                        ElseIf G_BSZ(i).Text <> "00000000" And G_BSZ(i).Text <> "" Then
-                            k = 5
-                            errmsg = "ROM Block Address"
-                            GoTo chk_end
                         End If
+                    ElseIf G_BSZ(i).Text <> "00000000" And G_BSZ(i).Text <> "" Then
+                        k = 5
+                        errmsg = "ROM Block Address"
+                        GoTo chk_end
                     End If
                 Next i
                 If Val(MCU_Freq.Text) < 0.1 Or Val(MCU_Freq.Text) > 99.9 Then
@@ -126,14 +126,14 @@ Partial Friend Class formRemote
                             If (TxCANID.Text = "") Then
                                 k = 9
                                 errmsg = "TxCANID"
-                            ElseIf (Convert.ToUInt32(TxCANID.Text, 16) > 2048) And (TXIDExSet.Checked = False) Or (Convert.ToUInt32(TxCANID.Text, 16) > 536870911) And (TXIDExSet.Checked = True) Then
+                            ElseIf (Convert.ToUInt32(TxCANID.Text, 16) > 2047) And (TXIDExSet.Checked = False) Or (Convert.ToUInt32(TxCANID.Text, 16) > 536870911) And (TXIDExSet.Checked = True) Then
                                 k = 10
                                 errmsg = "TxCANID"
                                 'Add 06/12/15
                             ElseIf RxCANID.Text = "" Then
                                 k = 11
                                 errmsg = "RxCANID"
-                            ElseIf (Convert.ToUInt32(RxCANID.Text, 16) > 2048) And (RXIDExSet.Checked = False) Or (Convert.ToUInt32(RxCANID.Text, 16) > 536870911) And (RXIDExSet.Checked = True) Then
+                            ElseIf (Convert.ToUInt32(RxCANID.Text, 16) > 2047) And (RXIDExSet.Checked = False) Or (Convert.ToUInt32(RxCANID.Text, 16) > 536870911) And (RXIDExSet.Checked = True) Then
                                 k = 12
                                 errmsg = "RxCANID"
                             End If
@@ -142,13 +142,13 @@ Partial Friend Class formRemote
                             If (TxCANID.Text = "") Then
                                 k = 9
                                 errmsg = "TxCANID"
-                            ElseIf (Convert.ToUInt32(TxCANID.Text, 16) > 2048) And (TXIDExSet.Checked = False) Or (Convert.ToUInt32(TxCANID.Text, 16) > 536870911) And (TXIDExSet.Checked = True) Then
+                            ElseIf (Convert.ToUInt32(TxCANID.Text, 16) > 2047) And (TXIDExSet.Checked = False) Or (Convert.ToUInt32(TxCANID.Text, 16) > 536870911) And (TXIDExSet.Checked = True) Then
                                 k = 10
                                 errmsg = "TxCANID"
                             ElseIf (RxCANID.Text = "") Then
                                 k = 11
                                 errmsg = "RxCANID"
-                            ElseIf (Convert.ToUInt32(RxCANID.Text, 16) > 2048) And (RXIDExSet.Checked = False) Or (Convert.ToUInt32(RxCANID.Text, 16) > 536870911) And (RXIDExSet.Checked = True) Then
+                            ElseIf (Convert.ToUInt32(RxCANID.Text, 16) > 2047) And (RXIDExSet.Checked = False) Or (Convert.ToUInt32(RxCANID.Text, 16) > 536870911) And (RXIDExSet.Checked = True) Then
                                 k = 12
                                 errmsg = "RxCANID"
                             End If
@@ -361,7 +361,10 @@ chk_end:
             If FR = "F" Then retdata = F_D6_F.Text Else retdata = F_D6_S.Text
         ElseIf data >= F_D6_F.Text And data <= F_D6_S.Text Then
             For ar_c = 0 To 13
-                If ar_c < 13 Then
+                If G_BAS(ar_c).Text = "" Then
+                    If FR = "F" Then retdata = F_D6_F.Text Else retdata = F_D6_S.Text
+                    Exit For
+                ElseIf ar_c < 13 Then
                     If data = G_BAS(ar_c).Text Then
                         ' The last address of a block is start + size - 1, padded to 8 hex digits.
                         If FR = "F" Then retdata = G_BAS(ar_c).Text Else retdata = Microsoft.VisualBasic.Right(("00000000" & Hex((CInt64("&h" & (G_BAS(ar_c).Text)) + CInt64("&h" & (G_BSZ(ar_c).Text)) - 1))), 8)
@@ -407,7 +410,7 @@ chk_end:
         ' Steps f_add up one block at a time until it passes cur. Example: cur 00001234, start
         ' 00001000, size 00000400 stops at 1400, giving 00001000 for "F" and 000013FF otherwise.
         Do
-            If cur_i < f_add Then
+            If cur_i < f_add Or b_size = 0 Then
                 Exit Do
             End If
             f_add = f_add + b_size
