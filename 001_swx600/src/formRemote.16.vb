@@ -457,12 +457,12 @@ Err1:
                 GoTo ErrGoTo1
             Else
                 MessageBox.Show(tout_err_msg, "NETIMPRESS ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                Edit_Flag = False
-
                 PC_Card(0)
 
                 EDIT_ON.Enabled = True
                 EDIT_ON_EXECUTE = False
+                ' 元のカーソルに戻す
+                Me.Cursor = Cursors.Default
                 Exit Function
             End If
         End If
@@ -604,7 +604,7 @@ Next_Record1:
         ' turned off.
         Reply = EDIT_ST & vbCr
         If Not UPDOWN(Reply, match_flg) Then
-            Edit_Flag = False
+            PC_Card(0)
             GoTo Edit_End6
         End If
 
@@ -631,7 +631,7 @@ Edit_End6:
                 result = MessageBox.Show("NETIMPRESS Time Out" & vbCr & vbCr & "Buffer Area Address (FUNC F5) might be broken." & vbCr & vbCr & "Please check Buffer Area Address (FUNC F5).", "NETIMPRESS ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
         Else
-            Edit_Flag = False
+            PC_Card(0)
             EDIT_ON_EXECUTE = False
         End If
 
@@ -641,6 +641,9 @@ Edit_End6:
         Else
             PC_Card(0)
         End If
+
+        ' 元のカーソルに戻す
+        Me.Cursor = Cursors.Default
 
     End Function
 
