@@ -414,6 +414,7 @@ err_handler:
                                 Exit Function
                             Else
                                 System.Windows.Forms.MessageBox.Show("206:Current Module File Full." & vbCrLf & "Some Files are not Displayed." & vbCrLf & "Please Purge some Files", "File List", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
+                                Exit Do
                             End If
                         End If
                         ' Each pass takes the text before the next CRLF as one trimmed name and
@@ -470,6 +471,7 @@ err_handler:
                                 Exit Function
                             Else
                                 System.Windows.Forms.MessageBox.Show("205:Control File Full." & vbCrLf & "Some Files are not Displayed." & vbCrLf & "Please Purge some Files.", "File List", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
+                                Exit Do
                             End If
                         End If
                         int_wk = InStr(recv_str_root, vbCrLf)
