@@ -27,7 +27,7 @@ Partial Friend Class formRemote
 
                 CANFrame.Visible = True
                 CAN_BaudRate_2.Visible = False
-                lbl_CAN_Data.Visible = False
+                lbl_CAN_Header.Visible = False
                 lbl_Bitrate_2.Visible = False
                 lbl_sampl_2.Visible = False
                 lbl_SJW_2.Visible = False
