@@ -54,7 +54,8 @@ Partial Friend Class formRemote
             ' fromManual is True only while this edit is applied and is cleared before the handler
             ' returns.
             fromManual = True
-            S_SJW = CInt(S_SJW_Pra.Text)
+            Dim sjw As Integer
+            If Integer.TryParse(S_SJW_Pra.Text, sjw) Then S_SJW = sjw
             txt_S_SJW.Text = S_SJW_Pra.Text
             iEdit_set()
             fromManual = False
@@ -185,7 +186,8 @@ Partial Friend Class formRemote
 
         If IsResetting = False Then
             fromManual = True
-            F_SJW = CInt(F_SJW_Pra.Text)
+            Dim sjw As Integer
+            If Integer.TryParse(F_SJW_Pra.Text, sjw) Then F_SJW = sjw
             txt_F_SJW.Text = F_SJW_Pra.Text
             iEdit_set()
             fromManual = False
@@ -300,13 +302,13 @@ Partial Friend Class formRemote
         ' Reset ESC
         '
         ret1 = Reset_ESC()
-        ' A zero from Reset_ESC stops here only when no timeout message was already recorded. If
-        ' tout_err_msg is already set, the command is still sent.
+        ' A zero from Reset_ESC stops here. If no timeout message was already recorded, one is
+        ' set first.
         If ret1 = 0 Then
             If tout_err_msg = "" Then
                 tout_err_msg = "111:NETIMPRESS Time Out 01"
-                Return tout_err_msg
             End If
+            Return tout_err_msg
         End If
 
         '
@@ -388,7 +390,7 @@ Partial Friend Class formRemote
             Else
                 MsgBox(tout_err_msg, MsgBoxStyle.Critical, "Set TCK Delay")
             End If
-            Return command_err
+            Return tout_err_msg
         End If
 
         pos1 = InStr(rtnstr, "%")
@@ -443,8 +445,9 @@ ErrProc:
             '
             ' Dialog open
             '
-            Dim frm As New frmTCKDelay(s_rtn, 250)
-            frm.ShowDialog()
+            Using frm As New frmTCKDelay(s_rtn, 250)
+                frm.ShowDialog()
+            End Using
 
             Key_onoff(1)
             Me.Cursor = Cursors.Default
