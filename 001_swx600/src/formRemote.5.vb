@@ -89,7 +89,7 @@ Partial Friend Class formRemote
 
             System.Windows.Forms.Application.DoEvents()
             ' A reset counts only when the device echoes ESC CR LF as the first three characters.
-            If Asc(Mid(recv_buf, 1, 1)) = 27 And Asc(Mid(recv_buf, 2, 1)) = 13 And Asc(Mid(recv_buf, 3, 1)) = 10 Then
+            If Len(recv_buf) >= 3 AndAlso Asc(Mid(recv_buf, 1, 1)) = 27 And Asc(Mid(recv_buf, 2, 1)) = 13 And Asc(Mid(recv_buf, 3, 1)) = 10 Then
                 Reset_Flag = 1
                 Exit For
             End If
