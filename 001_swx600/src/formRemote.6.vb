@@ -87,7 +87,7 @@ Partial Friend Class formRemote
             ' Bytes from position 27 up to the first NUL or the end of data are stored as hex
             ' digits; the result is padded with "0" to 40 characters, and a longer result is left
             ' as is.
-            If Hex(Asc(Mid(wdata, 27 + scnt, 1))) = "0" Or Mid(wdata, 27 + scnt, 1) = "" Then
+            If Mid(wdata, 27 + scnt, 1) = "" OrElse Hex(Asc(Mid(wdata, 27 + scnt, 1))) = "0" Then
                 Exit Do
             Else
                 If (scnt = 0) Then
@@ -110,7 +110,7 @@ Partial Friend Class formRemote
         Do
             ' From position 47 the same scan keeps both the raw text for display and its hex form,
             ' padded to 64 characters.
-            If Hex(Asc(Mid(wdata, 47 + scnt, 1))) = "0" Or Mid(wdata, 47 + scnt, 1) = "" Then
+            If Mid(wdata, 47 + scnt, 1) = "" OrElse Hex(Asc(Mid(wdata, 47 + scnt, 1))) = "0" Then
                 Exit Do
             Else
                 If (scnt = 0) Then
@@ -203,6 +203,7 @@ EG1:
             tout_err_msg = "111:NETIMPRESS Time Out 01"
         End If
         SD_Serial = tout_err_msg
+        SerialNo = ""
         Return SD_Serial
 
 
@@ -485,7 +486,9 @@ EG1:
 
 EG1:
 
-
+        If tout_err_msg = "" Then
+            tout_err_msg = "111:NETIMPRESS Time Out 01"
+        End If
         Command_SendA = ""
 
 
