@@ -317,7 +317,7 @@ label_1:
             Next
             ' Keeps the four characters before the last ":" ahead of "%" through the "%". For
             ' "xxx0123:Bad%", ":" is at 8 and "%" at 12, so Mid(s, 4, 9) gives "0123:Bad%".
-            RetValue = Mid(RetValue, loopCellLoop - loop1, position - loopCellLoop + loop1 + 1)
+            RetValue = Mid(RetValue, Math.Max(loopCellLoop - loop1, 1), position - Math.Max(loopCellLoop - loop1, 1) + 1)
 
             If command_mode > 0 Then
                 command_err = Strings.Left(RetValue, InStr(RetValue, ERR_RES) - 1)
@@ -337,7 +337,7 @@ label_1:
 label_1:
         KA_Exec_Type = "NRM"
         If sw IsNot Nothing Then sw.Close()
-        Kill(data) 'Delete File
+        If System.IO.File.Exists(data) Then Kill(data) 'Delete File
         Return ""
     End Function
 
