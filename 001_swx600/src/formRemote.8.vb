@@ -527,6 +527,7 @@ COMM_TEST_END:
 		End If
 		
 Pro_bin_Send_Error: 
+		FileClose(1)
 		' With no message set, any jump here is reported as a time-out.
 		If tout_err_msg = "" Then tout_err_msg = "111:NETIMPRESS Time Out 01"
 		
@@ -688,6 +689,7 @@ Pro_bin_Send_Error:
 		Exit Function
 		
 	Pro_bin_Send_Start_ERROR: 
+		FileClose(1)
 		If tout_err_msg = "" Then tout_err_msg = "111:NETIMPRESS Time Out 01"
 		
 		If command_mode > 0 Then
