@@ -144,6 +144,7 @@ Partial Class formRemote
         End If
 
 L1:
+        FileClose(1)
         If tout_err_msg = "" Then tout_err_msg = "111:" & "NETIMPRESS Time Out 01"
 
         If command_mode > 0 Then
@@ -239,6 +240,7 @@ Reset_Send_End:
         Exit Function
 
 L1:
+        FileClose(1)
         If tout_err_msg = "" Then tout_err_msg = "111:" & "NETIMPRESS Time Out 01"
         If command_mode > 0 Then
             command_err = tout_err_msg
@@ -361,6 +363,7 @@ L1:
                 GoTo L1
             End If
 
+            Sum_Size = Sum_Size + work.Length
             If Pre_Size + 1 < Sum_Size Then
                 File.ProgressBar1.Value = (Sum_Size / DataLen) * 100
                 Pre_Size = Sum_Size
