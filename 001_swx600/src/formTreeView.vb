@@ -1497,6 +1497,9 @@ Friend Class formTreeView
                 Remote.Enabled = True
             End If
         Catch ex As Exception
+            Cursor = Cursors.Default
+            Enabled = True
+            Remote.Enabled = True
             MsgBox(ex.Message)
         End Try
 
@@ -1544,6 +1547,7 @@ Friend Class formTreeView
     Private Sub TreeView1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles TreeView1.DragDrop
 
         Dim dropFiles As String() = CType(e.Data.GetData(DataFormats.FileDrop, False), String())
+        If dropFiles Is Nothing Then Exit Sub
         Dim Filecount As Integer = dropFiles.Length
         Dim ExtractExt As String
         Dim YIMFileCount As Integer = 0
