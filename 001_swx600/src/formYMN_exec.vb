@@ -156,9 +156,9 @@ YMN_EXEC_CONT_ERR:
                 End If
 
                 Application.DoEvents()
-                ' Any "]" or "%" in the accumulated buffer ends the wait; the checks below decide
+                ' A "[C]", "[D]" or "%" in the accumulated buffer ends the wait; the checks below decide
                 ' which reply it was.
-                If InStr(str_buf, "]") <> 0 Then '行の終わり
+                If InStr(str_buf, "[C]") <> 0 Or InStr(str_buf, "[D]") <> 0 Then '行の終わり
                     R_count = 1
                 End If
 
@@ -236,6 +236,7 @@ YMN_EXEC_CONT_ERR:
                         command_err = "300:YMN Execute error."
                         GoTo YMN_EXEC_OK_LOOP
                     End If
+                    str_buf = ""
                 End If
             Else
                 GoTo YMN_EXEC_OK_LOOP
