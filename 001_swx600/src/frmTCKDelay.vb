@@ -32,6 +32,11 @@ Public Class frmTCKDelay
         '僇乕僜儖傪柍尦戙傢傝偵傟囲偝偹偰偮偐偐偢偩傔偩(・_・)側庤懐偟
         Me.Cursor = Cursors.WaitCursor
 
+        If cmbTCK.SelectedIndex < 0 Then
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
+
         index = cmbTCK.SelectedIndex
 
         Remote.F131_Exec(index)
