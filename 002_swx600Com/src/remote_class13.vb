@@ -58,12 +58,15 @@ Public Class remote_class13
                     Dim reg_str = My.Computer.Registry.GetValue(__REG_HKLM_BASIC, "ExePath", "").ToString()
 
                     Dim _RegKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.RegistryKey.OpenBaseKey(Microsoft.Win32.RegistryHive.LocalMachine, Microsoft.Win32.RegistryView.Registry64)
-                    ' If the Basic key is absent, OpenSubKey returns Nothing and the next line
-                    ' throws. The Catch below turns that into an empty path.
-                    Dim RegKey_sub As Microsoft.Win32.RegistryKey = _RegKey.OpenSubKey("Software\SYVAREL Tools\SWX600\Basic")
-                    exe_file = RegKey_sub.GetValue("ExePath", "").ToString()
-                    RegKey_sub.Close()
-                    _RegKey.Close()
+                    Try
+                        ' If the Basic key is absent, OpenSubKey returns Nothing and the next line
+                        ' throws. The Catch below turns that into an empty path.
+                        Dim RegKey_sub As Microsoft.Win32.RegistryKey = _RegKey.OpenSubKey("Software\SYVAREL Tools\SWX600\Basic")
+                        exe_file = RegKey_sub.GetValue("ExePath", "").ToString()
+                        RegKey_sub.Close()
+                    Finally
+                        _RegKey.Close()
+                    End Try
                     TypeName = "AMD64"
                 Else
                     __REG_HKLM = "HKEY_LOCAL_MACHINE\Software\WOW6432Node\SYVAREL Tools\SWX600"
@@ -169,7 +172,7 @@ Public Class remote_class13
         ' Guards against repeated calls; later calls do nothing.
         If Not Me.disposed Then
             If disposing Then
-                az_cls.thread_abort()
+                If az_cls IsNot Nothing Then az_cls.thread_abort()
                 Me.Finalize()
                 az_cls = Nothing
                 ' count = 5 gives up to six unload attempts. An attempt that throws moves on to
@@ -259,10 +262,13 @@ Public Class remote_class13
                         Dim reg_str = My.Computer.Registry.GetValue(__REG_HKLM_BASIC, "ExePath", "").ToString()
 
                         Dim _RegKey As Microsoft.Win32.RegistryKey = Microsoft.Win32.RegistryKey.OpenBaseKey(Microsoft.Win32.RegistryHive.LocalMachine, Microsoft.Win32.RegistryView.Registry64)
-                        Dim RegKey_sub As Microsoft.Win32.RegistryKey = _RegKey.OpenSubKey("Software\SYVAREL Tools\SWX600\Basic")
-                        exe_file = RegKey_sub.GetValue("ExePath", "").ToString()
-                        RegKey_sub.Close()
-                        _RegKey.Close()
+                        Try
+                            Dim RegKey_sub As Microsoft.Win32.RegistryKey = _RegKey.OpenSubKey("Software\SYVAREL Tools\SWX600\Basic")
+                            exe_file = RegKey_sub.GetValue("ExePath", "").ToString()
+                            RegKey_sub.Close()
+                        Finally
+                            _RegKey.Close()
+                        End Try
                     Else
                         __REG_HKLM = "HKEY_LOCAL_MACHINE\Software\WOW6432Node\SYVAREL Tools\SWX600"
                         __REG_HKLM_BASIC = __REG_HKLM & "\Basic"
