@@ -829,6 +829,9 @@ Penet_NTS:
 
                 Remote.SSTab1.SelectedIndex = 5
             Case 2, 4
+                If Remote.M_list.Items.Count = 0 Then
+                    Remote.M_list.Items.Add(filename.Text)
+                End If
                 For c_cnt_Renamed = 1 To Remote.M_list.Items.Count
                     If Remote.M_list.Items(c_cnt_Renamed - 1).ToString = filename.Text Then
                         Exit For
