@@ -162,11 +162,18 @@ Public Class FileJobTests
     End Sub
 
     ' Runs a formPurgeLogFile job (file_load / file_save) choosing name in its list.
+    ' True while the dialog's Load still lists the device's files: it pumps messages there, and the
+    ' program's default dialog still shows the last listing, so a click then would nest the job.
+    Private Shared Function Listing() As Boolean
+        Return New Diagnostics.StackTrace().GetFrames().Any(Function(s) s.GetMethod().Name = "frmPurgeLogFile_Load")
+    End Function
+
     Private Sub Choose(ByVal button As Button, ByVal name As String)
         Dim tries As Integer = 0
         Answering(Function(f)
                       If Not TypeOf f Is formPurgeLogFile Then Return False
                       Dim d As formPurgeLogFile = CType(f, formPurgeLogFile)
+                      If Listing() Then Return False
                       If name Is Nothing Then
                           ' Nothing chosen: the program's own message, then Cancel.
                           d.BeginInvoke(New Action(Sub()
@@ -377,6 +384,7 @@ Public Class FileJobTests
                              Answering(Function(f)
                                            If Not TypeOf f Is formPurgeLogFile Then Return False
                                            Dim d As formPurgeLogFile = CType(f, formPurgeLogFile)
+                                           If Listing() Then Return False
                                            Dim i As Integer = d.lstLogFile.Items.IndexOf("GONE.DAT")
                                            ' Its Load reconnects and lists the files while the dialog already shows.
                                            tries += 1
