@@ -1,8 +1,7 @@
 ' Stand-in for the programmer device (not its firmware): the keystroke state machine, the
 ' command dispatch and the state the replies are built from (parameter block, buffer RAM,
-' target ROM image, identity, file lists). Framing and commands: shared/design/
-' device-protocol.md §2-§3. To add a command, add a Case to Execute (and to ThirdCR if its line
-' ends with a third CR).
+' target ROM image, identity, file lists). Its commands are listed in README.md. To add a
+' command, add a Case to Execute (and to ThirdCR if its line ends with a third CR).
 Imports System.Globalization
 Imports System.Text
 
