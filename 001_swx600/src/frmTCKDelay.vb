@@ -27,8 +27,6 @@ Public Class frmTCKDelay
     End Sub
 
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
-        Dim index As ULong
-
         '僇乕僜儖傪柍尦戙傢傝偵傟囲偝偹偰偮偐偐偢偩傔偩(・_・)側庤懐偟
         Me.Cursor = Cursors.WaitCursor
 
@@ -37,9 +35,7 @@ Public Class frmTCKDelay
             Exit Sub
         End If
 
-        index = cmbTCK.SelectedIndex
-
-        Remote.F131_Exec(index)
+        Remote.F131_Exec(cmbTCK.SelectedIndex)
 
         Me.Close()
 
