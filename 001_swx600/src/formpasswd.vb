@@ -5,13 +5,20 @@ Friend Class formpasswd
     ''' Only a correct OK sets this, so any other way of closing leaves it False.
     ''' </summary>
     Public LoginSucceeded As Boolean
+    ' The password is kept only as its PBKDF2 hash (HMAC-SHA1, 100000 rounds, this salt).
+    Private Shared ReadOnly PasswordSalt As Byte() = Convert.FromBase64String("FUIyAuYG/Geg5jisoZvF4w==")
+    Private Const PasswordHash As String = "L0y1TyTnfw+o1ymeLqqMjvryI94="
     Private Sub cmdCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCANCEL.Click
         LoginSucceeded = False
         Me.Close()
     End Sub
 
     Private Sub cmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOK.Click
-        If txtPassword.Text = "AF200" Then
+        Dim hash As String
+        Using kdf As New System.Security.Cryptography.Rfc2898DeriveBytes(txtPassword.Text, PasswordSalt, 100000)
+            hash = Convert.ToBase64String(kdf.GetBytes(20))
+        End Using
+        If hash = PasswordHash Then
             LoginSucceeded = True
             Me.Close()
         Else
