@@ -45,6 +45,8 @@ Partial Friend Class formRemote
         If command_mode <> 323 And command_mode <> 1488 Then
             If Not func_97() Then GoTo end_err
         Else
+            ' The name the device stored the file under, as Header_Make put it in the header.
+            Header_Make(func43_file, FileName)
             For x = 0 To PC_file.Items.Count - 1
                 If PC_file.Items(x).ToString = FileName Then
                     Found = True

@@ -569,7 +569,7 @@ err_set:
 	''' Same link test and time read as frmTime_Load, using the 12-digit form of the time field that
 	''' includes seconds.
 	''' </summary>
-	Sub frmTime_fLoad(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+	Sub frmTime_fLoad(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
         Dim i As Short
         Dim blntmp As Boolean
         Dim intYear, intMonth, intDay, intTime, intMinute, intSecond As Short
@@ -712,11 +712,12 @@ err_date:
         diff_min = Val(Mid(E_ParaChr.e_difference_time, 5, 2))
         diff_sec = Val(Mid(E_ParaChr.e_difference_time, 7, 2))
         If Mid(E_ParaChr.e_difference_time, 1, 2) = "80" Then
-            intminute = sys_min + diff_min
+            intsecond = sys_sec + diff_sec
             If intsecond >= 60 Then
                 intsecond = intsecond - 60
                 sys_min = sys_min + 1
             End If
+            intminute = sys_min + diff_min
             If intminute >= 60 Then
                 intminute = intminute - 60
                 sys_time = sys_time + 1
@@ -781,6 +782,7 @@ err_date:
                 intsecond = intsecond + 60
                 sys_min = sys_min - 1
             End If
+            intminute = sys_min - diff_min
             If intminute < 0 Then
                 intminute = intminute + 60
                 sys_time = sys_time - 1

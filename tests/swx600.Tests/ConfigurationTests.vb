@@ -84,6 +84,14 @@ Public Class ConfigurationTests
         Return read
     End Function
 
+    ' The device's status reads (U06F) so far, once the stand-in's trace has caught up.
+    Private Function StatusReads() As Integer
+        Threading.Thread.Sleep(500)
+        SyncLock _program.DeviceTrace
+            Return _program.DeviceTrace.Where(Function(l) l.Contains("U06F ->")).Count()
+        End SyncLock
+    End Function
+
     <Fact>
     Public Sub Time_sets_the_writer_time_and_reads_it_back()
         _program.Run(Sub()
@@ -100,12 +108,14 @@ Public Class ConfigurationTests
                          Connect(r)
                          Assert.Equal(hour.ToString("00"), Mid(E_ParaChr.e_system_time, 7, 2))
 
-                         ' Opened again, the dialog shows the time just set.
+                         ' Opened again, the dialog shows the time just set, after one link test.
+                         Dim reads As Integer = StatusReads()
                          Answering(Of formTime)(Sub(d)
                                                     shown = d.cmbHour.SelectedIndex
                                                     d.cmdCancel.PerformClick()
                                                 End Sub, Sub() r.cmdTime.PerformClick())
                          Assert.Equal(hour, shown)
+                         Assert.Equal(reads + 1, StatusReads())
                      End Sub)
     End Sub
 
@@ -409,6 +419,7 @@ Public Class ConfigurationTests
                                  Application.DoEvents()
                              End While
                              Assert.Equal("", command_err)
+                             Assert.Contains(IO.Path.GetFileName(file), r.PC_file.Items.Cast(Of Object)().Select(Function(o) o.ToString()))
 
                              Answering(Of formuniv_cmd)(Sub(d)
                                                             d.Text1.Text = IO.Path.GetFileName(file)

@@ -16,6 +16,8 @@ Public Class ProgramFixture
     Public ReadOnly DevicePort As Integer
     ''' <summary>The IP Address list as the program's start leaves it, before any connection.</summary>
     Public StartAddresses As String()
+    ''' <summary>The device stand-in's trace lines so far (lock it to read).</summary>
+    Public ReadOnly DeviceTrace As New List(Of String)
     Private ReadOnly _device As Process
     Private ReadOnly _main As Thread
 
@@ -48,6 +50,7 @@ Public Class ProgramFixture
         Dim device As String = IO.Path.Combine(RepoRoot, "stubs/device/bin/Debug/net48/device.exe")
         _device = Process.Start(New ProcessStartInfo("mono", """" & device & """ " & DevicePort) With {.UseShellExecute = False, .RedirectStandardOutput = True})
         AddHandler _device.OutputDataReceived, Sub(s, e)
+                                                   If e.Data IsNot Nothing Then SyncLock DeviceTrace : DeviceTrace.Add(e.Data) : End SyncLock
                                                End Sub
         _device.BeginOutputReadLine()
         Dim ready As Date = Date.Now.AddSeconds(20)
