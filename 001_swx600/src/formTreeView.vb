@@ -1650,13 +1650,15 @@ Friend Class formTreeView
                             FUNC123.MODE.Text = "Select"
                             FUNC123.FL_OK_Click(Nothing, New System.EventArgs)
 
-                            ' Blocks until Remote reports the dropped-on module as current, so the
-                            ' imports below start only after the switch.
-                            Do While node.Text <> Remote.Get_Cmodule()
+                            ' Blocks until Remote reports the dropped-on module as current or the
+                            ' select has ended (EVENT_STATUS 31 is over), so the imports below start
+                            ' only after the switch. A select that failed imports nothing.
+                            Do While node.Text <> Remote.Get_Cmodule() And EVENT_STATUS = 31
                                 Application.DoEvents()
                             Loop
                             System.Threading.Thread.Sleep(5)
                             Ex_exec_flg = False
+                            If node.Text <> Remote.Get_Cmodule() Then Bundlecount = 0
 
                             For i = 0 To Bundlecount - 1
                                 command_mode = -1
@@ -1675,14 +1677,14 @@ Friend Class formTreeView
                             Next i
 
                             ' Selects the module that was current before the drop, then waits
-                            ' until Remote reports it again.
+                            ' until Remote reports it again or the select has ended.
                             command_mode = -1
                             Ex_exec_flg = True
                             FUNC123.filename.Text = modulename
                             FUNC123.MODE.Text = "Select"
                             FUNC123.FL_OK_Click(Nothing, New System.EventArgs)
 
-                            Do While modulename <> Remote.Get_Cmodule()
+                            Do While modulename <> Remote.Get_Cmodule() And EVENT_STATUS = 31
                                 Application.DoEvents()
                             Loop
                             Ex_exec_flg = False

@@ -366,6 +366,36 @@ Public Class FileJobTests
                      End Sub)
     End Sub
 
+    ' A drop on a module that the tree shows and the device no longer has: the select is refused,
+    ' nothing is imported and the window is usable again.
+    <Fact>
+    Public Sub A_drop_on_a_module_the_device_lacks_imports_nothing()
+        Dim folder As String = TempFolder()
+        Try
+            _program.Run(Sub()
+                             Dim r As formRemote = Module1.Remote
+                             Connect(r)
+                             Dim before As String = r.Get_Cmodule()
+                             Press(r.C_module)
+                             Dim ghost As TreeNode = frmTreeView.FolderAdd("GHOST.YIM")
+                             ghost.EnsureVisible()
+                             IO.File.WriteAllBytes(Win(folder, "drop.dat"), {9, 8, 7})
+                             Dim at As Drawing.Point = frmTreeView.TreeView1.PointToScreen(New Drawing.Point(ghost.Bounds.X + 2, ghost.Bounds.Y + 2))
+                             Dim data As New DataObject(DataFormats.FileDrop, New String() {Win(folder, "drop.dat")})
+                             _messages.Clear()
+                             Quietly(Sub() GetType(formTreeView).GetMethod("TreeView1_DragDrop", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frmTreeView, {frmTreeView.TreeView1, New DragEventArgs(data, 0, at.X, at.Y, DragDropEffects.Copy, DragDropEffects.Copy)}))
+                             Assert.Contains("201:MODULE NOT FOUND", _messages)
+                             Assert.Equal(before, r.Get_Cmodule())
+                             Assert.DoesNotContain("DROP.DAT", Items(r.PC_file))
+                             Assert.True(r.Enabled)
+                             frmTreeView.Visible = False
+                             Connect(r)
+                         End Sub)
+        Finally
+            IO.Directory.Delete(folder, True)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub Command13_Single_deletes_the_chosen_bundle_file()
         Dim folder As String = TempFolder()
