@@ -489,11 +489,13 @@ L0:
         End If
 
         ' A "[C]" in the immediate reply means the command already finished, so the end handler
-        ' runs now.
+        ' runs now and nothing is left to wait for.
         If InStr(cmdsend2rcvdata, "[C]") Then
             IRQ_Flag = False
             Timer1.Enabled = False
             Call univ_cmd_exec_END()
+            univ_cmd_exec = True
+            Exit Function
         End If
 
         ' Any mode but 255 returns True at once and leaves the reply to univ_cmd_exec_END or
@@ -576,12 +578,12 @@ L1:
 
             If Res4 <> 0 Or Res2 <> 0 Then
                 If Univ_Mode <> 0 Then
-                    ' opt1 is the reply up to the first space, opt2 runs from there to "[C]"; both
-                    ' reach the caller through ByRef.
+                    ' opt1 is the reply up to the first space, opt2 runs from there to "[C]" (or
+                    ' "[D]" when no "[C]" came); both reach the caller through ByRef.
                     Length = InStr(Err_Msg, " ")
                     If Length Then
                         opt1 = Strings.Left(Err_Msg, Length - 1)
-                        opt2 = Mid(Err_Msg, Length + 1, Res4 - Length - 1)
+                        opt2 = Mid(Err_Msg, Length + 1, If(Res4 <> 0, Res4, Res2) - Length - 1)
                     End If
                 End If
                 GoTo L3
@@ -689,7 +691,7 @@ L3:
                     Length = InStr(RecvData_V, " ")
                     If Length Then
                         UNIV_opt1 = Strings.Left(RecvData_V, Length - 1)
-                        UNIV_opt2 = Mid(RecvData_V, Length + 1, Res4 - Length - 1)
+                        UNIV_opt2 = Mid(RecvData_V, Length + 1, If(Res4 <> 0, Res4, Res2) - Length - 1)
                     End If
                 End If
             Else
