@@ -108,12 +108,14 @@ dec43_ret:
         Ex_exec_flg = False
 
 
+        ' The upload's own error is reported (and the device reset) at com_err_set.
         If command_err <> "" Then
-            GoTo Err_End
+            tout_err_msg = command_err
+            GoTo com_err_set
         End If
 
         ' From here the file is on the device. com_err_set falls through to Err_end2, which purges
-        ' the file only when this flag is set. Earlier failures jump straight to Err_End.
+        ' the file only when this flag is set, so earlier failures purge nothing.
         para_ok = True
         sccmdbuf = "U0BE" & vbCr & "U" & vbCr
         result = Command_Send2A(sccmdbuf)
@@ -313,6 +315,7 @@ dec43_ret:
 
 
         If command_err <> "" Then
+            tout_err_msg = command_err
             GoTo com_err_set
         End If
         para_ok = True
@@ -430,7 +433,7 @@ com_err_set:
             If command_mode > 0 Then
                 command_err = tout_err_msg
             Else
-                command_err = tout_err_msg
+                ret = MessageBox.Show(tout_err_msg, "NETIMPRESS ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
             Call Reset_ESC()
         End If
